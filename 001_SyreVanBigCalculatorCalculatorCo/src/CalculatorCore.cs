@@ -281,7 +281,7 @@ namespace SyreVan.BigCalculator.CalculatorCore
         public void Operation(CalculatorOperations operation)
         {
             // Enum.IsDefined rejects values outside the enum. None passes this check, and
-            // CalculatorState.OnOperation then rejects it.
+            // CalculatorState.Operation then rejects it.
             if (!Enum.IsDefined(typeof(CalculatorOperations), operation))
             {
                 throw new ArgumentOutOfRangeException();

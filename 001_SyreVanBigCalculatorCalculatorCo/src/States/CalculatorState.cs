@@ -59,16 +59,15 @@ namespace SyreVan.BigCalculator.CalculatorCore.States
 
         internal void Operation(CalculatorOperations operation)
         {
+            if (operation == CalculatorOperations.None)
+            {
+                throw new ArgumentOutOfRangeException();
+            }
             OnOperation(operation);
         }
 
         protected virtual void OnOperation(CalculatorOperations operation)
         {
-            if (operation == CalculatorOperations.None)
-            {
-                throw new ArgumentOutOfRangeException();
-            }
-
             // Chained operations such as 2 + 3 × work out the pending sum first, and its result
             // becomes operand A.
             if (Calculator.PendingOperator != CalculatorOperations.None)

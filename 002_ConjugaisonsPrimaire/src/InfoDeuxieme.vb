@@ -1,0 +1,3 @@
+Public Class InfoDeuxieme
+
+End Class

@@ -1,0 +1,3 @@
+Public Class InfoPremier
+
+End Class

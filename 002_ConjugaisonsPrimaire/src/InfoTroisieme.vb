@@ -1,0 +1,3 @@
+Public Class InfoTroisieme
+
+End Class
