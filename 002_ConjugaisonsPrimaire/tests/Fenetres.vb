@@ -41,11 +41,11 @@ Module Fenetres
         Return Lignes(Controle(fenetre, "Conjugaison").Text)
     End Function
 
-    ''' <summary>The box's lines, each run of tabs and spaces made one space.</summary>
+    ''' <summary>The box's lines, each run of tabs and spaces made one space, "j' " written "j'".</summary>
     Function Lignes(ByVal texte As String) As String()
         Dim resultat As New List(Of String)
         For Each ligne In texte.Split(New Char() {ChrW(10), ChrW(13)}, StringSplitOptions.RemoveEmptyEntries)
-            If ligne.Trim <> "" Then resultat.Add(Regex.Replace(ligne, "\s+", " ").Trim)
+            If ligne.Trim <> "" Then resultat.Add(Regex.Replace(ligne, "\s+", " ").Trim.Replace("j' ", "j'"))
         Next
         Return resultat.ToArray
     End Function

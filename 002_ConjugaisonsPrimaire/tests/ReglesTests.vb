@@ -1,0 +1,75 @@
+''' <summary>
+''' The rules that the conjugation windows rest on: "j'" before a vowel, the "*" and "#" marks
+''' that the lists put after a verb, and Activated putting a window back on its module's verb.
+''' </summary>
+Public Class ReglesTests
+
+    Private Shared Function Choisir(ByVal liste As ComboBox, ByVal entree As String) As ComboBox
+        liste.SelectedIndex = liste.Items.IndexOf(entree)
+        Return liste
+    End Function
+
+    <Fact>
+    Public Sub J_apostrophe_devant_une_voyelle_a_la_premiere_personne_seulement()
+        Cliquer(Principale(), "AutresVarbes")
+        Cliquer(MyProject.Forms.PremierGroupeAutres, "AutresVerbes")
+        Choisir(MyProject.Forms.PremierGroupeAutres2.ListeVerbesA, "aimer --> chanter")
+        Dim premier = Temps(MyProject.Forms.PremierGroupeN, "present")
+        Assert.Equal({"j'aime", "tu aimes"}, premier.Take(2))
+        Choisir(MyProject.Forms.PremierGroupeAutres2.ListeVerbesE, "écouter --> chanter ")
+        Assert.Equal("j'écouterai", Temps(MyProject.Forms.PremierGroupeN, "futur")(0))
+
+        Cliquer(Principale(), "autresVerbes2")
+        Choisir(MyProject.Forms.DeuxiemeGroupeAutres.ListeVerbesO, "obéir")
+        Assert.Equal({"j'obéis", "tu obéis"}, Temps(MyProject.Forms.DeuxiemeGroupeN, "present").Take(2))
+
+        Cliquer(Principale(), "TroisiemeCG")
+        Choisir(MyProject.Forms.TroisiemeGroupeP.ListeVerbesNO, "offrir --> couvrir")
+        Assert.Equal({"j'offre", "tu offres"}, Temps(MyProject.Forms.TroisiemeCouvrir, "present").Take(2))
+    End Sub
+
+    <Fact>
+    Public Sub L_etoile_change_d_auxiliaire_et_le_diese_n_a_pas_de_temps_composes()
+        Cliquer(Principale(), "TroisiemeCG")
+        Dim listes = MyProject.Forms.TroisiemeGroupeP
+        Choisir(listes.ListeVerbesP, "partir* --> sentir ")
+        Dim sentir = MyProject.Forms.TroisiemeSentir
+        Assert.Equal({"je suis parti", "tu es parti", "il, on est parti", "elle est partie"}, Temps(sentir, "PasseCompose").Take(4))
+        Assert.Equal("partir", sentir.infinitif.Text)
+        Choisir(listes.ListeVerbesC, "consentir --> sentir")
+        Assert.Equal("j'ai consenti", Temps(sentir, "PasseCompose")(0))
+
+        Choisir(listes.ListeVerbesT, "tenir* --> venir")
+        Dim venir = MyProject.Forms.TroisiemeVenir
+        Assert.Equal("j'ai tenu", Temps(venir, "PasseCompose")(0))
+        Choisir(listes.ListeVerbesD, "devenir --> venir ")
+        Assert.Equal({"je suis devenu", "tu es devenu", "il, on est devenu", "elle est devenue"}, Temps(venir, "PasseCompose").Take(4))
+
+        Choisir(listes.ListeVerbesR, "renaître# --> naître ")
+        Dim naitre = MyProject.Forms.TroisiemeNaitre
+        Assert.Equal({"n'existe pas pour ce verbe"}, Temps(naitre, "PasseCompose"))
+        Assert.Equal("renaître", naitre.infinitif.Text)
+        Choisir(listes.ListeVerbesNO, "naître --> naître")
+        Assert.Equal({"je suis né", "tu es né", "il, on est né", "elle est née"}, Temps(naitre, "PasseCompose").Take(4))
+    End Sub
+
+    <Fact>
+    Public Sub Activated_remet_la_fenetre_sur_le_verbe_de_son_module()
+        Cliquer(Principale(), "AutresVarbes")
+        Cliquer(MyProject.Forms.PremierGroupeAutres, "verbeGer")
+        Dim ger = MyProject.Forms.PremierGroupeGer
+        Activer(ger)
+        Choisir(ger.Verbes, "bouger ")
+        Cliquer(ger, "present")
+        Assert.Equal("nous bougeons", Lignes(ger.Conjugaison.Text)(3))
+        Assert.Equal("nous mangeons", Temps(ger, "present")(3))
+        Assert.Equal("manger", ger.infinitif.Text)
+
+        Cliquer(Principale(), "TroisiemeCG")
+        Choisir(MyProject.Forms.TroisiemeGroupeP.ListeVerbesC, "courir --> courir")
+        Dim courir = MyProject.Forms.TroisiemeCourir
+        Activer(courir)
+        Choisir(courir.Verbes, "secourir")
+        Assert.Equal("je cours", Temps(courir, "present")(0))
+    End Sub
+End Class
