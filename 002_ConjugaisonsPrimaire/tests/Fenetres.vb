@@ -11,8 +11,14 @@ Module Fenetres
         Return CType(CallByName(MyProject.Forms, nom, CallType.Get), Form)
     End Function
 
-    ''' <summary>The main window, shown, as the program starts it.</summary>
+    ''' <summary>
+    ''' The main window, shown, with every other window closed as at the program's start, so that
+    ''' no list still holds an earlier test's choice.
+    ''' </summary>
     Function Principale() As Conjugaisons
+        For Each fenetre In Application.OpenForms.Cast(Of Form).ToList
+            If fenetre IsNot MyProject.Forms.Conjugaisons Then fenetre.Close()
+        Next
         MyProject.Forms.Conjugaisons.Show()
         Return MyProject.Forms.Conjugaisons
     End Function
