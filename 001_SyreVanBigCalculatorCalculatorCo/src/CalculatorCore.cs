@@ -220,6 +220,12 @@ namespace SyreVan.BigCalculator.CalculatorCore
         }
         private CalculatorOperations _pendingOperator = CalculatorOperations.None;
 
+        /// <summary>
+        /// Set when a zero is typed in answer state, so an operator pressed next works out the
+        /// pending sum with it instead of replacing the pending operator.
+        /// </summary>
+        internal bool ZeroEntered { get; set; }
+
         public event EventHandler StoredSumChanged;
         private void OnStoredSumChanged()
         {

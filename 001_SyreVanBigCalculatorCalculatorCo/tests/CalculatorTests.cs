@@ -101,6 +101,9 @@ public class CalculatorTests
         Assert.Equal("20", _calculator.Display);
         Assert.Equal("5 Multiply 4", SumLine());
         Assert.Contains("2 Add 3", sumLines);
+        // A zero typed as operand B is still worked out before the next operator.
+        Press("C5*0+3=");
+        Assert.Equal("3", _calculator.Display);
     }
 
     [Fact]

@@ -325,7 +325,9 @@ namespace SyreVan.BigCalculator.CalculatorCore.States
         {
             // The user can press any number of '=' then an operator, without entering any numbers:
             // correct behaviour in this case is to change the operator.
-            if (Calculator.PendingOperator != CalculatorOperations.None)
+            bool zeroEntered = Calculator.ZeroEntered;
+            Calculator.ZeroEntered = false;
+            if (Calculator.PendingOperator != CalculatorOperations.None && !zeroEntered)
             {
                 Calculator.PendingOperator = operation;
                 Calculator.StoredOperator = operation;
@@ -340,6 +342,7 @@ namespace SyreVan.BigCalculator.CalculatorCore.States
             // A new number starts here. If no operator is pending, the old sum has finished, so
             // the sum line is cleared as well.
             Calculator.Display = digit.ToString();
+            Calculator.ZeroEntered = digit == 0;
             if (Calculator.PendingOperator == CalculatorOperations.None)
             {
                 Calculator.StoredOperandAValue = double.NaN;
@@ -359,6 +362,7 @@ namespace SyreVan.BigCalculator.CalculatorCore.States
         {
             // A decimal typed first starts the number as "0" followed by the separator.
             Calculator.Display = "0" + Calculator.NumberFormatInfo.NumberDecimalSeparator;
+            Calculator.ZeroEntered = false;
             if (Calculator.PendingOperator == CalculatorOperations.None)
             {
                 Calculator.StoredOperandAValue = double.NaN;
@@ -371,6 +375,7 @@ namespace SyreVan.BigCalculator.CalculatorCore.States
         protected override void OnEquals()
         {
             // This allows processing multiple equals-pressed, including from no input 
+            Calculator.ZeroEntered = false;
             if (Calculator.PendingOperator != CalculatorOperations.None)
             {
                 base.OnEquals();
