@@ -11,6 +11,8 @@ Module ModulePremierGroupe
     ''' </summary>
     Public Sub TrouverVerbeG1(ByVal choix As String)
         Dim parties() As String = Split(choix, "-->")
+        ' The F - G list ends with a blank entry, which opens nothing.
+        If UBound(parties) < 1 Then Exit Sub
         AconjuguerG1 = Trim(parties(0))
         Select Case Trim(parties(1))
             Case "chanter" : PremierGroupeN.Show()

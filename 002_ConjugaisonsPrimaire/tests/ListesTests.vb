@@ -18,6 +18,11 @@ Public Class ListesTests
         liste.SelectedIndex = liste.Items.IndexOf("manger --> manger ")
         Assert.True(MyProject.Forms.PremierGroupeGer.Visible)
         Assert.Equal("nous mangeons", Temps(MyProject.Forms.PremierGroupeGer, "present")(3))
+
+        ' The blank entry at the end of the F - G list keeps the verb chosen before.
+        liste = MyProject.Forms.PremierGroupeAutres2.ListeVerbesFG
+        liste.SelectedIndex = liste.Items.IndexOf("")
+        Assert.Equal("manger", ModulePremierGroupe.AconjuguerG1)
     End Sub
 
     <Fact>
