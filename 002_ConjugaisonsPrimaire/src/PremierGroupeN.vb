@@ -277,10 +277,10 @@ Public Class PremierGroupeN
         Dim derniereLettreR As String
         pos = radical.Text.LastIndexOf("é")
         derniereLettreR = radical.Text.Substring(radical.Text.Length - 1)
-        ' And binds tighter than Or. The rule applies when é is second-to-last in the stem, or
+        ' And binds tighter than Or. The rule applies when the stem holds an é second-to-last, or
         ' third-to-last when the stem does not end in "i". For example, "céd" becomes "cèd" and
-        ' "régl" becomes "règl".
-        If pos = (radical.Text.Length - 2) Or (pos = radical.Text.Length - 3) And derniereLettreR <> "i" Then
+        ' "régl" becomes "règl", while "tu" (tuer) has none and stays.
+        If pos >= 0 And (pos = (radical.Text.Length - 2) Or (pos = radical.Text.Length - 3) And derniereLettreR <> "i") Then
             radi1 = radical.Text.Substring(0, pos) & "è" & radical.Text.Substring(pos + 1)
         Else
             radi1 = radical.Text

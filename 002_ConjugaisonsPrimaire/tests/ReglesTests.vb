@@ -29,6 +29,14 @@ Public Class ReglesTests
     End Sub
 
     <Fact>
+    Public Sub Un_radical_de_deux_lettres_sans_e_accent_aigu_reste_tel_quel()
+        Cliquer(Principale(), "AutresVarbes")
+        Cliquer(MyProject.Forms.PremierGroupeAutres, "AutresVerbes")
+        Choisir(MyProject.Forms.PremierGroupeAutres2.ListeVerbesTU, "tuer --> chanter")
+        Assert.Equal({"je tue", "tu tues"}, Temps(MyProject.Forms.PremierGroupeN, "present").Take(2))
+    End Sub
+
+    <Fact>
     Public Sub L_etoile_change_d_auxiliaire_et_le_diese_n_a_pas_de_temps_composes()
         Cliquer(Principale(), "TroisiemeCG")
         Dim listes = MyProject.Forms.TroisiemeGroupeP
