@@ -4,7 +4,7 @@ Public Class DeuxiemeGroupeN
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
         Dim terminaison(5) As String
         Dim texte As String
-        Dim indice, positionX As Integer
+        Dim indice As Integer
         ' Each ending is padded with spaces to six characters so that every line's ending sits at
         ' the same distance before its line feed, which lets the highlight loop use one fixed
         ' offset.
@@ -41,7 +41,7 @@ Public Class DeuxiemeGroupeN
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
         Dim terminaison(5) As String
         Dim texte As String
-        Dim indice, positionX As Integer
+        Dim indice As Integer
         ' Endings are padded to eight characters ("issaient"), so the highlight below uses an
         ' offset of 9 and a length of 8.
         terminaison(0) = "issais  " : terminaison(1) = "issais  " : terminaison(2) = "issait  " : terminaison(3) = "issions " : terminaison(4) = "issiez  " : terminaison(5) = "issaient"
@@ -68,7 +68,7 @@ Public Class DeuxiemeGroupeN
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
         Dim terminaison(5) As String
         Dim texte As String
-        Dim indice, positionX As Integer
+        Dim indice As Integer
         ' Endings are padded to five characters ("irons", "iront"), which matches Select(indice -
         ' 6, 5) below.
         terminaison(0) = "irai " : terminaison(1) = "iras " : terminaison(2) = "ira  " : terminaison(3) = "irons" : terminaison(4) = "irez " : terminaison(5) = "iront"
@@ -95,7 +95,7 @@ Public Class DeuxiemeGroupeN
     Private Sub imperatif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imperatif.Click
         Dim terminaison(2) As String
         Dim texte As String
-        Dim indice, positionX As Integer
+        Dim indice As Integer
         terminaison(0) = "is    " : terminaison(1) = "issons" : terminaison(2) = "issez "
         texte = ""
         indice = 0
@@ -117,7 +117,7 @@ Public Class DeuxiemeGroupeN
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim terminaison(5) As String
         Dim texte As String
-        Dim indice, positionX As Integer
+        Dim indice As Integer
         ' Endings are padded to five characters ("irent"), which matches the offset of 6 below.
         terminaison(0) = "is   " : terminaison(1) = "is   " : terminaison(2) = "it   " : terminaison(3) = "îmes " : terminaison(4) = "îtes " : terminaison(5) = "irent"
         texte = ""

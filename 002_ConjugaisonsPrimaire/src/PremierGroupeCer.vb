@@ -1,7 +1,6 @@
 Public Class PremierGroupeCer
     Dim peser As Boolean
     Dim radi1 As String
-    Dim radi2 As String
     Dim premiereL As String
     Dim radi As String
     ''' <summary>

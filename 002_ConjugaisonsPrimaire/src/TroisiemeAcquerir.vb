@@ -171,10 +171,8 @@ Public Class TroisiemeAcquerir
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
 
         Dim i As Integer
-        Dim texte, RadiSimple As String
+        Dim texte As String
         Dim terminaison() As String = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
-
-        RadiSimple = radical.Text.Substring(0, (Len(radical.Text) - 1))
 
         texte = ""
         i = 0

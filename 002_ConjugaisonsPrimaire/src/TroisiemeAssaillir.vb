@@ -124,12 +124,9 @@ Public Class TroisiemeAssaillir
     End Sub
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
-        Dim rad As String
         Dim i As Integer
         Dim sResult As String
         Dim terminaisons() As String = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
-
-        rad = radical.Text.Substring(0, Len(radical.Text) - 1)
 
         sResult = ""
         For i = 0 To 5

@@ -111,10 +111,9 @@ Public Class TroisiemeAsseoir
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim index As Integer
-        Dim sortie, oral As String
+        Dim sortie As String
         ' For example, "ass" + "is" gives "assis". Padded to 5 characters for the colouring loop.
         Dim terminaison() As String = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
-        oral = radical.Text.Substring(0, Len(radical.Text) - 1)
         sortie = ""
         For index = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And index = 0 Then

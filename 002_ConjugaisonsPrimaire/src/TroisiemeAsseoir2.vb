@@ -141,8 +141,7 @@ Public Class TroisiemeAsseoir2
         ' Added to the stem "ass", "is" gives "assis".
         Dim terminaison() As String = New String(5) {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
         Dim i, j As Integer
-        Dim a, rad_comp As String
-        rad_comp = radical.Text.Substring(0, Len(radical.Text) - 1)
+        Dim a As String
         a = ""
         j = 0
         While j <= 5

@@ -131,9 +131,8 @@ Public Class TroisiemeBattre
     Private Sub PasseSimple_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         ' Seven-character padding matches Select(K - 8, 7).
         Dim reponse() As String = New String() {"ttis   ", "ttis   ", "ttit   ", "ttîmes ", "ttîtes ", "ttirent"}
-        Dim Fin, rad As String
+        Dim Fin As String
         Dim I As Integer
-        rad = radical.Text.Substring(0, Len(radical.Text) - 1)
         Fin = ""
 
         For I = 0 To 5

@@ -142,13 +142,11 @@ Public Class TroisiemeBoire
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
 
-        Dim str, radi As String
+        Dim str As String
         Dim i As Integer
 
         Dim t() As String = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
 
-        radi = radical.Text.Substring(0, Len(radical.Text) - 1)
- 
         str = "" : i = 0
 
 

@@ -108,9 +108,8 @@ Public Class TroisiemeConclure
 
     Private Sub PasseSimple_Click(sender As System.Object, e As System.EventArgs) Handles PasseSimple.Click
         Dim l As Integer
-        Dim dessus, c As String
+        Dim dessus As String
         Dim terminaison() As String = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
-        c = radical.Text.Substring(0, Len(radical.Text) - 1)
         dessus = ""
         For l = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And l = 0 Then

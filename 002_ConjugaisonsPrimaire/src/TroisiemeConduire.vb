@@ -125,11 +125,10 @@ Public Class TroisiemeConduire
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim i As Integer
-        Dim STR, Rad As String
+        Dim STR As String
         ' These are six characters each, matching Select(Un - 7, 6). They are added to the full
         ' radical, so "condui" + "sis" gives "conduisis".
         Dim Terminaison() As String = {"sis   ", "sis   ", "sit   ", "sîmes ", "sîtes ", "sirent"}
-        Rad = radical.Text.Substring(0, Len(radical.Text) - 1)
         STR = ""
         For i = 0 To 5
             'si verbe commence par a,e,i,o,u,é

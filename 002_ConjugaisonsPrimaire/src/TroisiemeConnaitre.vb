@@ -124,10 +124,7 @@ Public Class TroisiemeConnaitre
   Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
     Dim Conjug As String
     Dim verb() As String = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
-    'mdification du radical pour chaque pronom
     Dim i As Integer
-    Dim radic As String
-    radic = radical.Text.Substring(0, Len(radical.Text) - 1)
     Conjug = ""
     For i = 0 To 5
       If ((premiereL = "a") Or (premiereL = "e") Or (premiereL = "i") Or (premiereL = "0") Or (premiereL = "u") Or (premiereL = "é")) And i = 0 Then

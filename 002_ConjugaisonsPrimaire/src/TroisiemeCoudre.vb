@@ -144,11 +144,9 @@ Public Class TroisiemeCoudre
         Dim o As Integer           ' Position de la lettre dans la chaîne
         Dim i As Integer                 ' Compteur
         Dim Phrase As String
-        Dim radicalV As String
 
         ' Padded to six characters, matching the offset 7 and length 6 used below.
         Dim passeSimpleC() As String = {"sis   ", "sis   ", "sit   ", "sîmes ", "sîtes ", "sirent"}
-        radicalV = radical.Text.Substring(0, Len(radical.Text) - 1)
         Phrase = ""
         i = 0
         Do

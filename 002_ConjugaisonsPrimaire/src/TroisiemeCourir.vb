@@ -107,7 +107,6 @@ Public Class TroisiemeCourir
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         ' Padded to five characters, the length of "urent", to match Select(i - 6, 5).
         Dim terminaison As String() = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
-        Dim newRadical As String = radical.Text.Substring(0, Len(radical.Text) - 1)
         Dim resultat As String = ""
         Dim i As Integer = 0
         Do

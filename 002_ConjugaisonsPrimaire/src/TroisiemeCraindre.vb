@@ -199,11 +199,9 @@ Public Class TroisiemeCraindre
         'la conjugaison du verbe	: 
         'on conjugue d'abord les pronoms personnels
 
-        Dim car As String
         Dim a As Integer
         ' All endings are padded to 7 characters, matching Select(a - 8, 7) below.
         Dim terminaison() = New String(5) {"gnis   ", "gnis   ", "gnit   ", "gnîmes ", "gnîtes ", "gnirent"}
-        car = radical.Text.Substring(0, (Len(radical.Text) - 1))
         Dim texte As String = ""
         a = 0
         While a <= 5

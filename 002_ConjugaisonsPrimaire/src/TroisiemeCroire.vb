@@ -136,8 +136,7 @@ Public Class TroisiemeCroire
 
         Dim terminaison() As String = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
         Dim i, p As Integer
-        Dim k, rd As String
-        rd = radical.Text.Substring(0, Len(radical.Text) - 1)
+        Dim k As String
         k = ""
         i = 0
         Do

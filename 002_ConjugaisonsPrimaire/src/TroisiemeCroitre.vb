@@ -117,12 +117,10 @@ Public Class TroisiemeCroitre
         Loop
     End Sub
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
-        Dim Res, Rad, racine As String
+        Dim Res As String
         Dim term() As String
 
         term = New String() {"ûs   ", "ûs   ", "ût   ", "ûmes ", "ûtes ", "ûrent"}
-        Rad = radical.Text
-        racine = Rad.Substring(0, (Len(radical.Text) - 1))
         Res = ""
         For t As Integer = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And t = 0 Then

@@ -137,17 +137,9 @@ Public Class TroisiemeCueillir
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim a As String
-        Dim racinepsimple As String
         ' Padded to 5 characters to match Select(d - 6, 5) below.
         Dim terminaisons() As String = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
         Dim i As Integer
-        Dim larpsimple As Integer
-
-        ' radical.Text must have at least one character or Substring throws; "cueill" gives
-        ' "cueil".
-        larpsimple = Len(radical.Text) - 1 'on calcule la longueur de la racine du passe simple
-
-        racinepsimple = radical.Text.Substring(0, larpsimple) 'on obtient la racine
 
         a = "" 'le texte de base 
 

@@ -113,8 +113,6 @@ Public Class TroisiemeDevoir
         Dim i As Integer
         Dim terminaisons() As String = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
         Dim s As String = ""
-        ' The endings below are appended to radical.Text directly, not to this value.
-        Dim radicalSansE As String = radical.Text.Substring(0, Len(radical.Text) - 1)
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") _
             And i = 0 Then

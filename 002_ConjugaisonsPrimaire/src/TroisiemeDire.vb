@@ -119,11 +119,10 @@ Public Class TroisiemeDire
         Loop
     End Sub
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
-        Dim conjugue, modif As String
+        Dim conjugue As String
         Dim i, j As Integer
         Dim finverbe(5) As String
         finverbe = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
-        modif = radical.Text.Substring(0, Len(radical.Text) - 1)
         conjugue = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then

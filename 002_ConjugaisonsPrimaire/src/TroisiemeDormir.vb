@@ -116,9 +116,8 @@ Public Class TroisiemeDormir
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim cpt As Integer
-        Dim texte, radTonique As String
+        Dim texte As String
         Dim ending() As String = {"mis   ", "mis   ", "mit   ", "mîmes ", "mîtes ", "mirent"}
-        radTonique = radical.Text.Substring(0, Len(radical.Text) - 1)
         texte = ""
         For cpt = 0 To 5
 

@@ -137,7 +137,6 @@ Public Class TroisiemeEcrire
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim terminaisonPs(5) As String
         Dim Phrase As String = ""
-        Dim radical2 As String = Me.radical.Text.Substring(0, Len(Me.radical.Text) - 1)
         Dim i As Integer
         ' These endings are 6 characters wide, matching Select(i - 7, 6) below.
         terminaisonPs(0) = "vis   "

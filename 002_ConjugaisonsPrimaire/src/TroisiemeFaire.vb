@@ -154,9 +154,7 @@ Public Class TroisiemeFaire
                         "îtes ", _
                         "irent"}
         Dim i As Integer
-        Dim racineBis As String
         Dim texte As String = ""
-        racineBis = radical.Text.Substring(0, Len(radical.Text) - 1) 'retrancher la dernière lettre
         For i = 0 To 5 'donner les différentes terminaisons
 
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then

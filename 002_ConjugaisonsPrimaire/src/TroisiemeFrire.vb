@@ -130,7 +130,6 @@ Public Class TroisiemeFrire
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         ' The stem is used whole here. Only the endings differ from the present.
         Dim singulier As String() = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
-        Dim radsim As String = Me.radical.Text.Substring(0, Len(Me.radical.Text) - 1)
         Dim conjug As String = ""
         Dim k As Integer = 0
         Do

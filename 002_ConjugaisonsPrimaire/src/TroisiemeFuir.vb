@@ -119,8 +119,6 @@ Public Class TroisiemeFuir
         ' Endings are padded to 5 characters to match Select(a - 6, 5) and are appended to the
         ' full stem, so "fu" gives "fuis".
         Dim terminaison As String() = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
-        Dim radical2 As String
-        radical2 = radical.Text.Substring(0, Len(radical.Text) - 1)
         Dim lignes As String = ""
         Dim i As Integer = 0
         Do

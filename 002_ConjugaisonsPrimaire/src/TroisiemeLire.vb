@@ -116,7 +116,6 @@ Public Class TroisiemeLire
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim terminaison() As String = New String() {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
-        Dim radNouv As String = radical.Text.Substring(0, Len(radical.Text) - 1)
         Dim Texte As String = ""
 
         For Cpt = 0 To 5

@@ -121,7 +121,6 @@ Public Class TroisiemeLuire
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim terminaisons() As String
-        Dim rad As String = radical.Text.Substring(0, Len(radical.Text) - 1)
         Dim phraseConjuguee As String = ""
         Dim i As Integer = 0
         ' Padded to seven characters to match the seven-character highlight.

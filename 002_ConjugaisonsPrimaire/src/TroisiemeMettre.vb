@@ -128,9 +128,8 @@ Public Class TroisiemeMettre
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim taille, compt As Integer
-        Dim nomb, nimbrer As String
+        Dim nomb As String
         Dim enbref() As String = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
-        nimbrer = radical.Text.Substring(0, Len(radical.Text) - 1)              'reduire ètre a ètr
         nomb = ""     'nomb est le contenu de Conjugaison
         compt = 0
         Do 'Cette boucle sert à augmenter le contenu de Conjugaison

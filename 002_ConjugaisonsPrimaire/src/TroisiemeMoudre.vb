@@ -124,7 +124,6 @@ Public Class TroisiemeMoudre
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         ' Every entry must be 6 characters wide to match Select(a - 7, 6) below.
         Dim terminaison() As String = {"lus   ", "lus   ", "lut   ", "lûmes ", "lûtes ", "lurent"}
-        Dim S As String = radical.Text.Substring(0, Len(radical.Text) - 1)
         Dim i As Integer
         Dim L As String = ""
         For i = 0 To 5

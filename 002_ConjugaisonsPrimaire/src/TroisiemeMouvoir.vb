@@ -115,8 +115,6 @@ Public Class TroisiemeMouvoir
         Dim suffix() As String = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
         Dim Str As String = ""
         Dim j As Integer = 0
-        Dim radPasse As String
-        radPasse = radical.Text.Substring(0, Len(radical.Text) - 1)
         Do
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
                 Str = Str & pronom(6) & vbTab & radical.Text & suffix(j) & vbCrLf

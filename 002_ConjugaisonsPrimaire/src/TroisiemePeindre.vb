@@ -106,7 +106,6 @@ Public Class TroisiemePeindre
     'bouton passé simple
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim terminaison() As String = {"gnis   ", "gnis   ", "gnit   ", "gnîmes ", "gnîtes ", "gnirent"}
-        Dim racine As String = radical.Text.Substring(0, (Len(radical.Text) - 1))
         Dim i, x As Integer
         Dim a As String = ""
         For i = 0 To 5

@@ -105,7 +105,6 @@ Public Class TroisiemePlaire
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         ' Padded to five characters, matching Select(Index - 6, 5) below.
         Dim terminaison() As String = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
-        Dim rad As String = radical.Text.Substring(0, Len(radical.Text) - 1)
         Dim textelu As String = ""
         For x As Integer = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And x = 0 Then

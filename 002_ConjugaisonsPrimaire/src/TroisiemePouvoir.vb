@@ -103,11 +103,9 @@ Public Class TroisiemePouvoir
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim valleur, find As Integer
-        Dim texte, radicale As String
+        Dim texte As String
         ' Padded to 5 characters to match Select(find - 6, 5).
         Dim suffixe() As String = New String(5) {"us" & "   ", "us" & "   ", "ut" & "   ", "ûm" & "es ", "û" & "tes " & "", "urent"}
-
-        radicale = radical.Text.Substring(0, Len(radical.Text) - 1)
 
         texte = ""
         valleur = 0

@@ -108,7 +108,6 @@ Public Class TroisiemeRecevoir
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim pr() As String = New String() {"çus   ", "çus   ", "çut   ", "çûmes ", "çûtes ", "çurent"}
         Dim nombre As Integer
-        Dim rad As String = radical.Text.Substring(0, Len(radical.Text) - 1)
         Dim fn As String
         fn = ""
         For nombre = 0 To 5 Step 1

@@ -131,11 +131,9 @@ Public Class TroisiemeRendre
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim terminaison() As String = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
-        Dim radic As String
         Dim count As Integer
         Dim mychain As String
 
-        radic = radical.Text.Substring(0, Len(radical.Text) - 1)
         mychain = ""
         For count = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" _

@@ -113,12 +113,11 @@ Public Class TroisiemeRire
     End Sub
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
-        Dim participeZero, radicalAux As String
+        Dim participeZero As String
 
         Dim i As Integer
         Dim terminaisons() As String
         terminaisons = New String(5) {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
-        radicalAux = radical.Text.Substring(0, Len(radical.Text) - 1)
         participeZero = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then

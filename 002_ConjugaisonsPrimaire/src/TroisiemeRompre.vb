@@ -109,7 +109,6 @@ Public Class TroisiemeRompre
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         ' These endings are padded to 5 characters to match Select(i - 6, 5) below.
         Dim terminaison2() As String = New String(5) {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
-        Dim radical2 As String = radical.Text.Substring(0, Len(radical.Text) - 1)
         Dim texte2 As String = ""
         Dim i As Integer
         For i = 0 To 5

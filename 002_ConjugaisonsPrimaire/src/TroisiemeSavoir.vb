@@ -163,11 +163,9 @@ Public Class TroisiemeSavoir
         Dim compteur As Integer
         ' Padded to 5 characters, the length of "urent", to match Select(compteur - 6, 5) below.
         Dim temps() As String = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
-        Dim radicalPasseS As String
         Dim texte As String
 
         'initialisation des variables
-        radicalPasseS = radical.Text.Substring(0, Len(radical.Text) - 1)
         texte = ""
         compteur = 0
 

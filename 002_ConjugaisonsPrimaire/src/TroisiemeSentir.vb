@@ -126,14 +126,11 @@ Public Class TroisiemeSentir
         Loop
     End Sub
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
-        Dim radical_infinitif As String
         Dim output As String
         Dim count As Int32
         ' Endings are padded to six characters, the same width the highlight loop below expects.
         Dim terminaison() As String = {"tis   ", "tis   ", "tit   ", "tîmes ", "tîtes ", "tirent"}
         Dim i As Int32
-        ' couper radical
-        radical_infinitif = radical.Text.Substring(0, Len(radical.Text) - 1)
         output = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then

@@ -118,8 +118,6 @@ Public Class TroisiemeServir
         Dim compteur As Integer
         Dim Onsert As String
         Dim desinence() As String = {"vis   ", "vis   ", "vit   ", "vîmes ", "vîtes ", "virent"}
-        Dim subs As String
-        subs = radical.Text.Substring(0, (Len(radical.Text) - 1))
         Onsert = ""
         compteur = 0
         Do

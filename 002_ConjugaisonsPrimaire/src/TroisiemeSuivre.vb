@@ -131,8 +131,7 @@ Public Class TroisiemeSuivre
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim i As Integer
         Dim consTerminaison() As String = {"vis   ", "vis   ", "vit   ", "vîmes ", "vîtes ", "virent"}
-        Dim deuxradical, resultat As String
-        deuxradical = radical.Text.Substring(0, Len(radical.Text) - 1)
+        Dim resultat As String
         resultat = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" _

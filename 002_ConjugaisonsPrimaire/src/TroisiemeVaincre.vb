@@ -116,7 +116,6 @@ Public Class TroisiemeVaincre
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim terminaisonPasseSimple() As String = {"quis   ", "quis   ", "quit   ", "quîmes ", "quîtes ", "quirent"}
-        Dim radicalS As String = radical.Text.Substring(0, Len(radical.Text) - 1)
         Dim top As String = ""
         Dim i As Integer
 

@@ -151,11 +151,9 @@ Public Class TroisiemeValoir
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim compteur As Integer
         Dim nouveautext As String
-        Dim RadicalPasseSimple As String
         Dim terminaison() As String = {"lus   ", "lus   ", "lut   ", "lûmes ", "lûtes ", "lurent"}
 
 
-        RadicalPasseSimple = radical.Text.Substring(0, Len(radical.Text) - 1)
         nouveautext = ""
 
         For compteur = 0 To 5

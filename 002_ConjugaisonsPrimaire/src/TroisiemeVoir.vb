@@ -175,7 +175,7 @@ Public Class TroisiemeVoir
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim i As Integer
-        Dim texte, radicalmoinsun As String
+        Dim texte As String
         Dim terminaison(5) As String
         terminaison(0) = "is   "
         terminaison(1) = "is   "
@@ -183,8 +183,6 @@ Public Class TroisiemeVoir
         terminaison(3) = "îmes "
         terminaison(4) = "îtes "
         terminaison(5) = "irent"
-
-        radicalmoinsun = radical.Text.Substring(0, Len(radical.Text) - 1)
 
 
         texte = ""

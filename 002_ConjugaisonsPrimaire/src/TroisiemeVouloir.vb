@@ -129,8 +129,6 @@ Public Class TroisiemeVouloir
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
 
-        Dim radical_verbe As [String]
-        radical_verbe = radical.Text.Substring(0, Len(radical.Text) - 1)
         Dim terminaison As String()
         ' Endings are padded to 8 characters to match Select(location - 9, 8).
         terminaison = {"oulus   ", "oulus   ", "oulut   ", "oulûmes ", "oulûtes ", "oulurent"}

@@ -129,7 +129,6 @@ Public Class TroisiemeJoindre
         Dim i As Integer
         ' Each ending is padded to 7 characters to match Select(i - 8, 7) below.
         Dim terminaison() As String = {"gnis   ", "gnis   ", "gnit   ", "gnîmes ", "gnîtes ", "gnirent"}
-        Dim nouveauradical As String = radical.Text.Substring(0, Len(radical.Text) - 1)             'joignons donne joig au lieu de joi
         Dim conjug As String
         conjug = ""
         For i = 0 To 5
