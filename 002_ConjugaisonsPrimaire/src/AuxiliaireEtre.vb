@@ -6,7 +6,7 @@
 Public Class AuxiliaireEtre
 
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
-        Dim produit As Integer
+        Dim position As Integer
         Dim pres(5) As String, temps(5) As String, texte As String
         Dim i As Integer
 
@@ -37,16 +37,16 @@ Public Class AuxiliaireEtre
 
         Conjugaison.Text = texte
 
-        produit = 1
+        position = 1
 
-        Do Until produit = 0
+        Do Until position = 0
 
             ' The RichTextBox stores each vbCrLf as a single line feed, so the verb ends right
             ' before it. InStr is 1-based and returns 0 once no line feed remains, which ends the
             ' loop after the last line.
-            produit = InStr(produit + 1, Conjugaison.Text, vbLf)
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
 
-            If produit = 0 Then
+            If position = 0 Then
 
                 Exit Do
 
@@ -55,7 +55,7 @@ Public Class AuxiliaireEtre
                 ' InStr's 1-based position minus 7 gives the 0-based start of the 6 characters
                 ' before the line feed. For "je" + 3 tabs + "suis  ", the feed is at index 12,
                 ' InStr returns 13, and Select(6, 6) covers "suis  ".
-                Conjugaison.Select(produit - 7, 6)
+                Conjugaison.Select(position - 7, 6)
                 Conjugaison.SelectionColor = Color.Red
 
             End If
@@ -64,7 +64,7 @@ Public Class AuxiliaireEtre
     End Sub
 
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
-        Dim produit As Integer
+        Dim position As Integer
         Dim imparf(5) As String, temps(5) As String, texte As String
         Dim i As Integer
 
@@ -92,13 +92,13 @@ Public Class AuxiliaireEtre
 
         Conjugaison.Text = texte
 
-        produit = 1
+        position = 1
 
-        Do Until produit = 0
+        Do Until position = 0
 
-            produit = InStr(produit + 1, Conjugaison.Text, vbLf)
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
 
-            If produit = 0 Then
+            If position = 0 Then
 
                 Exit Do
 
@@ -106,7 +106,7 @@ Public Class AuxiliaireEtre
 
                 ' For "j' " + 3 tabs + "étais  ", the feed is at index 13, InStr returns 14, and
                 ' Select(6, 7) covers the whole form.
-                Conjugaison.Select(produit - 8, 7)
+                Conjugaison.Select(position - 8, 7)
                 Conjugaison.SelectionColor = Color.Red
 
             End If
@@ -115,7 +115,7 @@ Public Class AuxiliaireEtre
     End Sub
 
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
-        Dim produit As Integer
+        Dim position As Integer
         Dim fut(5) As String, temps(5) As String, texte As String
         Dim i As Integer
 
@@ -141,19 +141,19 @@ Public Class AuxiliaireEtre
 
         Conjugaison.Text = texte
 
-        produit = 1
+        position = 1
 
-        Do Until produit = 0
+        Do Until position = 0
 
-            produit = InStr(produit + 1, Conjugaison.Text, vbLf)
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
 
-            If produit = 0 Then
+            If position = 0 Then
 
                 Exit Do
 
             Else
 
-                Conjugaison.Select(produit - 7, 6)
+                Conjugaison.Select(position - 7, 6)
                 Conjugaison.SelectionColor = Color.Red
 
             End If
@@ -163,7 +163,7 @@ Public Class AuxiliaireEtre
     End Sub
 
     Private Sub imperatif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imperatif.Click
-        Dim produit As Integer
+        Dim position As Integer
         Dim Imper(2) As String, texte As String
         Dim i As Integer
 
@@ -180,19 +180,19 @@ Public Class AuxiliaireEtre
 
         Conjugaison.Text = texte
 
-        produit = 1
+        position = 1
 
-        Do Until produit = 0
+        Do Until position = 0
 
-            produit = InStr(produit + 1, Conjugaison.Text, vbLf)
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
 
-            If produit = 0 Then
+            If position = 0 Then
 
                 Exit Do
 
             Else
 
-                Conjugaison.Select(produit - 7, 6)
+                Conjugaison.Select(position - 7, 6)
                 Conjugaison.SelectionColor = Color.Red
 
             End If
@@ -201,7 +201,7 @@ Public Class AuxiliaireEtre
     End Sub
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
-        Dim produit As Integer
+        Dim position As Integer
         Dim pasSim(5) As String, temps(5) As String, texte As String
         Dim i As Integer
 
@@ -229,19 +229,19 @@ Public Class AuxiliaireEtre
 
         Conjugaison.Text = texte
 
-        produit = 1
+        position = 1
 
-        Do Until produit = 0
+        Do Until position = 0
 
-            produit = InStr(produit + 1, Conjugaison.Text, vbLf)
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
 
-            If produit = 0 Then
+            If position = 0 Then
 
                 Exit Do
 
             Else
 
-                Conjugaison.Select(produit - 7, 6)
+                Conjugaison.Select(position - 7, 6)
                 Conjugaison.SelectionColor = Color.Red
 
             End If

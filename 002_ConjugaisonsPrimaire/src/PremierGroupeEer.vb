@@ -15,7 +15,7 @@ Public Class PremierGroupeEer
     ''' </summary>
     Dim pronom() As String = {"je " + Chr(9) + Chr(9), "tu " + Chr(9) + Chr(9), "il, elle, on ", "nous " + Chr(9), "vous " + Chr(9), "ils, elles " + Chr(9), "j' " + Chr(9) + Chr(9)}
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
-        Dim i, bis As Integer
+        Dim i, position As Integer
         ' Each ending is padded to three characters so the red highlight below can select a fixed
         ' width.
         Dim fin() As String = {"e  ", "es ", "e  ", "ons", "ez ", "ent"}
@@ -45,21 +45,21 @@ Public Class PremierGroupeEer
         Next
         Conjugaison.Text = conj
         ' ont ajoute une couleur rouge à la terminaison
-        bis = 1
+        position = 1
         ' Each search starts one past the last newline found. Conjugaison.Text keeps a single
-        ' Chr(10) at each line end, so the three characters before it start at bis - 4. For
+        ' Chr(10) at each line end, so the three characters before it start at position - 4. For
         ' example, a newline at position 14 colours characters 10 to 12.
-        Do Until bis = 0
-            bis = InStr(bis + 1, Conjugaison.Text, Chr(10))
-            If bis = 0 Then Exit Do
-            Conjugaison.Select(bis - 4, 3)
+        Do Until position = 0
+            position = InStr(position + 1, Conjugaison.Text, Chr(10))
+            If position = 0 Then Exit Do
+            Conjugaison.Select(position - 4, 3)
             Conjugaison.SelectionColor = Color.Red
         Loop
 
     End Sub
 
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
-        Dim i, bis As Integer
+        Dim i, position As Integer
         ' The endings are padded to five characters to match the highlight width of 5 below. Every
         ' person uses the plain stem here.
         Dim fin() As String = {"ais  ", "ais  ", "ait  ", "ions ", "iez  ", "aient"}
@@ -73,17 +73,17 @@ Public Class PremierGroupeEer
             End If
         Next
         Conjugaison.Text = conj
-        bis = 1
-        Do Until bis = 0
-            bis = InStr(bis + 1, Conjugaison.Text, Chr(10))
-            If bis = 0 Then Exit Do
-            Conjugaison.Select(bis - 6, 5)
+        position = 1
+        Do Until position = 0
+            position = InStr(position + 1, Conjugaison.Text, Chr(10))
+            If position = 0 Then Exit Do
+            Conjugaison.Select(position - 6, 5)
             Conjugaison.SelectionColor = Color.Red
         Loop
     End Sub
 
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
-        Dim i, bis As Integer
+        Dim i, position As Integer
         Dim fin() As String = {"erai ", "eras ", "era  ", "erons", "erez ", "eront"}
         Dim conj As String
         conj = ""
@@ -106,17 +106,17 @@ Public Class PremierGroupeEer
             End If
         Next
         Conjugaison.Text = conj
-        bis = 1
-        Do Until bis = 0
-            bis = InStr(bis + 1, Conjugaison.Text, Chr(10))
-            If bis = 0 Then Exit Do
-            Conjugaison.Select(bis - 6, 5)
+        position = 1
+        Do Until position = 0
+            position = InStr(position + 1, Conjugaison.Text, Chr(10))
+            If position = 0 Then Exit Do
+            Conjugaison.Select(position - 6, 5)
             Conjugaison.SelectionColor = Color.Red
         Loop
     End Sub
 
     Private Sub imperatif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imperatif.Click
-        Dim i, bis As Integer
+        Dim i, position As Integer
         Dim fin As String() = {"e  ", "ons", "ez "}
         Dim conj As String
         conj = ""
@@ -129,17 +129,17 @@ Public Class PremierGroupeEer
             End If
         Next
         Conjugaison.Text = conj
-        bis = 1
-        Do Until bis = 0
-            bis = InStr(bis + 1, Conjugaison.Text, Chr(10))
-            If bis = 0 Then Exit Do
-            Conjugaison.Select(bis - 4, 3)
+        position = 1
+        Do Until position = 0
+            position = InStr(position + 1, Conjugaison.Text, Chr(10))
+            If position = 0 Then Exit Do
+            Conjugaison.Select(position - 4, 3)
             Conjugaison.SelectionColor = Color.Red
         Loop
     End Sub
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
-        Dim i, bis As Integer
+        Dim i, position As Integer
         ' The endings are padded to five characters for the highlight. The ils ending brings its
         ' own è onto the plain stem, as in ils levèrent.
         Dim fin() As String = {"ai   ", "as   ", "a    ", "âmes ", "âtes ", "èrent"}
@@ -154,11 +154,11 @@ Public Class PremierGroupeEer
             End If
         Next
         Conjugaison.Text = conj
-        bis = 1
-        Do Until bis = 0
-            bis = InStr(bis + 1, Conjugaison.Text, Chr(10))
-            If bis = 0 Then Exit Do
-            Conjugaison.Select(bis - 6, 5)
+        position = 1
+        Do Until position = 0
+            position = InStr(position + 1, Conjugaison.Text, Chr(10))
+            If position = 0 Then Exit Do
+            Conjugaison.Select(position - 6, 5)
             Conjugaison.SelectionColor = Color.Red
         Loop
     End Sub

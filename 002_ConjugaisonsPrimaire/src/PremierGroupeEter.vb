@@ -12,20 +12,20 @@ Public Class PremierGroupeEter
         ' Each ending is padded with spaces to the same width so the fixed-width colouring below
         ' lands on it. Stem "jet" + "te" gives "jette", while "ons" keeps one t: "jetons".
         Dim terminaison() As String = {"te  ", "tes ", "te  ", "ons ", "ez  ", "tent"}
-        Dim invitation As String = ""
+        Dim texte As String = ""
 
         For k = 0 To 5
             ' The first person switches to the elided pronoun when the verb's first letter is one
             ' of those listed. The comparison is case-sensitive.
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
-                invitation = invitation & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else
-                invitation = invitation & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
+                texte = texte & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If
         Next
 
-        'Ajout de l'invitation à la boîte de texte
-        Conjugaison.Text = invitation
+        'Ajout du texte à la boîte de texte
+        Conjugaison.Text = texte
 
         ' Element(Position du caractère de départ,Nombre de caractères) RichTextBox.Select()
 
@@ -46,19 +46,19 @@ Public Class PremierGroupeEter
     Private Sub imparfait_Click(sender As System.Object, e As System.EventArgs) Handles imparfait.Click
         Dim k As Integer
         Dim terminaison() As String = {"ais  ", "ais  ", "ait  ", "ions ", "iez  ", "aient"}
-        Dim invitation As String = ""
+        Dim texte As String = ""
 
         For k = 0 To 5
 
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
-                invitation = invitation & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else
-                invitation = invitation & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
+                texte = texte & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If
         Next
 
-        'Ajout de l'invitation à la boîte de texte
-        Conjugaison.Text = invitation
+        'Ajout du texte à la boîte de texte
+        Conjugaison.Text = texte
 
         ' Element(Position du caractère de départ,Nombre de caractères) RichTextBox.Select()
 
@@ -79,18 +79,18 @@ Public Class PremierGroupeEter
         ' Every futur ending doubles the t, so "jet" + "terai" gives "jetterai". All entries are
         ' six characters wide for the colouring.
         Dim terminaison() As String = {"terai ", "teras ", "tera  ", "terons", "terez ", "teront"}
-        Dim invitation As String = ""
+        Dim texte As String = ""
 
         For k = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
-                invitation = invitation & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else
-                invitation = invitation & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
+                texte = texte & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If
         Next
 
-        'Ajout de l'invitation à la boîte de texte
-        Conjugaison.Text = invitation
+        'Ajout du texte à la boîte de texte
+        Conjugaison.Text = texte
 
         ' Element(Position du caractère de départ,Nombre de caractères) RichTextBox.Select()
 
@@ -109,15 +109,15 @@ Public Class PremierGroupeEter
     Private Sub imperatif_Click(sender As System.Object, e As System.EventArgs) Handles imperatif.Click
         Dim k As Integer
         Dim terminaison() As String = {"te ", "ons", "ez "}
-        Dim invitation As String = ""
+        Dim texte As String = ""
 
         ' The imperative has only three persons (tu, nous, vous) and no pronoun column.
         For k = 0 To 2
-            invitation = invitation & radical.Text & terminaison(k) & vbCrLf
+            texte = texte & radical.Text & terminaison(k) & vbCrLf
         Next
 
-        'Ajout de l'invitation à la boîte de texte
-        Conjugaison.Text = invitation
+        'Ajout du texte à la boîte de texte
+        Conjugaison.Text = texte
 
         ' Element(Position du caractère de départ,Nombre de caractères) RichTextBox.Select()
 
@@ -137,18 +137,18 @@ Public Class PremierGroupeEter
         Dim k As Integer
         ' Endings are padded to five characters to match the selection width used below.
         Dim terminaison() As String = {"ai   ", "as   ", "a    ", "âmes ", "âtes ", "èrent"}
-        Dim invitation As String = ""
+        Dim texte As String = ""
 
         For k = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
-                invitation = invitation & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else
-                invitation = invitation & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
+                texte = texte & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If
         Next
 
-        'Ajout de l'invitation à la boîte de texte
-        Conjugaison.Text = invitation
+        'Ajout du texte à la boîte de texte
+        Conjugaison.Text = texte
 
         ' Element(Position du caractère de départ,Nombre de caractères) RichTextBox.Select()
 
@@ -169,16 +169,16 @@ Public Class PremierGroupeEter
         ' This local array hides the class field. Index 0 is always "j'" because every form of the
         ' auxiliary avoir begins with a vowel.
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
-        Dim invitation As String = ""
+        Dim texte As String = ""
         k = 0
         Do While k <= 5
             ' Compound tenses are auxiliary plus participle, and no part of them is coloured.
-            invitation = invitation & pronom(k) & vbTab & avoir(k) & participe.Text & vbCrLf
+            texte = texte & pronom(k) & vbTab & avoir(k) & participe.Text & vbCrLf
             k = k + 1
         Loop
 
-        'Ajout de l'invitation à la boîte de texte
-        Conjugaison.Text = invitation
+        'Ajout du texte à la boîte de texte
+        Conjugaison.Text = texte
     End Sub
 
     'Plus que parfait
@@ -186,15 +186,15 @@ Public Class PremierGroupeEter
         Dim k As Integer
         Dim avoir() As String = {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
-        Dim invitation As String = ""
+        Dim texte As String = ""
         k = 0
         Do While k <= 5
-            invitation = invitation & pronom(k) & vbTab & avoir(k) & participe.Text & vbCrLf
+            texte = texte & pronom(k) & vbTab & avoir(k) & participe.Text & vbCrLf
             k = k + 1
         Loop
 
-        'Ajout de l'invitation à la boîte de texte
-        Conjugaison.Text = invitation
+        'Ajout du texte à la boîte de texte
+        Conjugaison.Text = texte
     End Sub
 
     'Passé antérieur
@@ -202,15 +202,15 @@ Public Class PremierGroupeEter
         Dim k As Integer
         Dim avoir() As String = {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
-        Dim invitation As String = ""
+        Dim texte As String = ""
         k = 0
         Do While k <= 5
-            invitation = invitation & pronom(k) & vbTab & avoir(k) & participe.Text & vbCrLf
+            texte = texte & pronom(k) & vbTab & avoir(k) & participe.Text & vbCrLf
             k = k + 1
         Loop
 
-        'Ajout de l'invitation à la boîte de texte
-        Conjugaison.Text = invitation
+        'Ajout du texte à la boîte de texte
+        Conjugaison.Text = texte
     End Sub
 
     'Futur antérieur
@@ -218,15 +218,15 @@ Public Class PremierGroupeEter
         Dim k As Integer
         Dim avoir() As String = {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
-        Dim invitation As String = ""
+        Dim texte As String = ""
         k = 0
         Do While k <= 5
-            invitation = invitation & pronom(k) & vbTab & avoir(k) & participe.Text & vbCrLf
+            texte = texte & pronom(k) & vbTab & avoir(k) & participe.Text & vbCrLf
             k = k + 1
         Loop
 
-        'Ajout de l'invitation à la boîte de texte
-        Conjugaison.Text = invitation
+        'Ajout du texte à la boîte de texte
+        Conjugaison.Text = texte
     End Sub
 
     'Sélection d'un verbe dans la combo box

@@ -173,12 +173,12 @@ Public Class PremierGroupeGer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2)
         participe.Text = radical.Text & "é"
         premiereL = infinitif.Text.Substring(0, 1)
-        Dim demiCir As Integer = radical.Text.LastIndexOf("é")
+        Dim position As Integer = radical.Text.LastIndexOf("é")
         ' For a stem like "protég" (6 letters, é at index 4 = Length - 2), radi1 becomes "protèg".
         ' It is used for the forms whose ending is a silent e. With no é near the end, radi1 stays
         ' equal to the stem.
-        If demiCir = radical.Text.Length - 2 Or demiCir = radical.Text.Length - 3 Then
-            radi1 = radical.Text.Substring(0, demiCir) & "è" & radical.Text.Substring(demiCir + 1)
+        If position = radical.Text.Length - 2 Or position = radical.Text.Length - 3 Then
+            radi1 = radical.Text.Substring(0, position) & "è" & radical.Text.Substring(position + 1)
         Else : radi1 = radical.Text
         End If
     End Sub
@@ -193,9 +193,9 @@ Public Class PremierGroupeGer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2)
         participe.Text = radical.Text & "é"
         premiereL = infinitif.Text.Substring(0, 1)
-        Dim demiCir As Integer = radical.Text.LastIndexOf("é")
-        If demiCir = radical.Text.Length - 2 Or demiCir = radical.Text.Length - 3 Then
-            radi1 = radical.Text.Substring(0, demiCir) & "è" & radical.Text.Substring(demiCir + 1)
+        Dim position As Integer = radical.Text.LastIndexOf("é")
+        If position = radical.Text.Length - 2 Or position = radical.Text.Length - 3 Then
+            radi1 = radical.Text.Substring(0, position) & "è" & radical.Text.Substring(position + 1)
         Else : radi1 = radical.Text
         End If
     End Sub

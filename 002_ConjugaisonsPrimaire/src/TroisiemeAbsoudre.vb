@@ -12,70 +12,70 @@ Partial Public Class TroisiemeAbsoudre
         ' Each ending is padded with spaces to 5 characters so one fixed Select length fits every
         ' person; changing an ending's length means changing the Select below.
         Dim terminaison() As String = {"us   ", "us   ", "ut   ", "lvons", "lvez ", "lvent"}
-        Dim trad As String = "" 'c'est ici que se fait la conjugaison
+        Dim texte As String = "" 'c'est ici que se fait la conjugaison
         For i = 0 To 5
             ' Only the first person singular is elided, and only the infinitive's first letter is
             ' tested.
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                trad = trad & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
-                trad = trad & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
+                texte = texte & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
             End If
         Next i
-        Conjugaison.Text = trad 'la cible est un richtextbox
-        Dim intTmp As Integer = 1 'ici, on corrige l'affichage par couleurs
-        ' Searching from intTmp + 1 steps past the LF just found; the loop ends when InStr returns
+        Conjugaison.Text = texte 'la cible est un richtextbox
+        Dim position As Integer = 1 'ici, on corrige l'affichage par couleurs
+        ' Searching from position + 1 steps past the LF just found; the loop ends when InStr returns
         ' 0.
-        While intTmp <> 0
-            intTmp = InStr(intTmp + 1, Conjugaison.Text, vbLf) 'recherche du caractère linefeed
-            If intTmp = 0 Then Exit While
+        While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf) 'recherche du caractère linefeed
+            If position = 0 Then Exit While
             ' Text holds only LF between lines here, so an LF at 1-based position p puts the
             ' 5-character ending at 0-based p-6 to p-2; for example p = 20 gives Select(14, 5).
-            Conjugaison.Select(intTmp - 6, 5) 'la portion de texte
+            Conjugaison.Select(position - 6, 5) 'la portion de texte
             Conjugaison.SelectionColor = Color.Red 'couleur de la racine
         End While
     End Sub
 
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
         Dim i As Integer
-        ' Endings are padded to 7 characters to match Select(intTmp - 8, 7) below.
+        ' Endings are padded to 7 characters to match Select(position - 8, 7) below.
         Dim terminaison() As String = {"lvais  ", "lvais  ", "lvait  ", "lvions ", "lviez  ", "lvaient"}
-        Dim trad As String = ""
+        Dim texte As String = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                trad = trad & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
-                trad = trad & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
+                texte = texte & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
             End If
         Next i
-        Conjugaison.Text = trad 'la cible est un richtextbox
-        Dim intTmp As Integer = 1 'ici, on corrige l'affichage par couleurs
-        While intTmp <> 0
-            intTmp = InStr(intTmp + 1, Conjugaison.Text, vbLf) 'recherche du caractère linefeed
-            If intTmp = 0 Then Exit While
-            Conjugaison.Select(intTmp - 8, 7) 'la portion de texte
+        Conjugaison.Text = texte 'la cible est un richtextbox
+        Dim position As Integer = 1 'ici, on corrige l'affichage par couleurs
+        While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf) 'recherche du caractère linefeed
+            If position = 0 Then Exit While
+            Conjugaison.Select(position - 8, 7) 'la portion de texte
             Conjugaison.SelectionColor = Color.Red 'couleur de la racine
         End While
     End Sub
 
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
         Dim i As Integer
-        ' Endings are padded to 6 characters to match Select(intTmp - 7, 6) below.
+        ' Endings are padded to 6 characters to match Select(position - 7, 6) below.
         Dim terminaison() As String = {"udrai ", "udras ", "udra  ", "udrons", "udrez ", "udront"}
-        Dim trad As String = ""
+        Dim texte As String = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                trad = trad & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
-                trad = trad & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
+                texte = texte & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
             End If
         Next i
-        Conjugaison.Text = trad 'la cible est un richtextbox
-        Dim intTmp As Integer = 1 'ici, on corrige l'affichage par couleurs
-        While intTmp <> 0
-            intTmp = InStr(intTmp + 1, Conjugaison.Text, vbLf) 'recherche du caractère linefeed
-            If intTmp = 0 Then Exit While
-            Conjugaison.Select(intTmp - 7, 6) 'la portion de texte
+        Conjugaison.Text = texte 'la cible est un richtextbox
+        Dim position As Integer = 1 'ici, on corrige l'affichage par couleurs
+        While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf) 'recherche du caractère linefeed
+            If position = 0 Then Exit While
+            Conjugaison.Select(position - 7, 6) 'la portion de texte
             Conjugaison.SelectionColor = Color.Red 'couleur de la racine
         End While
     End Sub
@@ -83,18 +83,18 @@ Partial Public Class TroisiemeAbsoudre
     Private Sub imperatif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imperatif.Click
         Dim i As Integer
         ' Only three persons (tu, nous, vous), printed without pronouns; the 5-character padding
-        ' matches Select(intTmp - 6, 5).
+        ' matches Select(position - 6, 5).
         Dim terminaison() As String = {"us   ", "lvons", "lvez "}
-        Dim trad As String = ""
+        Dim texte As String = ""
         For i = 0 To 2
-            trad = trad & radical.Text & terminaison(i) & vbCrLf
+            texte = texte & radical.Text & terminaison(i) & vbCrLf
         Next i
-        Conjugaison.Text = trad
-        Dim intTmp As Integer = 1 'ici, on corrige l'affichage par couleurs
-        While intTmp <> 0
-            intTmp = InStr(intTmp + 1, Conjugaison.Text, vbLf) 'recherche du caractère linefeed
-            If intTmp = 0 Then Exit While
-            Conjugaison.Select(intTmp - 6, 5) 'la portion de texte
+        Conjugaison.Text = texte
+        Dim position As Integer = 1 'ici, on corrige l'affichage par couleurs
+        While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf) 'recherche du caractère linefeed
+            If position = 0 Then Exit While
+            Conjugaison.Select(position - 6, 5) 'la portion de texte
             Conjugaison.SelectionColor = Color.Red 'couleur de la racine
         End While
     End Sub
@@ -109,48 +109,48 @@ Partial Public Class TroisiemeAbsoudre
         ' begins with a vowel.
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, _
                                   "vous " & vbTab, "ils, elles " & vbTab}
-        Dim trad As String = ""
+        Dim texte As String = ""
         Dim i As Integer
         For i = 0 To 5
-            trad = trad & pronom(i) & vbTab & auxiliaire(i) & participe.Text & vbCrLf
+            texte = texte & pronom(i) & vbTab & auxiliaire(i) & participe.Text & vbCrLf
         Next i
-        Conjugaison.Text = trad
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
         Dim auxiliaire() As String = {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, _
                                   "vous " & vbTab, "ils, elles " & vbTab}
-        Dim trad As String = ""
+        Dim texte As String = ""
         Dim i As Integer
         For i = 0 To 5
-            trad = trad & pronom(i) & vbTab & auxiliaire(i) & participe.Text & vbCrLf
+            texte = texte & pronom(i) & vbTab & auxiliaire(i) & participe.Text & vbCrLf
         Next i
-        Conjugaison.Text = trad
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
         Dim auxiliaire() As String = {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, _
                                   "vous " & vbTab, "ils, elles " & vbTab}
-        Dim trad As String = ""
+        Dim texte As String = ""
         Dim i As Integer
         For i = 0 To 5
-            trad = trad & pronom(i) & vbTab & auxiliaire(i) & participe.Text & vbCrLf
+            texte = texte & pronom(i) & vbTab & auxiliaire(i) & participe.Text & vbCrLf
         Next i
-        Conjugaison.Text = trad
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
         Dim auxiliaire() As String = {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, _
                                   "vous " & vbTab, "ils, elles " & vbTab}
-        Dim trad As String = ""
+        Dim texte As String = ""
         Dim i As Integer
         For i = 0 To 5
-            trad = trad & pronom(i) & vbTab & auxiliaire(i) & participe.Text & vbCrLf
+            texte = texte & pronom(i) & vbTab & auxiliaire(i) & participe.Text & vbCrLf
         Next i
-        Conjugaison.Text = trad
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub radical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radical.Click

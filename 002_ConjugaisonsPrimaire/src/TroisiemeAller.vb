@@ -4,7 +4,7 @@
 Public Class TroisiemeAller
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
         Dim i As Integer
-        Dim Chargement As String
+        Dim texte As String
         Dim ligne(5), Terminaisons(5) As String
         ' Every ending is padded to exactly six characters because the colouring loop selects a
         ' fixed width of six before each line break. A shorter or longer entry would colour the
@@ -22,13 +22,13 @@ Public Class TroisiemeAller
         ligne(3) = "nous " & vbTab
         ligne(4) = "vous " & vbTab
         ligne(5) = "ils, elles " & vbTab
-        Chargement = ""
+        texte = ""
         ' ligne and Terminaisons are paired by index, so both arrays must keep the same pronoun
         ' order.
         For i = 0 To 5
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = Chargement
+        Conjugaison.Text = texte
         ' Starting at 1 makes the first search begin at position 2, and each later search starts
         ' just after the previous Chr(10). InStr returns 0 after the last line, which ends the
         ' loop.
@@ -47,7 +47,7 @@ Public Class TroisiemeAller
 
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
         Dim i As Integer
-        Dim Chargement As String
+        Dim texte As String
         Dim ligne(5), Terminaisons(5) As String
         ' All six strings are eight characters long to match Select(i - 9, 8) below.
         Terminaisons(0) = "allais  "
@@ -62,11 +62,11 @@ Public Class TroisiemeAller
         ligne(3) = "nous " & vbTab
         ligne(4) = "vous " & vbTab
         ligne(5) = "ils, elles " & vbTab
-        Chargement = ""
+        texte = ""
         For i = 0 To 5
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = Chargement
+        Conjugaison.Text = texte
         i = 1
         Do While i <> 0
             i = InStr(i + 1, Conjugaison.Text, Chr(10))
@@ -78,7 +78,7 @@ Public Class TroisiemeAller
 
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
         Dim i As Integer
-        Dim Chargement As String
+        Dim texte As String
         Dim ligne(5), Terminaisons(5) As String
         ' All six strings are five characters long to match Select(i - 6, 5) below.
         Terminaisons(0) = "irai "
@@ -93,11 +93,11 @@ Public Class TroisiemeAller
         ligne(3) = "nous " & vbTab
         ligne(4) = "vous " & vbTab
         ligne(5) = "ils, elles " & vbTab
-        Chargement = ""
+        texte = ""
         For i = 0 To 5
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = Chargement
+        Conjugaison.Text = texte
         i = 1
         Do While i <> 0
             i = InStr(i + 1, Conjugaison.Text, Chr(10))
@@ -109,18 +109,18 @@ Public Class TroisiemeAller
 
     Private Sub imperatif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imperatif.Click
         Dim i As Integer
-        Dim Chargement As String
+        Dim texte As String
         Dim ligne(2) As String
         ' Each line is a leading space plus six characters. Only the six are coloured, so the
         ' leading space is never selected.
         ligne(0) = " va    "
         ligne(1) = " allons"
         ligne(2) = " allez "
-        Chargement = ""
+        texte = ""
         For i = 0 To 2
-            Chargement = Chargement & ligne(i) & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = Chargement
+        Conjugaison.Text = texte
         i = 1
         Do While i <> 0
             i = InStr(i + 1, Conjugaison.Text, Chr(10))
@@ -132,7 +132,7 @@ Public Class TroisiemeAller
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim i As Integer
-        Dim Chargement As String
+        Dim texte As String
         Dim ligne(5), Terminaisons(5) As String
         ' All six strings are eight characters long, accented letters counting as one, to match
         ' Select(i - 9, 8) below.
@@ -148,11 +148,11 @@ Public Class TroisiemeAller
         ligne(3) = "nous " & vbTab
         ligne(4) = "vous " & vbTab
         ligne(5) = "ils, elles " & vbTab
-        Chargement = ""
+        texte = ""
         For i = 0 To 5
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = Chargement
+        Conjugaison.Text = texte
         i = 1
         Do While i <> 0
             i = InStr(i + 1, Conjugaison.Text, Chr(10))
@@ -170,7 +170,7 @@ Public Class TroisiemeAller
         ' participle.
         Dim Terminaisons(7) As String
         Dim i As Integer
-        Dim Chargement As String
+        Dim texte As String
         Dim ligne(7) As String
         Terminaisons(0) = "suis "
         Terminaisons(1) = "es "
@@ -188,26 +188,26 @@ Public Class TroisiemeAller
         ligne(5) = "vous " & vbTab
         ligne(6) = "ils " & vbTab & vbTab
         ligne(7) = "elles " & vbTab
-        Chargement = ""
+        texte = ""
         ' Rows 0 to 2 take the bare participle. Elle adds "e", nous, vous and ils add "s", and
         ' elles adds "es", so reordering ligne would break the agreement.
         For i = 0 To 2
             ' participe.Text is read at click time, so every compound tense uses whatever the
             ' label holds at that moment.
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & participe.Text & Chr(13) & Chr(10)
         Next
-        Chargement = Chargement & ligne(3) & vbTab & Terminaisons(3) & participe.Text & "e" & Chr(13) & Chr(10)
+        texte = texte & ligne(3) & vbTab & Terminaisons(3) & participe.Text & "e" & Chr(13) & Chr(10)
         For i = 4 To 6
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & participe.Text & "s" & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & participe.Text & "s" & Chr(13) & Chr(10)
         Next
-        Chargement = Chargement & ligne(7) & vbTab & Terminaisons(7) & participe.Text & "es" & Chr(13) & Chr(10)
-        Conjugaison.Text = Chargement
+        texte = texte & ligne(7) & vbTab & Terminaisons(7) & participe.Text & "es" & Chr(13) & Chr(10)
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
         Dim Terminaisons(7) As String
         Dim i As Integer
-        Dim Chargement As String
+        Dim texte As String
         Dim ligne(7) As String
         Terminaisons(0) = "étais "
         Terminaisons(1) = "étais "
@@ -225,22 +225,22 @@ Public Class TroisiemeAller
         ligne(5) = "vous " & vbTab
         ligne(6) = "ils " & vbTab & vbTab
         ligne(7) = "elles " & vbTab
-        Chargement = ""
+        texte = ""
         For i = 0 To 2
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & participe.Text & Chr(13) & Chr(10)
         Next
-        Chargement = Chargement & ligne(3) & vbTab & Terminaisons(3) & participe.Text & "e" & Chr(13) & Chr(10)
+        texte = texte & ligne(3) & vbTab & Terminaisons(3) & participe.Text & "e" & Chr(13) & Chr(10)
         For i = 4 To 6
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & participe.Text & "s" & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & participe.Text & "s" & Chr(13) & Chr(10)
         Next
-        Chargement = Chargement & ligne(7) & vbTab & Terminaisons(7) & participe.Text & "es" & Chr(13) & Chr(10)
-        Conjugaison.Text = Chargement
+        texte = texte & ligne(7) & vbTab & Terminaisons(7) & participe.Text & "es" & Chr(13) & Chr(10)
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
         Dim Terminaisons(7) As String
         Dim i As Integer
-        Dim Chargement As String
+        Dim texte As String
         Dim ligne(7) As String
         Terminaisons(0) = "fus  "
         Terminaisons(1) = "fus  "
@@ -258,22 +258,22 @@ Public Class TroisiemeAller
         ligne(5) = "vous " & vbTab
         ligne(6) = "ils " & vbTab & vbTab
         ligne(7) = "elles " & vbTab
-        Chargement = ""
+        texte = ""
         For i = 0 To 2
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & participe.Text & Chr(13) & Chr(10)
         Next
-        Chargement = Chargement & ligne(3) & vbTab & Terminaisons(3) & participe.Text & "e" & Chr(13) & Chr(10)
+        texte = texte & ligne(3) & vbTab & Terminaisons(3) & participe.Text & "e" & Chr(13) & Chr(10)
         For i = 4 To 6
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & participe.Text & "s" & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & participe.Text & "s" & Chr(13) & Chr(10)
         Next
-        Chargement = Chargement & ligne(7) & vbTab & Terminaisons(7) & participe.Text & "es" & Chr(13) & Chr(10)
-        Conjugaison.Text = Chargement
+        texte = texte & ligne(7) & vbTab & Terminaisons(7) & participe.Text & "es" & Chr(13) & Chr(10)
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
         Dim Terminaisons(7) As String
         Dim i As Integer
-        Dim Chargement As String
+        Dim texte As String
         Dim ligne(7) As String
         Terminaisons(0) = "serai "
         Terminaisons(1) = "seras "
@@ -291,16 +291,16 @@ Public Class TroisiemeAller
         ligne(5) = "vous " & vbTab
         ligne(6) = "ils " & vbTab & vbTab
         ligne(7) = "elles " & vbTab
-        Chargement = ""
+        texte = ""
         For i = 0 To 2
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & participe.Text & Chr(13) & Chr(10)
         Next
-        Chargement = Chargement & ligne(3) & vbTab & Terminaisons(3) & participe.Text & "e" & Chr(13) & Chr(10)
+        texte = texte & ligne(3) & vbTab & Terminaisons(3) & participe.Text & "e" & Chr(13) & Chr(10)
         For i = 4 To 6
-            Chargement = Chargement & ligne(i) & vbTab & Terminaisons(i) & participe.Text & "s" & Chr(13) & Chr(10)
+            texte = texte & ligne(i) & vbTab & Terminaisons(i) & participe.Text & "s" & Chr(13) & Chr(10)
         Next
-        Chargement = Chargement & ligne(7) & vbTab & Terminaisons(7) & participe.Text & "es" & Chr(13) & Chr(10)
-        Conjugaison.Text = Chargement
+        texte = texte & ligne(7) & vbTab & Terminaisons(7) & participe.Text & "es" & Chr(13) & Chr(10)
+        Conjugaison.Text = texte
     End Sub
     ''' <summary>
     ''' Activated fires each time the window regains focus, so both labels are reset on every return

@@ -154,13 +154,13 @@ Public Class TroisiemeAssaillir
         ' The auxiliary avoir starts with a vowel, so "j'" is always used. Nothing is coloured
         ' here.
         Dim terminaisons() As String = {"ai ", "as ", "a ", "avons ", "avez ", "ont "}
-        Dim aides() As String = {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
+        Dim pronomCompose() As String = {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
         Dim i As Integer
 
         Dim sResult As String
         sResult = ""
         For i = 0 To 5
-            sResult = sResult & aides(i) & vbTab & terminaisons(i) & participe.Text & vbCrLf
+            sResult = sResult & pronomCompose(i) & vbTab & terminaisons(i) & participe.Text & vbCrLf
         Next i
         Conjugaison.Text = sResult
 
@@ -169,13 +169,13 @@ Public Class TroisiemeAssaillir
 
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
         Dim terminaisons() As String = {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
-        Dim aides() As String = {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
+        Dim pronomCompose() As String = {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
         Dim i As Integer
 
         Dim sResult As String
         sResult = ""
         For i = 0 To 5
-            sResult = sResult & aides(i) & vbTab & terminaisons(i) & participe.Text & vbCrLf
+            sResult = sResult & pronomCompose(i) & vbTab & terminaisons(i) & participe.Text & vbCrLf
         Next i
         Conjugaison.Text = sResult
 
@@ -183,13 +183,13 @@ Public Class TroisiemeAssaillir
 
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
         Dim terminaisons() As String = {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
-        Dim aides() As String = {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
+        Dim pronomCompose() As String = {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
         Dim i As Integer
 
         Dim sResult As String
         sResult = ""
         For i = 0 To 5
-            sResult = sResult & aides(i) & vbTab & terminaisons(i) & participe.Text & vbCrLf
+            sResult = sResult & pronomCompose(i) & vbTab & terminaisons(i) & participe.Text & vbCrLf
         Next i
         Conjugaison.Text = sResult
 
@@ -197,13 +197,13 @@ Public Class TroisiemeAssaillir
 
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
         Dim terminaisons() As String = {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
-        Dim aides() As String = {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
+        Dim pronomCompose() As String = {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
         Dim i As Integer
 
         Dim sResult As String
         sResult = ""
         For i = 0 To 5
-            sResult = sResult & aides(i) & vbTab & terminaisons(i) & participe.Text & vbCrLf
+            sResult = sResult & pronomCompose(i) & vbTab & terminaisons(i) & participe.Text & vbCrLf
         Next i
         Conjugaison.Text = sResult
     End Sub

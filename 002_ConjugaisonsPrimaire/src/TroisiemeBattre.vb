@@ -9,20 +9,20 @@ Public Class TroisiemeBattre
         ' Each ending is padded with spaces to five characters so the highlight below covers it
         ' exactly. Endings carry the "tt" because the radical drops "ttre": "battre" gives "ba",
         ' and "ba" & "ttons" gives "battons".
-        Dim Reponse() As String = New String() {"ts   ", "ts   ", "t    ", "ttons", "ttez ", "ttent"}
-        Dim Fin As String = ""
+        Dim terminaison() As String = New String() {"ts   ", "ts   ", "t    ", "ttons", "ttez ", "ttent"}
+        Dim texte As String = ""
         Dim I As Integer
 
         For I = 0 To 5
             ' Elision applies only to the first person, and only when the infinitive starts with
             ' one of the letters tested here.
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
-                Fin = Fin & pronom(6) & ControlChars.Tab & radical.Text & Reponse(I) & ControlChars.NewLine
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             Else
-                Fin = Fin & pronom(I) & ControlChars.Tab & radical.Text & Reponse(I) & ControlChars.NewLine
+                texte = texte & pronom(I) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             End If
         Next
-        Conjugaison.Text = Fin
+        Conjugaison.Text = texte
         Dim K As Integer = 1
 
         ' The last line also ends with NewLine, so it has an Lf too and gets highlighted like the
@@ -46,18 +46,18 @@ Public Class TroisiemeBattre
     Private Sub imparfait_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imparfait.Click
         ' Padded to seven characters to match Select(K - 8, 7); widening an ending means changing
         ' both.
-        Dim reponse() As String = New String() {"ttais  ", "ttais  ", "ttait  ", "ttions ", "ttiez  ", "ttaient"}
-        Dim Fin As String = ""
+        Dim terminaison() As String = New String() {"ttais  ", "ttais  ", "ttait  ", "ttions ", "ttiez  ", "ttaient"}
+        Dim texte As String = ""
         Dim I As Integer
 
         For I = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
-                Fin = Fin & pronom(6) & ControlChars.Tab & radical.Text & reponse(I) & ControlChars.NewLine
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             Else
-                Fin = Fin & pronom(I) & ControlChars.Tab & radical.Text & reponse(I) & ControlChars.NewLine
+                texte = texte & pronom(I) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             End If
         Next
-        Conjugaison.Text = Fin
+        Conjugaison.Text = texte
         Dim K As Integer = 1
 
         While K <> 0
@@ -75,18 +75,18 @@ Public Class TroisiemeBattre
 
     Private Sub futur_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles futur.Click
         ' Padded to six characters to match Select(K - 7, 6).
-        Dim reponse() As String = New String() {"ttrai ", "ttras ", "ttra  ", "ttrons", "ttrez ", "ttront"}
-        Dim Fin As String = ""
+        Dim terminaison() As String = New String() {"ttrai ", "ttras ", "ttra  ", "ttrons", "ttrez ", "ttront"}
+        Dim texte As String = ""
         Dim I As Integer
 
         For I = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
-                Fin = Fin & pronom(6) & ControlChars.Tab & radical.Text & reponse(I) & ControlChars.NewLine
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             Else
-                Fin = Fin & pronom(I) & ControlChars.Tab & radical.Text & reponse(I) & ControlChars.NewLine
+                texte = texte & pronom(I) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             End If
         Next
-        Conjugaison.Text = Fin
+        Conjugaison.Text = texte
         Dim K As Integer = 1
 
         While K <> 0
@@ -105,14 +105,14 @@ Public Class TroisiemeBattre
     Private Sub imperatif_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles imperatif.Click
         ' No pronouns here: the lines are tu, nous, vous in that order, with the same
         ' five-character padding and Select(K - 6, 5) as the present.
-        Dim reponse() As String = New String() {"ts   ", "ttons", "ttez "}
-        Dim Fin As String = ""
+        Dim terminaison() As String = New String() {"ts   ", "ttons", "ttez "}
+        Dim texte As String = ""
         Dim I As Integer
 
         For I = 0 To 2
-            Fin = Fin & radical.Text & reponse(I) & ControlChars.NewLine
+            texte = texte & radical.Text & terminaison(I) & ControlChars.NewLine
         Next
-        Conjugaison.Text = Fin
+        Conjugaison.Text = texte
         Dim K As Integer = 1
 
         While K <> 0
@@ -130,19 +130,19 @@ Public Class TroisiemeBattre
 
     Private Sub PasseSimple_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         ' Seven-character padding matches Select(K - 8, 7).
-        Dim reponse() As String = New String() {"ttis   ", "ttis   ", "ttit   ", "ttîmes ", "ttîtes ", "ttirent"}
-        Dim Fin As String
+        Dim terminaison() As String = New String() {"ttis   ", "ttis   ", "ttit   ", "ttîmes ", "ttîtes ", "ttirent"}
+        Dim texte As String
         Dim I As Integer
-        Fin = ""
+        texte = ""
 
         For I = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
-                Fin = Fin & pronom(6) & ControlChars.Tab & radical.Text & reponse(I) & ControlChars.NewLine
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             Else
-                Fin = Fin & pronom(I) & ControlChars.Tab & radical.Text & reponse(I) & ControlChars.NewLine
+                texte = texte & pronom(I) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             End If
         Next
-        Conjugaison.Text = Fin
+        Conjugaison.Text = texte
         Dim K As Integer = 1
 
         While K <> 0
@@ -163,48 +163,48 @@ Public Class TroisiemeBattre
         ' Always "j'" because every auxiliary form here starts with a vowel, so no seventh entry
         ' is needed.
         Dim pronomc() As String = New String() {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
-        Dim Fin As String = ""
+        Dim texte As String = ""
         Dim I As Integer
         For I = 0 To 5
-            Fin = Fin & pronomc(I) & ControlChars.Tab & auxiliaire(I) & participe.Text & ControlChars.NewLine
+            texte = texte & pronomc(I) & ControlChars.Tab & auxiliaire(I) & participe.Text & ControlChars.NewLine
         Next
-        Conjugaison.Text = Fin
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PlusParfait_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
         Dim auxiliaire() As String = New String() {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
         Dim pronomc() As String = New String() {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
 
-        Dim Fin As String = ""
+        Dim texte As String = ""
         Dim I As Integer
         For I = 0 To 5
-            Fin = Fin & pronomc(I) & ControlChars.Tab & auxiliaire(I) & participe.Text & ControlChars.NewLine
+            texte = texte & pronomc(I) & ControlChars.Tab & auxiliaire(I) & participe.Text & ControlChars.NewLine
         Next
-        Conjugaison.Text = Fin
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PasseAnterieur_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
         Dim auxiliaire() As String = New String() {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
         Dim pronomc() As String = New String() {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
 
-        Dim Fin As String = ""
+        Dim texte As String = ""
         Dim I As Integer
         For I = 0 To 5
-            Fin = Fin & pronomc(I) & ControlChars.Tab & auxiliaire(I) & participe.Text & ControlChars.NewLine
+            texte = texte & pronomc(I) & ControlChars.Tab & auxiliaire(I) & participe.Text & ControlChars.NewLine
         Next
-        Conjugaison.Text = Fin
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub FuturAnterieur_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
         Dim auxiliaire() As String = New String() {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
         Dim pronomc() As String = New String() {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
 
-        Dim Fin As String = ""
+        Dim texte As String = ""
         Dim I As Integer
         For I = 0 To 5
-            Fin = Fin & pronomc(I) & ControlChars.Tab & auxiliaire(I) & participe.Text & ControlChars.NewLine
+            texte = texte & pronomc(I) & ControlChars.Tab & auxiliaire(I) & participe.Text & ControlChars.NewLine
         Next
-        Conjugaison.Text = Fin
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub radical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

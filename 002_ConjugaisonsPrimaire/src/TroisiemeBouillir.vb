@@ -20,15 +20,15 @@ Public Class TroisiemeBouillir
 			i = i + 1
 		Loop
 		Conjugaison.Text = ligne
-		Dim EspaceExiste As Integer = 1
-		Do While EspaceExiste <> 0
-			EspaceExiste = InStr(EspaceExiste + 1, Conjugaison.Text, Chr(10))
-			If EspaceExiste <> 0 Then
+		Dim position As Integer = 1
+		Do While position <> 0
+			position = InStr(position + 1, Conjugaison.Text, Chr(10))
+			If position <> 0 Then
 				' Every present ending is padded to 6 characters. The RichTextBox stores each line
 				' break as a single line feed, so the ending ends just before that feed. Example:
 				' for "bous  " with the feed at 1-based position p, Select(p - 7, 6) covers
 				' exactly those 6 characters.
-				Conjugaison.Select(EspaceExiste - 7, 6)
+				Conjugaison.Select(position - 7, 6)
 				Conjugaison.SelectionColor = Color.Red
 			Else
 				Exit Do
@@ -49,13 +49,13 @@ Public Class TroisiemeBouillir
 			i = i + 1
 		Loop
 		Conjugaison.Text = ligne
-		Dim EspaceExiste As Integer = 1
-		Do While EspaceExiste <> 0
-			EspaceExiste = InStr(EspaceExiste + 1, Conjugaison.Text, Chr(10))
-			If EspaceExiste <> 0 Then
+		Dim position As Integer = 1
+		Do While position <> 0
+			position = InStr(position + 1, Conjugaison.Text, Chr(10))
+			If position <> 0 Then
 				' Imparfait endings are padded to 8 characters, so the offset and length are 9 and
 				' 8.
-				Conjugaison.Select(EspaceExiste - 9, 8)
+				Conjugaison.Select(position - 9, 8)
 				Conjugaison.SelectionColor = Color.Red
 			Else
 				Exit Do
@@ -77,12 +77,12 @@ Public Class TroisiemeBouillir
 			i = i + 1
 		Loop
 		Conjugaison.Text = ligne
-		Dim EspaceExiste As Integer = 1
-		Do While EspaceExiste <> 0
-			EspaceExiste = InStr(EspaceExiste + 1, Conjugaison.Text, Chr(10))
-			If EspaceExiste <> 0 Then
+		Dim position As Integer = 1
+		Do While position <> 0
+			position = InStr(position + 1, Conjugaison.Text, Chr(10))
+			If position <> 0 Then
 				' Futur endings are also padded to 8 characters, so the offsets match imparfait.
-				Conjugaison.Select(EspaceExiste - 9, 8)
+				Conjugaison.Select(position - 9, 8)
 				Conjugaison.SelectionColor = Color.Red
 			Else
 				Exit Do
@@ -100,11 +100,11 @@ Public Class TroisiemeBouillir
 			i = i + 1
 		Loop
 		Conjugaison.Text = ligne
-		Dim EspaceExiste As Integer = 1
-		Do While EspaceExiste <> 0
-			EspaceExiste = InStr(EspaceExiste + 1, Conjugaison.Text, Chr(10))
-			If EspaceExiste <> 0 Then
-				Conjugaison.Select(EspaceExiste - 7, 6)
+		Dim position As Integer = 1
+		Do While position <> 0
+			position = InStr(position + 1, Conjugaison.Text, Chr(10))
+			If position <> 0 Then
+				Conjugaison.Select(position - 7, 6)
 				Conjugaison.SelectionColor = Color.Red
 			Else
 				Exit Do
@@ -126,12 +126,12 @@ Public Class TroisiemeBouillir
 			i = i + 1
 		Loop
 		Conjugaison.Text = ligne
-		Dim EspaceExiste As Integer = 1
-		Do While EspaceExiste <> 0
-			EspaceExiste = InStr(EspaceExiste + 1, Conjugaison.Text, Chr(10))
-			If EspaceExiste <> 0 Then
+		Dim position As Integer = 1
+		Do While position <> 0
+			position = InStr(position + 1, Conjugaison.Text, Chr(10))
+			If position <> 0 Then
 				' Passé simple endings are padded to 8 characters, like imparfait.
-				Conjugaison.Select(EspaceExiste - 9, 8)
+				Conjugaison.Select(position - 9, 8)
 				Conjugaison.SelectionColor = Color.Red
 			Else
 				Exit Do

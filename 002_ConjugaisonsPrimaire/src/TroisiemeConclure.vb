@@ -7,23 +7,23 @@ Public Class TroisiemeConclure
     Dim pronom() As String = {"je " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab, "j' " & vbTab & vbTab}
     Private Sub present_Click(sender As System.Object, e As System.EventArgs) Handles present.Click
         Dim l As Integer
-        Dim dessus As String
+        Dim texte As String
         ' Every ending is padded to 4 characters so that one fixed offset highlights the full
         ' ending on each line. The "u" belongs to the ending here because radical drops it
         ' ("concl").
         Dim terminaison() As String = {"us  ", "us  ", "ut  ", "uons", "uez ", "uent"}
-        dessus = ""
+        texte = ""
         For l = 0 To 5
             ' Only the first person singular elides, using pronom(6) "j'" when the verb starts
             ' with a vowel or "é". premiereL must already be set before any tense button is
             ' clicked.
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And l = 0 Then
-                dessus = dessus & pronom(6) & vbTab & radical.Text & terminaison(l) & vbNewLine
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaison(l) & vbNewLine
             Else
-                dessus = dessus & pronom(l) & vbTab & radical.Text & terminaison(l) & vbNewLine
+                texte = texte & pronom(l) & vbTab & radical.Text & terminaison(l) & vbNewLine
             End If
         Next
-        Conjugaison.Text = dessus
+        Conjugaison.Text = texte
         l = 1
         While l <> 0
             ' Searching from l + 1 moves past the previous line feed. When none is left, InStr
@@ -42,17 +42,17 @@ Public Class TroisiemeConclure
 
     Private Sub imparfait_Click(sender As System.Object, e As System.EventArgs) Handles imparfait.Click
         Dim l As Integer
-        Dim dessus As String
+        Dim texte As String
         Dim terminaison() As String = {"uais  ", "uais  ", "uait  ", "uions ", "uiez  ", "uaient"}
-        dessus = ""
+        texte = ""
         For l = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And l = 0 Then
-                dessus = dessus & pronom(6) & vbTab & radical.Text & terminaison(l) & vbNewLine
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaison(l) & vbNewLine
             Else
-                dessus = dessus & pronom(l) & vbTab & radical.Text & terminaison(l) & vbNewLine
+                texte = texte & pronom(l) & vbTab & radical.Text & terminaison(l) & vbNewLine
             End If
         Next
-        Conjugaison.Text = dessus
+        Conjugaison.Text = texte
         l = 1
         While l <> 0
             l = InStr(l + 1, Conjugaison.Text, vbLf)
@@ -66,17 +66,17 @@ Public Class TroisiemeConclure
 
     Private Sub futur_Click(sender As System.Object, e As System.EventArgs) Handles futur.Click
         Dim l As Integer
-        Dim dessus As String
+        Dim texte As String
         Dim terminaison() As String = {"urai ", "uras ", "ura  ", "urons", "urez ", "uront"}
-        dessus = ""
+        texte = ""
         For l = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And l = 0 Then
-                dessus = dessus & pronom(6) & vbTab & radical.Text & terminaison(l) & vbNewLine
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaison(l) & vbNewLine
             Else
-                dessus = dessus & pronom(l) & vbTab & radical.Text & terminaison(l) & vbNewLine
+                texte = texte & pronom(l) & vbTab & radical.Text & terminaison(l) & vbNewLine
             End If
         Next
-        Conjugaison.Text = dessus
+        Conjugaison.Text = texte
         l = 1
         While l <> 0
             l = InStr(l + 1, Conjugaison.Text, vbLf)
@@ -89,14 +89,14 @@ Public Class TroisiemeConclure
 
     Private Sub imperatif_Click(sender As System.Object, e As System.EventArgs) Handles imperatif.Click
         Dim l As Integer
-        Dim dessus As String
+        Dim texte As String
         Dim terminaison() As String = {"us  ", "uons", "uez "}
-        dessus = ""
+        texte = ""
         ' The imperative has only three persons and no pronouns, so no elision applies.
         For l = 0 To 2
-            dessus = dessus & radical.Text & terminaison(l) & vbNewLine
+            texte = texte & radical.Text & terminaison(l) & vbNewLine
         Next
-        Conjugaison.Text = dessus
+        Conjugaison.Text = texte
         l = 1
         While l <> 0
             l = InStr(l + 1, Conjugaison.Text, vbLf)
@@ -108,17 +108,17 @@ Public Class TroisiemeConclure
 
     Private Sub PasseSimple_Click(sender As System.Object, e As System.EventArgs) Handles PasseSimple.Click
         Dim l As Integer
-        Dim dessus As String
+        Dim texte As String
         Dim terminaison() As String = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
-        dessus = ""
+        texte = ""
         For l = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And l = 0 Then
-                dessus = dessus & pronom(6) & vbTab & radical.Text & terminaison(l) & vbNewLine
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaison(l) & vbNewLine
             Else
-                dessus = dessus & pronom(l) & vbTab & radical.Text & terminaison(l) & vbNewLine
+                texte = texte & pronom(l) & vbTab & radical.Text & terminaison(l) & vbNewLine
             End If
         Next
-        Conjugaison.Text = dessus
+        Conjugaison.Text = texte
         l = 1
         While l <> 0
             l = InStr(l + 1, Conjugaison.Text, vbLf)
@@ -135,12 +135,12 @@ Public Class TroisiemeConclure
         ' begins with a vowel. Compound tenses get no red highlighting.
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
         Dim l As Integer
-        Dim dessus As String
-        dessus = ""
+        Dim texte As String
+        texte = ""
         For l = 0 To 5
-            dessus = dessus & pronom(l) & vbTab & terminaison(l) & participe.Text & vbNewLine
+            texte = texte & pronom(l) & vbTab & terminaison(l) & participe.Text & vbNewLine
         Next
-        Conjugaison.Text = dessus
+        Conjugaison.Text = texte
     End Sub
 
 
@@ -148,36 +148,36 @@ Public Class TroisiemeConclure
         Dim terminaison() As String = {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
         Dim l As Integer
-        Dim dessus As String
-        dessus = ""
+        Dim texte As String
+        texte = ""
         For l = 0 To 5
-            dessus = dessus & pronom(l) & vbTab & terminaison(l) & participe.Text & vbNewLine
+            texte = texte & pronom(l) & vbTab & terminaison(l) & participe.Text & vbNewLine
         Next
-        Conjugaison.Text = dessus
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PasseAnterieur_Click(sender As System.Object, e As System.EventArgs) Handles PasseAnterieur.Click
         Dim terminaison() As String = {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
         Dim l As Integer
-        Dim dessus As String
-        dessus = ""
+        Dim texte As String
+        texte = ""
         For l = 0 To 5
-            dessus = dessus & pronom(l) & vbTab & terminaison(l) & participe.Text & vbNewLine
+            texte = texte & pronom(l) & vbTab & terminaison(l) & participe.Text & vbNewLine
         Next
-        Conjugaison.Text = dessus
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub FuturAnterieur_Click(sender As System.Object, e As System.EventArgs) Handles FuturAnterieur.Click
         Dim terminaison() As String = {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
         Dim l As Integer
-        Dim dessus As String
-        dessus = ""
+        Dim texte As String
+        texte = ""
         For l = 0 To 5
-            dessus = dessus & pronom(l) & vbTab & terminaison(l) & participe.Text & vbNewLine
+            texte = texte & pronom(l) & vbTab & terminaison(l) & participe.Text & vbNewLine
         Next
-        Conjugaison.Text = dessus
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub radical_Click(sender As System.Object, e As System.EventArgs) Handles radical.Click

@@ -29,15 +29,15 @@ Public Class TroisiemeConduire
         Conjugaison.Text = STR
 
         'Mettre les terminaisons en rouges 
-        Dim Un As Integer = 1
-        ' RichTextBox stores each line break as a single LF, so Un is the 1-based position of a
+        Dim position As Integer = 1
+        ' RichTextBox stores each line break as a single LF, so position is the 1-based position of a
         ' line's LF and the ending fills the four characters before it. For example, for
-        ' "nous<TAB><TAB>condui" + "sons", Select(Un - 5, 4) covers "sons".
-        Do While Un <> 0
-            Un = InStr(Un + 1, Conjugaison.Text, vbLf)
-            If Un = 0 Then Exit Do
+        ' "nous<TAB><TAB>condui" + "sons", Select(position - 5, 4) covers "sons".
+        Do While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
+            If position = 0 Then Exit Do
             'Sélection d'un intervalle
-            Conjugaison.Select(Un - 5, 4)
+            Conjugaison.Select(position - 5, 4)
             'Colorisation de l'intervalle... 
             Conjugaison.SelectionColor = Color.Red
         Loop
@@ -47,7 +47,7 @@ Public Class TroisiemeConduire
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
         Dim i As Integer
         Dim STR As String
-        ' The endings are padded to six characters to match Select(Un - 7, 6) below.
+        ' The endings are padded to six characters to match Select(position - 7, 6) below.
         Dim Terminaison() As String = {"sais  ", "sais  ", "sait  ", "sions ", "siez  ", "saient"}
         STR = ""
         For i = 0 To 5
@@ -61,12 +61,12 @@ Public Class TroisiemeConduire
         Conjugaison.Text = STR
 
         'Mettre les terminaisons en rouges 
-        Dim Un As Integer = 1
-        Do While Un <> 0
-            Un = InStr(Un + 1, Conjugaison.Text, vbLf)
-            If Un = 0 Then Exit Do
+        Dim position As Integer = 1
+        Do While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
+            If position = 0 Then Exit Do
             'Sélection d'un intervalle
-            Conjugaison.Select(Un - 7, 6)
+            Conjugaison.Select(position - 7, 6)
             'Colorisation de l'intervalle... 
             Conjugaison.SelectionColor = Color.Red
         Loop
@@ -88,12 +88,12 @@ Public Class TroisiemeConduire
         Conjugaison.Text = STR
 
         'Mettre les terminaisons en rouges 
-        Dim Un As Integer = 1
-        Do While Un <> 0
-            Un = InStr(Un + 1, Conjugaison.Text, vbLf)
-            If Un = 0 Then Exit Do
+        Dim position As Integer = 1
+        Do While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
+            If position = 0 Then Exit Do
             'Sélection d'un intervalle
-            Conjugaison.Select(Un - 5, 4)
+            Conjugaison.Select(position - 5, 4)
             'Colorisation de l'intervalle... 
             Conjugaison.SelectionColor = Color.Red
         Loop
@@ -112,12 +112,12 @@ Public Class TroisiemeConduire
         Conjugaison.Text = STR
 
         'Mettre les terminaisons en rouges 
-        Dim Un As Integer = 1
-        Do While Un <> 0
-            Un = InStr(Un + 1, Conjugaison.Text, vbLf)
-            If Un = 0 Then Exit Do
+        Dim position As Integer = 1
+        Do While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
+            If position = 0 Then Exit Do
             'Sélection d'un intervalle
-            Conjugaison.Select(Un - 5, 4)
+            Conjugaison.Select(position - 5, 4)
             'Colorisation de l'intervalle... 
             Conjugaison.SelectionColor = Color.Red
         Loop
@@ -126,7 +126,7 @@ Public Class TroisiemeConduire
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim i As Integer
         Dim STR As String
-        ' These are six characters each, matching Select(Un - 7, 6). They are added to the full
+        ' These are six characters each, matching Select(position - 7, 6). They are added to the full
         ' radical, so "condui" + "sis" gives "conduisis".
         Dim Terminaison() As String = {"sis   ", "sis   ", "sit   ", "sîmes ", "sîtes ", "sirent"}
         STR = ""
@@ -141,12 +141,12 @@ Public Class TroisiemeConduire
         Conjugaison.Text = STR
 
         'Mettre les terminaisons en rouges 
-        Dim Un As Integer = 1
-        Do While Un <> 0
-            Un = InStr(Un + 1, Conjugaison.Text, vbLf)
-            If Un = 0 Then Exit Do
+        Dim position As Integer = 1
+        Do While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
+            If position = 0 Then Exit Do
             'Sélection d'un intervalle
-            Conjugaison.Select(Un - 7, 6)
+            Conjugaison.Select(position - 7, 6)
             'Colorisation de l'intervalle... 
             Conjugaison.SelectionColor = Color.Red
         Loop

@@ -169,7 +169,7 @@ Public Class TroisiemeCueillir
     End Sub
 
     Private Sub PasseCompose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseCompose.Click
-        Dim avoixterm As String() = {"ai ", "as ", "a ", "avons ", "avez ", "ont "}
+        Dim auxiliaire As String() = {"ai ", "as ", "a ", "avons ", "avez ", "ont "}
         ' The auxiliary avoir starts with a vowel, so the first person is always "j' " in these
         ' tenses.
         Dim pronompasse() As String = {"j' " + Chr(9) + Chr(9), "tu " + Chr(9) + Chr(9), "il, elle, on ", "nous " + Chr(9), "vous " + Chr(9), "ils, elles " + Chr(9)}
@@ -179,7 +179,7 @@ Public Class TroisiemeCueillir
 
         a = ""
         For i = 0 To 5
-            a = a + pronompasse(i) + Chr(9) + avoixterm(i) + participe.Text + Chr(13) + Chr(10)
+            a = a + pronompasse(i) + Chr(9) + auxiliaire(i) + participe.Text + Chr(13) + Chr(10)
         Next i
 
         Conjugaison.Text = a
@@ -187,7 +187,7 @@ Public Class TroisiemeCueillir
     End Sub
 
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
-        Dim avoixterm As String() = {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
+        Dim auxiliaire As String() = {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
         Dim pronompasse() As String = {"j' " + Chr(9) + Chr(9), "tu " + Chr(9) + Chr(9), "il, elle, on ", "nous " + Chr(9), "vous " + Chr(9), "ils, elles " + Chr(9)}
 
         Dim a As String
@@ -195,14 +195,14 @@ Public Class TroisiemeCueillir
 
         a = ""
         For i = 0 To 5
-            a = a + pronompasse(i) + Chr(9) + avoixterm(i) + participe.Text + Chr(13) + Chr(10)
+            a = a + pronompasse(i) + Chr(9) + auxiliaire(i) + participe.Text + Chr(13) + Chr(10)
         Next i
 
         Conjugaison.Text = a
     End Sub
 
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
-        Dim avoixterm As String() = {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
+        Dim auxiliaire As String() = {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
         Dim pronompasse() As String = {"j' " + Chr(9) + Chr(9), "tu " + Chr(9) + Chr(9), "il, elle, on ", "nous " + Chr(9), "vous " + Chr(9), "ils, elles " + Chr(9)}
 
         Dim a As String
@@ -210,7 +210,7 @@ Public Class TroisiemeCueillir
 
         a = ""
         For i = 0 To 5
-            a = a + pronompasse(i) + Chr(9) + avoixterm(i) + participe.Text + Chr(13) + Chr(10)
+            a = a + pronompasse(i) + Chr(9) + auxiliaire(i) + participe.Text + Chr(13) + Chr(10)
 
         Next i
 
@@ -218,7 +218,7 @@ Public Class TroisiemeCueillir
     End Sub
 
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
-        Dim avoixterm As String() = {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
+        Dim auxiliaire As String() = {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
         Dim pronompasse() As String = {"j' " + Chr(9) + Chr(9), "tu " + Chr(9) + Chr(9), "il, elle, on ", "nous " + Chr(9), "vous " + Chr(9), "ils, elles " + Chr(9)}
 
         Dim a As String
@@ -226,7 +226,7 @@ Public Class TroisiemeCueillir
 
         a = ""
         For i = 0 To 5
-            a = a + pronompasse(i) + Chr(9) + avoixterm(i) + participe.Text + Chr(13) + Chr(10)
+            a = a + pronompasse(i) + Chr(9) + auxiliaire(i) + participe.Text + Chr(13) + Chr(10)
 
         Next i
 

@@ -11,7 +11,7 @@ Public Class TroisiemeFrire
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
         ' Every ending is padded to five characters because the colouring selects a fixed five
         ' characters before each line end.
-        Dim singulier As String() = {"is   ", "is   ", "it   ", "isons", "isez ", "isent"}
+        Dim terminaison As String() = {"is   ", "is   ", "it   ", "isons", "isez ", "isent"}
         Dim conjug As String = ""
         Dim k As Integer = 0
         Do
@@ -21,8 +21,8 @@ Public Class TroisiemeFrire
             ' A verb starting with a listed letter gets the elided "j' " from pronom(6) in the
             ' first person. pronom(6) has an extra tab so the columns still line up.
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
-                conjug = conjug & pronom(6) & vbTab & radical.Text & singulier(k) & vbCrLf
-            Else : conjug = conjug & pronom(k) & vbTab & radical.Text & singulier(k) & vbCrLf
+                conjug = conjug & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
+            Else : conjug = conjug & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If
             k = k + 1
         Loop While k < 6
@@ -48,14 +48,14 @@ Public Class TroisiemeFrire
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
         ' These endings are padded to seven characters to match the seven-character selection used
         ' below.
-        Dim singulier As String() = {"isais  ", "isais  ", "isait  ", "isions ", "isiez  ", "isaient"}
+        Dim terminaison As String() = {"isais  ", "isais  ", "isait  ", "isions ", "isiez  ", "isaient"}
         Dim conjug As String = ""
         Dim k As Integer = 0
         Do
             If (infinitif.Text) = "frire" And k > 2 Then Exit Do
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
-                conjug = conjug & pronom(6) & vbTab & radical.Text & singulier(k) & vbCrLf
-            Else : conjug = conjug & pronom(k) & vbTab & radical.Text & singulier(k) & vbCrLf
+                conjug = conjug & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
+            Else : conjug = conjug & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If
             k = k + 1
         Loop While k < 6
@@ -76,14 +76,14 @@ Public Class TroisiemeFrire
 #End Region
 #Region "futur"
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
-        Dim singulier As String() = {"irai ", "iras ", "ira  ", "irons", "irez ", "iront"}
+        Dim terminaison As String() = {"irai ", "iras ", "ira  ", "irons", "irez ", "iront"}
         Dim conjug As String = ""
         Dim k As Integer = 0
         Do
             If (infinitif.Text) = "frire" And k > 2 Then Exit Do
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
-                conjug = conjug & pronom(6) & vbTab & radical.Text & singulier(k) & vbCrLf
-            Else : conjug = conjug & pronom(k) & vbTab & radical.Text & singulier(k) & vbCrLf
+                conjug = conjug & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
+            Else : conjug = conjug & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If
             k = k + 1
         Loop While k < 6
@@ -102,7 +102,7 @@ Public Class TroisiemeFrire
 #End Region
 #Region "impératif"
     Private Sub imperatif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imperatif.Click
-        Dim singulier As String() = {"is   ", "isons", "isez "}
+        Dim terminaison As String() = {"is   ", "isons", "isez "}
         Dim conjug As String = ""
         Dim k As Integer = 0
         Do
@@ -110,7 +110,7 @@ Public Class TroisiemeFrire
             If (infinitif.Text) = "frire" And k > 0 Then Exit Do
             ' The imperative has no pronoun, and its endings are padded to five characters for the
             ' colouring.
-            conjug = conjug & radical.Text & singulier(k) & vbCrLf
+            conjug = conjug & radical.Text & terminaison(k) & vbCrLf
             k = k + 1
         Loop While k < 3
         Conjugaison.Text = conjug
@@ -129,14 +129,14 @@ Public Class TroisiemeFrire
 #Region "passé simple"
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         ' The stem is used whole here. Only the endings differ from the present.
-        Dim singulier As String() = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
+        Dim terminaison As String() = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
         Dim conjug As String = ""
         Dim k As Integer = 0
         Do
             If (infinitif.Text) = "frire" And k > 2 Then Exit Do
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
-                conjug = conjug & pronom(6) & vbTab & radical.Text & singulier(k) & vbCrLf
-            Else : conjug = conjug & pronom(k) & vbTab & radical.Text & singulier(k) & vbCrLf
+                conjug = conjug & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
+            Else : conjug = conjug & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If
             k = k + 1
         Loop While k < 6

@@ -8,7 +8,7 @@ Public Class TroisiemeLire
     Dim pronom() As String = New String() {"je " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab, "j' " & vbTab & vbTab}
 
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
-        ' All six endings are padded to 5 characters so that Select(OccSort - 6, 5) colours the
+        ' All six endings are padded to 5 characters so that Select(position - 6, 5) colours the
         ' whole ending. Changing an ending means keeping that width or changing both Select
         ' arguments.
         Dim terminaison() As String = New String() {"is   ", "is   ", "it   ", "isons", "isez ", "isent"}
@@ -28,16 +28,16 @@ Public Class TroisiemeLire
         ' line.
         Conjugaison.Text = Texte
 
-        Dim OccSort = 1
-        ' OccSort starts at 1, so the first search begins at character 2. The loop stops when
+        Dim position = 1
+        ' position starts at 1, so the first search begins at character 2. The loop stops when
         ' InStr finds no further line feed.
-        Do Until OccSort = 0
-            OccSort = InStr(OccSort + 1, Conjugaison.Text, vbLf)
-            If OccSort = 0 Then Exit Do
+        Do Until position = 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
+            If position = 0 Then Exit Do
             ' The offsets count from the text read back from the box, where each row ends in a
             ' single vbLf. For "je" + tabs + "l" + "is   ", InStr returns 13, and Select(7, 5)
             ' covers "is   ".
-            Conjugaison.Select(OccSort - 6, 5)
+            Conjugaison.Select(position - 6, 5)
             Conjugaison.SelectionColor = Color.Red
         Loop
 
@@ -45,7 +45,7 @@ Public Class TroisiemeLire
     End Sub
 
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
-        ' These endings are padded to 7 characters, which matches Select(OccSort - 8, 7) below.
+        ' These endings are padded to 7 characters, which matches Select(position - 8, 7) below.
         Dim terminaison() As String = New String() {"isais  ", "isais  ", "isait  ", "isions ", "isiez  ", "isaient"}
         Dim Texte As String = ""
 
@@ -59,11 +59,11 @@ Public Class TroisiemeLire
 
         Conjugaison.Text = Texte
 
-        Dim OccSort = 1
-        Do Until OccSort = 0
-            OccSort = InStr(OccSort + 1, Conjugaison.Text, vbLf)
-            If OccSort = 0 Then Exit Do
-            Conjugaison.Select(OccSort - 8, 7)
+        Dim position = 1
+        Do Until position = 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
+            If position = 0 Then Exit Do
+            Conjugaison.Select(position - 8, 7)
             Conjugaison.SelectionColor = Color.Red
         Loop
 
@@ -83,11 +83,11 @@ Public Class TroisiemeLire
 
         Conjugaison.Text = Texte
 
-        Dim OccSort = 1
-        Do Until OccSort = 0
-            OccSort = InStr(OccSort + 1, Conjugaison.Text, vbLf)
-            If OccSort = 0 Then Exit Do
-            Conjugaison.Select(OccSort - 6, 5)
+        Dim position = 1
+        Do Until position = 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
+            If position = 0 Then Exit Do
+            Conjugaison.Select(position - 6, 5)
             Conjugaison.SelectionColor = Color.Red
         Loop
 
@@ -104,11 +104,11 @@ Public Class TroisiemeLire
 
         Conjugaison.Text = Texte
 
-        Dim OccSort = 1
-        Do Until OccSort = 0
-            OccSort = InStr(OccSort + 1, Conjugaison.Text, vbLf)
-            If OccSort = 0 Then Exit Do
-            Conjugaison.Select(OccSort - 6, 5)
+        Dim position = 1
+        Do Until position = 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
+            If position = 0 Then Exit Do
+            Conjugaison.Select(position - 6, 5)
             Conjugaison.SelectionColor = Color.Red
         Loop
 
@@ -128,11 +128,11 @@ Public Class TroisiemeLire
 
         Conjugaison.Text = Texte
 
-        Dim OccSort = 1
-        Do Until OccSort = 0
-            OccSort = InStr(OccSort + 1, Conjugaison.Text, vbLf)
-            If OccSort = 0 Then Exit Do
-            Conjugaison.Select(OccSort - 6, 5)
+        Dim position = 1
+        Do Until position = 0
+            position = InStr(position + 1, Conjugaison.Text, vbLf)
+            If position = 0 Then Exit Do
+            Conjugaison.Select(position - 6, 5)
             Conjugaison.SelectionColor = Color.Red
         Loop
     End Sub

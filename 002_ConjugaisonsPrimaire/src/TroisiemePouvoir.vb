@@ -19,23 +19,23 @@ Public Class TroisiemePouvoir
                                                 "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab, "j' " & ControlChars.Tab & ControlChars.Tab}
 
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
-        Dim valleur, find As Integer
+        Dim compteur, find As Integer
         Dim texte As String
         ' Every ending is padded to 6 characters because the red highlight below selects exactly 6
         ' characters per line.
         Dim suffixe() As String = New String(5) {"eux" & "   ", "eux" & "   ", "eut" & "   ", "ouvons", "ouvez ", "euvent"}
         texte = ""
-        valleur = 0
+        compteur = 0
         Do
             ' When the infinitive starts with one of the listed letters, the first person takes
             ' pronom(6) ("j'") instead of "je".
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And valleur = 0 Then
-                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(valleur) & ControlChars.NewLine
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             Else
-                texte = texte & pronom(valleur) & ControlChars.Tab & radical.Text & suffixe(valleur) & ControlChars.NewLine
+                texte = texte & pronom(compteur) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             End If
-            valleur += 1
-        Loop While valleur < 6
+            compteur += 1
+        Loop While compteur < 6
         Conjugaison.Text = texte
         find = 1
         Do While find <> 0
@@ -52,20 +52,20 @@ Public Class TroisiemePouvoir
     End Sub
 
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
-        Dim valleur, find As Integer
+        Dim compteur, find As Integer
         Dim texte As String
         ' Padded to 8 characters to match Select(find - 9, 8).
         Dim suffixe() As String = New String(5) {"ouvais  ", "ouvais  ", "ouvait  ", "ouvions ", "ouviez  ", "ouvaient"}
         texte = ""
-        valleur = 0
+        compteur = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And valleur = 0 Then
-                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(valleur) & ControlChars.NewLine
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             Else
-                texte = texte & pronom(valleur) & ControlChars.Tab & radical.Text & suffixe(valleur) & ControlChars.NewLine
+                texte = texte & pronom(compteur) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             End If
-            valleur += 1
-        Loop While valleur < 6
+            compteur += 1
+        Loop While compteur < 6
         Conjugaison.Text = texte
         find = 1
         Do While find <> 0
@@ -77,20 +77,20 @@ Public Class TroisiemePouvoir
     End Sub
 
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
-        Dim valleur, find As Integer
+        Dim compteur, find As Integer
         Dim texte As String
         ' Padded to 7 characters to match Select(find - 8, 7).
         Dim suffixe() As String = New String(5) {"ourrai " & "", "ourras " & "", "ourra " & " ", "ourrons", "ourrez ", "ourront"}
         texte = ""
-        valleur = 0
+        compteur = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And valleur = 0 Then
-                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(valleur) & ControlChars.NewLine
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             Else
-                texte = texte & pronom(valleur) & ControlChars.Tab & radical.Text & suffixe(valleur) & ControlChars.NewLine
+                texte = texte & pronom(compteur) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             End If
-            valleur += 1
-        Loop While valleur < 6
+            compteur += 1
+        Loop While compteur < 6
         Conjugaison.Text = texte
         find = 1
         Do While find <> 0
@@ -102,21 +102,21 @@ Public Class TroisiemePouvoir
     End Sub
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
-        Dim valleur, find As Integer
+        Dim compteur, find As Integer
         Dim texte As String
         ' Padded to 5 characters to match Select(find - 6, 5).
         Dim suffixe() As String = New String(5) {"us" & "   ", "us" & "   ", "ut" & "   ", "ûm" & "es ", "û" & "tes " & "", "urent"}
 
         texte = ""
-        valleur = 0
+        compteur = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And valleur = 0 Then
-                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(valleur) & ControlChars.NewLine
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             Else
-                texte = texte & pronom(valleur) & ControlChars.Tab & radical.Text & suffixe(valleur) & ControlChars.NewLine
+                texte = texte & pronom(compteur) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             End If
-            valleur += 1
-        Loop While valleur < 6
+            compteur += 1
+        Loop While compteur < 6
         Conjugaison.Text = texte
         find = 1
         Do While find <> 0
@@ -128,7 +128,7 @@ Public Class TroisiemePouvoir
     End Sub
 
     Private Sub PasseCompose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseCompose.Click
-        Dim valleur As Integer
+        Dim compteur As Integer
         Dim texte As String
         Dim suffixe() As String = New String(5) {"ai ", "as ", "a ", "avons " & "", "avez ", "ont "}
         ' This local array hides the field. Index 0 is always "j'" because every auxiliary form of
@@ -136,56 +136,56 @@ Public Class TroisiemePouvoir
         Dim pronom() As String = New String(5) {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, _
                                                 "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
         texte = ""
-        valleur = 0
+        compteur = 0
         Do
-            texte = texte & pronom(valleur) & ControlChars.Tab & suffixe(valleur) & participe.Text & ControlChars.NewLine
-            valleur += 1
-        Loop While valleur < 6
+            texte = texte & pronom(compteur) & ControlChars.Tab & suffixe(compteur) & participe.Text & ControlChars.NewLine
+            compteur += 1
+        Loop While compteur < 6
         Conjugaison.Text = texte
     End Sub
 
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
-        Dim valleur As Integer
+        Dim compteur As Integer
         Dim texte As String
         Dim suffixe() As String = New String(5) {"avais " & "", "avais " & "", "avait " & "", "avions ", "aviez " & "", "avaient " & ""}
         Dim pronom() As String = New String(5) {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, _
                                                 "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
         texte = ""
-        valleur = 0
+        compteur = 0
         Do
-            texte = texte & pronom(valleur) & ControlChars.Tab & suffixe(valleur) & participe.Text & ControlChars.NewLine
-            valleur += 1
-        Loop While valleur < 6
+            texte = texte & pronom(compteur) & ControlChars.Tab & suffixe(compteur) & participe.Text & ControlChars.NewLine
+            compteur += 1
+        Loop While compteur < 6
         Conjugaison.Text = texte
     End Sub
 
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
-        Dim valleur As Integer
+        Dim compteur As Integer
         Dim texte As String
         Dim suffixe() As String = New String(5) {"eus " & "", "eus " & "", "eut " & "", "eûmes ", "eûtes " & "", "eurent " & ""}
         Dim pronom() As String = New String(5) {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, _
                                                 "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
         texte = ""
-        valleur = 0
+        compteur = 0
         Do
-            texte = texte & pronom(valleur) & ControlChars.Tab & suffixe(valleur) & participe.Text & ControlChars.NewLine
-            valleur += 1
-        Loop While valleur < 6
+            texte = texte & pronom(compteur) & ControlChars.Tab & suffixe(compteur) & participe.Text & ControlChars.NewLine
+            compteur += 1
+        Loop While compteur < 6
         Conjugaison.Text = texte
     End Sub
 
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
-        Dim valleur As Integer
+        Dim compteur As Integer
         Dim texte As String
         Dim suffixe() As String = New String(5) {"aurai " & "", "auras " & "", "aura ", "aurons " & "", "aurez ", "auront " & ""}
         Dim pronom() As String = New String(5) {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, _
                                                 "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
         texte = ""
-        valleur = 0
+        compteur = 0
         Do
-            texte = texte & pronom(valleur) & ControlChars.Tab & suffixe(valleur) & participe.Text & ControlChars.NewLine
-            valleur += 1
-        Loop While valleur < 6
+            texte = texte & pronom(compteur) & ControlChars.Tab & suffixe(compteur) & participe.Text & ControlChars.NewLine
+            compteur += 1
+        Loop While compteur < 6
         Conjugaison.Text = texte
     End Sub
 

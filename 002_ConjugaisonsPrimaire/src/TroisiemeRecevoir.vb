@@ -12,22 +12,22 @@ Public Class TroisiemeRecevoir
 
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
         Dim nombre As Integer
-        Dim fn As String
+        Dim texte As String
         ' Every ending is padded to seven characters so that the colouring loop can select a fixed
         ' width before each line break. Changing the length of an ending means changing the
         ' offsets below.
-        Dim pr() As String = New String() {"çois   ", "çois   ", "çoit   ", "cevons ", "cevez  ", "çoivent"}
-        fn = ""
+        Dim terminaison() As String = New String() {"çois   ", "çois   ", "çoit   ", "cevons ", "cevez  ", "çoivent"}
+        texte = ""
         For nombre = 0 To 5 Step 1
             ' Only the first person changes form. premiereL is the first letter of the infinitive.
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
-                fn = fn & pronom(6) & ChrW(9) & radical.Text & pr(nombre) & vbNewLine
+                texte = texte & pronom(6) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             Else
-                fn = fn & pronom(nombre) & ChrW(9) & radical.Text & pr(nombre) & vbNewLine
+                texte = texte & pronom(nombre) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             End If
         Next
         ' Replacing the text also clears the previous colouring.
-        Conjugaison.Text = fn
+        Conjugaison.Text = texte
         nombre = 1
         While nombre <> 0
             ' Each search starts just after the previous line feed. The loop ends when InStr
@@ -44,17 +44,17 @@ Public Class TroisiemeRecevoir
 
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
         Dim nombre As Integer
-        Dim fn As String
-        Dim pr() As String = New String() {"cevais  ", "cevais  ", "cevait  ", "cevions ", "ceviez  ", "cevaient"}
-        fn = ""
+        Dim texte As String
+        Dim terminaison() As String = New String() {"cevais  ", "cevais  ", "cevait  ", "cevions ", "ceviez  ", "cevaient"}
+        texte = ""
         For nombre = 0 To 5 Step 1
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
-                fn = fn & pronom(6) & ChrW(9) & radical.Text & pr(nombre) & vbNewLine
+                texte = texte & pronom(6) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             Else
-                fn = fn & pronom(nombre) & ChrW(9) & radical.Text & pr(nombre) & vbNewLine
+                texte = texte & pronom(nombre) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             End If
         Next
-        Conjugaison.Text = fn
+        Conjugaison.Text = texte
         nombre = 1
         While nombre <> 0
             nombre = InStr(nombre + 1, Conjugaison.Text, vbLf)
@@ -67,17 +67,17 @@ Public Class TroisiemeRecevoir
     End Sub
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
         Dim nombre As Integer
-        Dim fn As String
-        Dim pr() As String = New String() {"cevrai ", "cevras ", "cevra  ", "cevrons", "cevrez ", "cevront"}
-        fn = ""
+        Dim texte As String
+        Dim terminaison() As String = New String() {"cevrai ", "cevras ", "cevra  ", "cevrons", "cevrez ", "cevront"}
+        texte = ""
         For nombre = 0 To 5 Step 1
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
-                fn = fn & pronom(6) & ChrW(9) & radical.Text & pr(nombre) & vbNewLine
+                texte = texte & pronom(6) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             Else
-                fn = fn & pronom(nombre) & ChrW(9) & radical.Text & pr(nombre) & vbNewLine
+                texte = texte & pronom(nombre) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             End If
         Next
-        Conjugaison.Text = fn
+        Conjugaison.Text = texte
         nombre = 1
         While nombre <> 0
             nombre = InStr(nombre + 1, Conjugaison.Text, vbLf)
@@ -88,13 +88,13 @@ Public Class TroisiemeRecevoir
     End Sub
     Private Sub imperatif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imperatif.Click
         Dim nombre As Integer
-        Dim fn As String
-        Dim pr() As String = New String() {"çois  ", "cevons", "cevez "}
-        fn = ""
+        Dim texte As String
+        Dim terminaison() As String = New String() {"çois  ", "cevons", "cevez "}
+        texte = ""
         For nombre = 0 To 2 Step 1
-            fn = fn & radical.Text & pr(nombre) & vbNewLine
+            texte = texte & radical.Text & terminaison(nombre) & vbNewLine
         Next
-        Conjugaison.Text = fn
+        Conjugaison.Text = texte
         nombre = 1
         While nombre <> 0
             nombre = InStr(nombre + 1, Conjugaison.Text, vbLf)
@@ -106,18 +106,18 @@ Public Class TroisiemeRecevoir
         End While
     End Sub
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
-        Dim pr() As String = New String() {"çus   ", "çus   ", "çut   ", "çûmes ", "çûtes ", "çurent"}
+        Dim terminaison() As String = New String() {"çus   ", "çus   ", "çut   ", "çûmes ", "çûtes ", "çurent"}
         Dim nombre As Integer
-        Dim fn As String
-        fn = ""
+        Dim texte As String
+        texte = ""
         For nombre = 0 To 5 Step 1
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
-                fn = fn & pronom(6) & ChrW(9) & radical.Text & pr(nombre) & vbNewLine
+                texte = texte & pronom(6) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             Else
-                fn = fn & pronom(nombre) & ChrW(9) & radical.Text & pr(nombre) & vbNewLine
+                texte = texte & pronom(nombre) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             End If
         Next
-        Conjugaison.Text = fn
+        Conjugaison.Text = texte
         nombre = 1
         While nombre <> 0
             nombre = InStr(nombre + 1, Conjugaison.Text, vbLf)
@@ -127,46 +127,46 @@ Public Class TroisiemeRecevoir
         End While
     End Sub
     Private Sub PasseCompose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseCompose.Click
-        Dim verbeau() As String = New String() {"ai ", "as ", "a ", "avons ", "avez ", "ont "}
+        Dim auxiliaire() As String = New String() {"ai ", "as ", "a ", "avons ", "avez ", "ont "}
         ' This local list hides the field and starts with "j'" because every auxiliary form here
         ' begins with a vowel.
         Dim pronom() As String = New String() {"j' " & ChrW(9) & ChrW(9), "tu " & ChrW(9) & ChrW(9), "il, elle, on ", "nous " & ChrW(9), "vous " & ChrW(9), "ils, elles " & ChrW(9)}
-        Dim fn As String = ""
+        Dim texte As String = ""
         Dim nombre As Integer
         For nombre = 0 To 5 Step 1
-            fn = fn & pronom(nombre) & ChrW(9) & verbeau(nombre) & participe.Text & vbNewLine
+            texte = texte & pronom(nombre) & ChrW(9) & auxiliaire(nombre) & participe.Text & vbNewLine
         Next
-        Conjugaison.Text = fn
+        Conjugaison.Text = texte
     End Sub
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
-        Dim verbeau() As String = New String() {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
+        Dim auxiliaire() As String = New String() {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
         Dim pronom() As String = New String() {"j' " & ChrW(9) & ChrW(9), "tu " & ChrW(9) & ChrW(9), "il, elle, on ", "nous " & ChrW(9), "vous " & ChrW(9), "ils, elles " & ChrW(9)}
-        Dim fn As String = ""
+        Dim texte As String = ""
         Dim nombre As Integer
         For nombre = 0 To 5 Step 1
-            fn = fn & pronom(nombre) & ChrW(9) & verbeau(nombre) & participe.Text & vbNewLine
+            texte = texte & pronom(nombre) & ChrW(9) & auxiliaire(nombre) & participe.Text & vbNewLine
         Next
-        Conjugaison.Text = fn
+        Conjugaison.Text = texte
     End Sub
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
-        Dim verbeau() As String = New String() {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
+        Dim auxiliaire() As String = New String() {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
         Dim pronom() As String = New String() {"j' " & ChrW(9) & ChrW(9), "tu " & ChrW(9) & ChrW(9), "il, elle, on ", "nous " & ChrW(9), "vous " & ChrW(9), "ils, elles " & ChrW(9)}
-        Dim fn As String = ""
+        Dim texte As String = ""
         Dim nombre As Integer
         For nombre = 0 To 5 Step 1
-            fn = fn & pronom(nombre) & ChrW(9) & verbeau(nombre) & participe.Text & vbNewLine
+            texte = texte & pronom(nombre) & ChrW(9) & auxiliaire(nombre) & participe.Text & vbNewLine
         Next
-        Conjugaison.Text = fn
+        Conjugaison.Text = texte
     End Sub
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
-        Dim verbeau() As String = New String() {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
+        Dim auxiliaire() As String = New String() {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
         Dim pronom() As String = New String() {"j' " & ChrW(9) & ChrW(9), "tu " & ChrW(9) & ChrW(9), "il, elle, on ", "nous " & ChrW(9), "vous " & ChrW(9), "ils, elles " & ChrW(9)}
-        Dim fn As String = ""
+        Dim texte As String = ""
         Dim nombre As Integer
         For nombre = 0 To 5 Step 1
-            fn = fn & pronom(nombre) & ChrW(9) & verbeau(nombre) & participe.Text & vbNewLine
+            texte = texte & pronom(nombre) & ChrW(9) & auxiliaire(nombre) & participe.Text & vbNewLine
         Next
-        Conjugaison.Text = fn
+        Conjugaison.Text = texte
     End Sub
 
 

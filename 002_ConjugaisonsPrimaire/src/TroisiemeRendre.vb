@@ -14,18 +14,18 @@ Public Class TroisiemeRendre
         ' passed to Select below.
         Dim terminaison() As String = {"s  ", "s  ", "   ", "ons", "ez ", "ent"}
         Dim count As Integer
-        Dim mychain As String
-        mychain = ""
+        Dim texte As String
+        texte = ""
         For count = 0 To 5
             ' When the infinitive starts with one of the letters listed here, the first person
             ' singular uses the elided pronoun in pronom(6). Only row 0 is affected.
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And count = 0 Then
-                mychain = mychain & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
             Else
-                mychain = mychain & pronom(count) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
+                texte = texte & pronom(count) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
             End If
         Next
-        Conjugaison.Text = mychain
+        Conjugaison.Text = texte
         count = 1
         Do Until Count = 0
             ' The search starts just past the previous LF (the first pass starts at 2). InStr
@@ -48,17 +48,17 @@ Public Class TroisiemeRendre
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
         Dim terminaison() As String = {"ais  ", "ais  ", "ait  ", "ions ", "iez  ", "aient"}
         Dim count As Integer
-        Dim mychain As String
-        mychain = ""
+        Dim texte As String
+        texte = ""
         For count = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" _
             Or premiereL = "é") And count = 0 Then
-                mychain = mychain & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
             Else
-                mychain = mychain & pronom(count) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
+                texte = texte & pronom(count) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
             End If
         Next
-        Conjugaison.Text = mychain
+        Conjugaison.Text = texte
         count = 1
         Do Until count = 0
             count = InStr(count + 1, Conjugaison.Text, Chr(10))
@@ -76,18 +76,18 @@ Public Class TroisiemeRendre
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
         Dim terminaison() As String = {"rai ", "ras ", "ra  ", "rons", "rez ", "ront"}
         Dim count As Integer
-        Dim mychain As String
-        mychain = ""
+        Dim texte As String
+        texte = ""
         For count = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" _
             Or premiereL = "é") And count = 0 Then
-                mychain = mychain & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
 
             Else
-                mychain = mychain & pronom(count) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
+                texte = texte & pronom(count) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
             End If
         Next
-        Conjugaison.Text = mychain
+        Conjugaison.Text = texte
         count = 1
         Do Until Count = 0
             count = InStr(count + 1, Conjugaison.Text, Chr(10))
@@ -109,12 +109,12 @@ Public Class TroisiemeRendre
     Private Sub imperatif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imperatif.Click
         Dim terminaison() As String = {"s  ", "ons", "ez "}
         Dim count As Integer
-        Dim mychain As String
-        mychain = ""
+        Dim texte As String
+        texte = ""
         For count = 0 To 2
-            mychain = mychain & radical.Text & terminaison(count) & Chr(13) & Chr(10)
+            texte = texte & radical.Text & terminaison(count) & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = mychain
+        Conjugaison.Text = texte
 
         count = 1
         Do Until Count = 0
@@ -132,18 +132,18 @@ Public Class TroisiemeRendre
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim terminaison() As String = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
         Dim count As Integer
-        Dim mychain As String
+        Dim texte As String
 
-        mychain = ""
+        texte = ""
         For count = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" _
             Or premiereL = "é") And count = 0 Then
-                mychain = mychain & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
+                texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
             Else
-                mychain = mychain & pronom(count) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
+                texte = texte & pronom(count) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
             End If
         Next
-        Conjugaison.Text = mychain
+        Conjugaison.Text = texte
         count = 1
         Do Until Count = 0
             count = InStr(count + 1, Conjugaison.Text, Chr(10))
@@ -165,48 +165,48 @@ Public Class TroisiemeRendre
         Dim Avoir() As String = {"ai ", "as ", "a ", "avons ", "avez ", "ont "}
         Dim pronominal() As String = {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
         Dim count As Integer
-        Dim mychain As String
-        mychain = ""
+        Dim texte As String
+        texte = ""
         For count = 0 To 5
-            mychain = mychain & pronominal(count) & ControlChars.Tab & Avoir(count) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & pronominal(count) & ControlChars.Tab & Avoir(count) & participe.Text & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = mychain
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
         Dim Avoir() As String = {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
         Dim pronominal() As String = {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
         Dim count As Integer
-        Dim mychain As String
-        mychain = ""
+        Dim texte As String
+        texte = ""
         For count = 0 To 5
-            mychain = mychain & pronominal(count) & ControlChars.Tab & Avoir(count) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & pronominal(count) & ControlChars.Tab & Avoir(count) & participe.Text & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = mychain
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
         Dim Avoir() As String = {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
         Dim pronominal() As String = {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
         Dim count As Integer
-        Dim mychain As String
-        mychain = ""
+        Dim texte As String
+        texte = ""
         For count = 0 To 5
-            mychain = mychain & pronominal(count) & ControlChars.Tab & Avoir(count) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & pronominal(count) & ControlChars.Tab & Avoir(count) & participe.Text & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = mychain
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
         Dim Avoir() As String = {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
         Dim pronominal() As String = {"j' " & ControlChars.Tab & ControlChars.Tab, "tu " & ControlChars.Tab & ControlChars.Tab, "il, elle, on ", "nous " & ControlChars.Tab, "vous " & ControlChars.Tab, "ils, elles " & ControlChars.Tab}
         Dim count As Integer
-        Dim mychain As String
-        mychain = ""
+        Dim texte As String
+        texte = ""
         For count = 0 To 5
-            mychain = mychain & pronominal(count) & ControlChars.Tab & Avoir(count) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & pronominal(count) & ControlChars.Tab & Avoir(count) & participe.Text & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = mychain
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub radical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radical.Click

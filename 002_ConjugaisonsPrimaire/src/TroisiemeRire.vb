@@ -24,17 +24,17 @@ Public Class TroisiemeRire
             End If
         Next i
         Conjugaison.Text = participeZero
-        Dim alert As Integer
-        alert = 1
-        ' alert starts at 1, so the search begins at the second character. The loop ends when
+        Dim position As Integer
+        position = 1
+        ' position starts at 1, so the search begins at the second character. The loop ends when
         ' InStr returns 0 after the last line break.
-        Do While alert <> 0
-            alert = InStr(alert + 1, Conjugaison.Text, Chr(10))
-            If alert = 0 Then Exit Do
+        Do While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, Chr(10))
+            If position = 0 Then Exit Do
             ' Conjugaison.Text holds each line break as a single Chr(10), and InStr is 1-based, so
-            ' the four characters before it start at alert - 5. For "rire", line one is 11
+            ' the four characters before it start at position - 5. For "rire", line one is 11
             ' characters, InStr gives 12, and Select(7, 4) covers "is  ".
-            Me.Conjugaison.Select(alert - 5, 4)
+            Me.Conjugaison.Select(position - 5, 4)
             Me.Conjugaison.SelectionColor = Color.Red
         Loop
     End Sub
@@ -53,14 +53,14 @@ Public Class TroisiemeRire
             End If
         Next i
         Conjugaison.Text = participeZero
-        Dim alert As Integer
-        alert = 1
-        Do While alert <> 0
-            alert = InStr(alert + 1, Conjugaison.Text, Chr(10))
-            If alert = 0 Then Exit Do
+        Dim position As Integer
+        position = 1
+        Do While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, Chr(10))
+            If position = 0 Then Exit Do
             ' The endings here are padded to six characters, hence the offset of 7 and length of
             ' 6.
-            Me.Conjugaison.Select(alert - 7, 6)
+            Me.Conjugaison.Select(position - 7, 6)
             Me.Conjugaison.SelectionColor = Color.Red
         Loop
     End Sub
@@ -79,14 +79,14 @@ Public Class TroisiemeRire
             End If
         Next i
         Conjugaison.Text = participeZero
-        Dim alert As Integer
-        alert = 1
-        Do While alert <> 0
-            alert = InStr(alert + 1, Conjugaison.Text, Chr(10))
-            If alert = 0 Then Exit Do
+        Dim position As Integer
+        position = 1
+        Do While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, Chr(10))
+            If position = 0 Then Exit Do
             ' The endings here are padded to five characters, hence the offset of 6 and length of
             ' 5.
-            Me.Conjugaison.Select(alert - 6, 5)
+            Me.Conjugaison.Select(position - 6, 5)
             Me.Conjugaison.SelectionColor = Color.Red
         Loop
     End Sub
@@ -102,12 +102,12 @@ Public Class TroisiemeRire
             participeZero += (radical.Text & terminaisons(i) & vbCrLf)
         Next i
         Conjugaison.Text = participeZero
-        Dim alert As Integer
-        alert = 1
-        Do While alert <> 0
-            alert = InStr(alert + 1, Conjugaison.Text, Chr(10))
-            If alert = 0 Then Exit Do
-            Me.Conjugaison.Select(alert - 5, 4)
+        Dim position As Integer
+        position = 1
+        Do While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, Chr(10))
+            If position = 0 Then Exit Do
+            Me.Conjugaison.Select(position - 5, 4)
             Me.Conjugaison.SelectionColor = Color.Red
         Loop
     End Sub
@@ -127,14 +127,14 @@ Public Class TroisiemeRire
             End If
         Next i
         Conjugaison.Text = participeZero
-        Dim alert As Integer
-        alert = 1
-        Do While alert <> 0
-            alert = InStr(alert + 1, Conjugaison.Text, Chr(10))
-            If alert = 0 Then Exit Do
+        Dim position As Integer
+        position = 1
+        Do While position <> 0
+            position = InStr(position + 1, Conjugaison.Text, Chr(10))
+            If position = 0 Then Exit Do
             ' The endings here are padded to five characters, hence the offset of 6 and length of
             ' 5.
-            Me.Conjugaison.Select(alert - 6, 5)
+            Me.Conjugaison.Select(position - 6, 5)
             Me.Conjugaison.SelectionColor = Color.Red
         Loop
     End Sub

@@ -11,24 +11,24 @@ Public Class TroisiemeServir
     Dim pronom() As String = {"je " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab, "j' " & vbTab & vbTab}
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
         Dim compteur As Integer
-        Dim Onsert As String
+        Dim texte As String
 
         ' Every ending is padded with spaces to the same width (4 here), so the highlight loop
         ' below can colour a fixed number of characters before each line break.
         Dim desinence() As String = {"s   ", "s   ", "t   ", "vons", "vez ", "vent"}
-        Onsert = ""
+        texte = ""
         compteur = 0
         Do
             ' The elided pronoun applies only to the first row, and only when the first letter is
             ' one of those listed.
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
-                Onsert = Onsert & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             Else
-                Onsert = Onsert & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf
+                texte = texte & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             End If
             compteur = compteur + 1
         Loop Until compteur = 6
-        Conjugaison.Text = Onsert
+        Conjugaison.Text = texte
         ' The offsets assume the box keeps each line break as a single LF. InStr gives the 1-based
         ' position p of that LF, so the padded ending occupies 0-based p-5 to p-2.
         compteur = 1
@@ -44,19 +44,19 @@ Public Class TroisiemeServir
   
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
         Dim compteur As Integer
-        Dim Onsert As String
+        Dim texte As String
         Dim desinence() As String = {"vais  ", "vais  ", "vait  ", "vions ", "viez  ", "vaient"}
-        Onsert = ""
+        texte = ""
         compteur = 0
         Do
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
-                Onsert = Onsert & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             Else
-                Onsert = Onsert & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf
+                texte = texte & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             End If
             compteur = compteur + 1
         Loop Until compteur = 6
-        Conjugaison.Text = Onsert
+        Conjugaison.Text = texte
         compteur = 1
         Do
             compteur = InStr(compteur + 1, Conjugaison.Text, vbLf)
@@ -70,20 +70,20 @@ Public Class TroisiemeServir
 
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
         Dim compteur As Integer
-        Dim Onsert As String
+        Dim texte As String
         Dim desinence() As String = {"virai ", "viras ", "vira  ", "virons", "virez ", "viront"}
 
-        Onsert = ""
+        texte = ""
         compteur = 0
         Do
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
-                Onsert = Onsert & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             Else
-                Onsert = Onsert & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf
+                texte = texte & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             End If
             compteur = compteur + 1
         Loop Until compteur = 6
-        Conjugaison.Text = Onsert
+        Conjugaison.Text = texte
         compteur = 1
         Do
             compteur = InStr(compteur + 1, Conjugaison.Text, vbLf)
@@ -95,17 +95,17 @@ Public Class TroisiemeServir
 
     Private Sub imperatif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imperatif.Click
         Dim compteur As Integer
-        Dim Onsert As String
+        Dim texte As String
         ' The imperative has only three persons and no pronouns, so each line is just the radical
         ' plus the ending.
         Dim desinence() As String = {"s   ", "vons", "vez "}
-        Onsert = ""
+        texte = ""
         compteur = 0
         Do
-            Onsert = Onsert & radical.Text & desinence(compteur) & vbCrLf
+            texte = texte & radical.Text & desinence(compteur) & vbCrLf
             compteur = compteur + 1
         Loop Until compteur = 3
-        Conjugaison.Text = Onsert
+        Conjugaison.Text = texte
         compteur = 1
         Do
             compteur = InStr(compteur + 1, Conjugaison.Text, vbLf)
@@ -116,19 +116,19 @@ Public Class TroisiemeServir
     End Sub
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim compteur As Integer
-        Dim Onsert As String
+        Dim texte As String
         Dim desinence() As String = {"vis   ", "vis   ", "vit   ", "vîmes ", "vîtes ", "virent"}
-        Onsert = ""
+        texte = ""
         compteur = 0
         Do
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
-                Onsert = Onsert & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             Else
-                Onsert = Onsert & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf
+                texte = texte & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             End If
             compteur = compteur + 1
         Loop Until compteur = 6
-        Conjugaison.Text = Onsert
+        Conjugaison.Text = texte
         compteur = 1
         Do
             compteur = InStr(compteur + 1, Conjugaison.Text, vbLf)
@@ -144,15 +144,15 @@ Public Class TroisiemeServir
         ' starts with a vowel.
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
         Dim compteur As Integer
-        Dim Onsert As String
-        Onsert = ""
+        Dim texte As String
+        texte = ""
         compteur = 0
         Do
-            Onsert = Onsert & pronom(compteur) & vbTab & avoir(compteur) & participe.Text & vbCrLf
+            texte = texte & pronom(compteur) & vbTab & avoir(compteur) & participe.Text & vbCrLf
             compteur = compteur + 1
         Loop Until compteur = 6
         ' Compound tenses get no red highlighting.
-        Conjugaison.Text = Onsert
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
@@ -161,14 +161,14 @@ Public Class TroisiemeServir
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
 
         Dim compteur As Integer
-        Dim Onsert As String
-        Onsert = ""
+        Dim texte As String
+        texte = ""
         compteur = 0
         Do
-            Onsert = Onsert & pronom(compteur) & vbTab & avoir(compteur) & participe.Text & vbCrLf
+            texte = texte & pronom(compteur) & vbTab & avoir(compteur) & participe.Text & vbCrLf
             compteur = compteur + 1
         Loop Until compteur = 6
-        Conjugaison.Text = Onsert
+        Conjugaison.Text = texte
     End Sub
 
 
@@ -178,14 +178,14 @@ Public Class TroisiemeServir
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
 
         Dim compteur As Integer
-        Dim Onsert As String
-        Onsert = ""
+        Dim texte As String
+        texte = ""
         compteur = 0
         Do
-            Onsert = Onsert & pronom(compteur) & vbTab & avoir(compteur) & participe.Text & vbCrLf
+            texte = texte & pronom(compteur) & vbTab & avoir(compteur) & participe.Text & vbCrLf
             compteur = compteur + 1
         Loop Until compteur = 6
-        Conjugaison.Text = Onsert
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
@@ -194,14 +194,14 @@ Public Class TroisiemeServir
         Dim pronom() As String = {"j' " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
 
         Dim compteur As Integer
-        Dim Onsert As String
-        Onsert = ""
+        Dim texte As String
+        texte = ""
         compteur = 0
         Do
-            Onsert = Onsert & pronom(compteur) & vbTab & avoir(compteur) & participe.Text & vbCrLf
+            texte = texte & pronom(compteur) & vbTab & avoir(compteur) & participe.Text & vbCrLf
             compteur = compteur + 1
         Loop Until compteur = 6
-        Conjugaison.Text = Onsert
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub radical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radical.Click

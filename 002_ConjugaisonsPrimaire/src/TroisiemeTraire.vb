@@ -11,16 +11,16 @@ Public Class TroisiemeTraire
         ' Every ending is padded to four characters because the colouring loop always selects four
         ' characters before each line feed.
         Dim present() As String = {"is  ", "is  ", "it  ", "yons", "yez ", "ient"} 'is (Tu), is(je)
-        Dim Retour As String = ""
+        Dim texte As String = ""
         For i = 0 To 5
             'On y ajoute une terminaison parmi les différentes propositions
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                Retour = Retour & pronom(6) & Chr(9) & radical.Text & present(i) & Chr(13) & Chr(10)
+                texte = texte & pronom(6) & Chr(9) & radical.Text & present(i) & Chr(13) & Chr(10)
             Else
-                Retour = Retour & pronom(i) & Chr(9) & radical.Text & present(i) & Chr(13) & Chr(10)
+                texte = texte & pronom(i) & Chr(9) & radical.Text & present(i) & Chr(13) & Chr(10)
             End If
         Next
-        Conjugaison.Text = Retour ' On l'affiche dans le champs Conjugaison 
+        Conjugaison.Text = texte ' On l'affiche dans le champs Conjugaison 
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         ' Ici on colorie la terminaison pour mieux la mettre en exergue.                           '
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -44,16 +44,16 @@ Public Class TroisiemeTraire
         Dim i As Integer
         ' All six endings are six characters wide to match Select(loc - 7, 6).
         Dim imparfait() As String = {"yais  ", "yais  ", "yait  ", "yions ", "yiez  ", "yaient"} ' ais(je), ait(il), aient(eux)
-        Dim Retour As String = ""
+        Dim texte As String = ""
         For i = 0 To 5
             'On y ajoute une terminaison parmi les différentes propositions
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                Retour = Retour & pronom(6) & Chr(9) & radical.Text & imparfait(i) & Chr(13) & Chr(10)
+                texte = texte & pronom(6) & Chr(9) & radical.Text & imparfait(i) & Chr(13) & Chr(10)
             Else
-                Retour = Retour & pronom(i) & Chr(9) & radical.Text & imparfait(i) & Chr(13) & Chr(10)
+                texte = texte & pronom(i) & Chr(9) & radical.Text & imparfait(i) & Chr(13) & Chr(10)
             End If
         Next
-        Conjugaison.Text = Retour
+        Conjugaison.Text = texte
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         ' Ici on colorie la terminaison pour mieux la mettre en exergue.                           '
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -73,16 +73,16 @@ Public Class TroisiemeTraire
         Dim i As Integer
         ' All endings are five characters wide to match Select(loc - 6, 5).
         Dim futur() As String = {"irai ", "iras ", "ira  ", "irons", "irez ", "iront"}
-        Dim Retour As String = ""
+        Dim texte As String = ""
         For i = 0 To 5
             'On y ajoute une terminaison parmi les différentes propositions
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                Retour = Retour & pronom(6) & Chr(9) & radical.Text & futur(i) & Chr(13) & Chr(10)
+                texte = texte & pronom(6) & Chr(9) & radical.Text & futur(i) & Chr(13) & Chr(10)
             Else
-                Retour = Retour & pronom(i) & Chr(9) & radical.Text & futur(i) & Chr(13) & Chr(10)
+                texte = texte & pronom(i) & Chr(9) & radical.Text & futur(i) & Chr(13) & Chr(10)
             End If
         Next
-        Conjugaison.Text = Retour
+        Conjugaison.Text = texte
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         ' Ici on colorie la terminaison pour mieux la mettre en exergue.                           '
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -99,12 +99,12 @@ Public Class TroisiemeTraire
         ' l'Imperatif des Verbes du troisième groupe se terminant par "Traire" Soit (abstraire, distraire, extraire, soustraire) 
         Dim i As Integer
         Dim futur() As String = {"is  ", "yons", "yez "}
-        Dim Retour As String = ""
+        Dim texte As String = ""
         ' The imperative has three persons (tu, nous, vous) and no pronouns.
         For i = 0 To 2
-            Retour = Retour & radical.Text & futur(i) & Chr(13) & Chr(10)
+            texte = texte & radical.Text & futur(i) & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = Retour
+        Conjugaison.Text = texte
 
         ' Ici on colorie la terminaison pour mieux la mettre en exergue.                           
         Dim loc As Integer = 1
@@ -128,11 +128,11 @@ Public Class TroisiemeTraire
         ' with a vowel. The compound tenses are not coloured.
         Dim parti() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} ' Les pronoms
         Dim i As Integer
-        Dim Retour As String = ""
+        Dim texte As String = ""
         For i = 0 To 5
-            Retour = Retour & parti(i) & Chr(9) & Aux(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & parti(i) & Chr(9) & Aux(i) & participe.Text & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = Retour ' On l'affiche dans le champs Conjugaison
+        Conjugaison.Text = texte ' On l'affiche dans le champs Conjugaison
     End Sub
 
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
@@ -140,11 +140,11 @@ Public Class TroisiemeTraire
         Dim aux() As String = {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "} ' L'auxialire "avoir" conjugué a l'imparfait
         Dim parti() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} 'Les pronoms
         Dim i As Integer
-        Dim Retour As String = ""
+        Dim texte As String = ""
         For i = 0 To 5
-            Retour = Retour & parti(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & parti(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = Retour ' On l'affiche dans le champs Conjugaison 
+        Conjugaison.Text = texte ' On l'affiche dans le champs Conjugaison 
     End Sub
 
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
@@ -152,11 +152,11 @@ Public Class TroisiemeTraire
         Dim aux() As String = {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "} ' L'auxialire "avoir" conjugué au passé simple
         Dim parti() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} ' Les pronoms
         Dim i As Integer
-        Dim Retour As String = ""
+        Dim texte As String = ""
         For i = 0 To 5
-            Retour = Retour & parti(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & parti(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = Retour ' On l'affiche dans le champs Conjugaison 
+        Conjugaison.Text = texte ' On l'affiche dans le champs Conjugaison 
     End Sub
 
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
@@ -164,11 +164,11 @@ Public Class TroisiemeTraire
         Dim aux() As String = {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "} ' L'auxialire "avoir" conjugué au futur
         Dim parti() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} ' les pronoms
         Dim i As Integer
-        Dim Retour As String = ""
+        Dim texte As String = ""
         For i = 0 To 5
-            Retour = Retour & parti(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & parti(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
         Next
-        Conjugaison.Text = Retour ' On l'affiche dans le champs Conjugaison
+        Conjugaison.Text = texte ' On l'affiche dans le champs Conjugaison
     End Sub
 
     Private Sub radical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radical.Click

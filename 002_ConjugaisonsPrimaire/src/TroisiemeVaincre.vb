@@ -12,20 +12,20 @@ Public Class TroisiemeVaincre
         ' Every ending is padded with spaces to 5 characters to match the highlight width. For
         ' example, "vain" & "cs   " gives "vaincs" and "vain" & "quons" gives "vainquons".
         Dim terminaisonPresent() As String = {"cs   ", "cs   ", "c    ", "quons", "quez ", "quent"}
-        Dim top As String = ""
+        Dim texte As String = ""
         Dim i As Integer
 
         For i = 0 To 5
             ' When the infinitive starts with one of these letters, the first person uses
             ' pronom(6) ("j'") instead of "je". The other persons are unaffected.
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                top = top & pronom(6) & vbTab & radical.Text & terminaisonPresent(i) & vbCrLf
-            Else : top = top & pronom(i) & vbTab & radical.Text & terminaisonPresent(i) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaisonPresent(i) & vbCrLf
+            Else : texte = texte & pronom(i) & vbTab & radical.Text & terminaisonPresent(i) & vbCrLf
             End If
         Next i
 
 
-        Conjugaison.Text = top
+        Conjugaison.Text = texte
 
         ' Each line ends with a line feed, so this loop finds them one by one and colors the
         ' ending just before each. It stops when InStr returns 0.
@@ -43,18 +43,18 @@ Public Class TroisiemeVaincre
 
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
         Dim terminaisonImparfait() As String = {"quais  ", "quais  ", "quait  ", "quions ", "quiez  ", "quaient"}
-        Dim top As String = ""
+        Dim texte As String = ""
         Dim i As Integer
 
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                top = top & pronom(6) & vbTab & radical.Text & terminaisonImparfait(i) & vbCrLf
-            Else : top = top & pronom(i) & vbTab & radical.Text & terminaisonImparfait(i) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaisonImparfait(i) & vbCrLf
+            Else : texte = texte & pronom(i) & vbTab & radical.Text & terminaisonImparfait(i) & vbCrLf
             End If
         Next i
 
 
-        Conjugaison.Text = top
+        Conjugaison.Text = texte
 
         Dim j As Integer = 1
         Do While j <> 0
@@ -70,18 +70,18 @@ Public Class TroisiemeVaincre
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
         ' For example, radical "vain" & "crai" gives "vaincrai".
         Dim terminaisonFutur() As String = {"crai ", "cras ", "cra  ", "crons", "crez ", "cront"}
-        Dim top As String = ""
+        Dim texte As String = ""
         Dim i As Integer
 
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                top = top & pronom(6) & vbTab & radical.Text & terminaisonFutur(i) & vbCrLf
-            Else : top = top & pronom(i) & vbTab & radical.Text & terminaisonFutur(i) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaisonFutur(i) & vbCrLf
+            Else : texte = texte & pronom(i) & vbTab & radical.Text & terminaisonFutur(i) & vbCrLf
             End If
         Next i
 
 
-        Conjugaison.Text = top
+        Conjugaison.Text = texte
 
         Dim j As Integer = 1
         Do While j <> 0
@@ -96,14 +96,14 @@ Public Class TroisiemeVaincre
         ' The imperative has only three persons and no pronoun, but the endings still need the
         ' same 5-character padding for the highlight.
         Dim terminaisonImperatif() As String = {"cs   ", "quons", "quez "}
-        Dim top As String = ""
+        Dim texte As String = ""
         Dim i As Integer
 
         For i = 0 To 2
-            top = top & radical.Text & terminaisonImperatif(i) & vbCrLf
+            texte = texte & radical.Text & terminaisonImperatif(i) & vbCrLf
         Next i
 
-        Conjugaison.Text = top
+        Conjugaison.Text = texte
 
         Dim j As Integer = 1
         Do While j <> 0
@@ -116,17 +116,17 @@ Public Class TroisiemeVaincre
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim terminaisonPasseSimple() As String = {"quis   ", "quis   ", "quit   ", "quîmes ", "quîtes ", "quirent"}
-        Dim top As String = ""
+        Dim texte As String = ""
         Dim i As Integer
 
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                top = top & pronom(6) & vbTab & radical.Text & terminaisonPasseSimple(i) & vbCrLf
-            Else : top = top & pronom(i) & vbTab & radical.Text & terminaisonPasseSimple(i) & vbCrLf
+                texte = texte & pronom(6) & vbTab & radical.Text & terminaisonPasseSimple(i) & vbCrLf
+            Else : texte = texte & pronom(i) & vbTab & radical.Text & terminaisonPasseSimple(i) & vbCrLf
             End If
         Next i
 
-        Conjugaison.Text = top
+        Conjugaison.Text = texte
 
         Dim j As Integer = 1
         Do While j <> 0
