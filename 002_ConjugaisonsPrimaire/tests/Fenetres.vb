@@ -40,6 +40,11 @@ Module Fenetres
         GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fenetre, New Object() {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Picks the entry of the list, as a click on it does.</summary>
+    Sub Choisir(ByVal liste As ComboBox, ByVal entree As String)
+        liste.SelectedIndex = liste.Items.IndexOf(entree)
+    End Sub
+
     ''' <summary>Activates the window, clicks one tense button and reads the Conjugaison box.</summary>
     Function Temps(ByVal fenetre As Form, ByVal bouton As String) As String()
         Activer(fenetre)

@@ -14,8 +14,7 @@ Public Class GroupesTests
     Public Sub Arriver_au_passe_compose_avec_etre_et_l_accord()
         Cliquer(Principale(), "AutresVarbes")
         Cliquer(MyProject.Forms.PremierGroupeAutres, "AutresVerbes")
-        Dim liste = MyProject.Forms.PremierGroupeAutres2.ListeVerbesA
-        liste.SelectedIndex = liste.Items.IndexOf("arriver* --> chanter")
+        Choisir(MyProject.Forms.PremierGroupeAutres2.ListeVerbesA, "arriver* --> chanter")
         Dim fenetre = MyProject.Forms.PremierGroupeN
         Assert.Equal({"je suis arrivé", "tu es arrivé", "il, on est arrivé", "elle est arrivée", "nous sommes arrivés", "vous êtes arrivés", "ils sont arrivés", "elles sont arrivées"}, Temps(fenetre, "PasseCompose"))
         Assert.Equal("arriver", fenetre.infinitif.Text)
@@ -48,11 +47,10 @@ Public Class GroupesTests
     <Fact>
     Public Sub Un_modele_du_troisieme_groupe_suit_sa_propre_liste()
         Cliquer(Principale(), "TroisiemeCG")
-        Dim liste = MyProject.Forms.TroisiemeGroupeP.ListeVerbesC
-        liste.SelectedIndex = liste.Items.IndexOf("courir --> courir")
+        Choisir(MyProject.Forms.TroisiemeGroupeP.ListeVerbesC, "courir --> courir")
         Dim fenetre = MyProject.Forms.TroisiemeCourir
         Assert.Equal("je cours", Temps(fenetre, "present")(0))
-        fenetre.Verbes.SelectedIndex = fenetre.Verbes.Items.IndexOf("parcourir")
+        Choisir(fenetre.Verbes, "parcourir")
         Assert.Equal("parcourir", fenetre.infinitif.Text)
         Cliquer(fenetre, "present")
         Assert.Equal("je parcours", Lignes(fenetre.Conjugaison.Text)(0))
@@ -63,8 +61,7 @@ Public Class GroupesTests
     <Fact>
     Public Sub Asseoir_ouvre_sa_deuxieme_conjugaison_avec_le_meme_verbe()
         Cliquer(Principale(), "TroisiemeCG")
-        Dim liste = MyProject.Forms.TroisiemeGroupeP.ListeVerbesR
-        liste.SelectedIndex = liste.Items.IndexOf("rasseoir --> asseoir")
+        Choisir(MyProject.Forms.TroisiemeGroupeP.ListeVerbesR, "rasseoir --> asseoir")
         Dim fenetre = MyProject.Forms.TroisiemeAsseoir
         Assert.Equal("je rassois", Temps(fenetre, "present")(0))
         Cliquer(fenetre, "AutreC")

@@ -7,29 +7,25 @@ Public Class ListesTests
     Public Sub Premier_groupe_une_entree_ouvre_son_modele_avec_son_verbe()
         Cliquer(Principale(), "AutresVarbes")
         Cliquer(MyProject.Forms.PremierGroupeAutres, "AutresVerbes")
-        Dim liste = MyProject.Forms.PremierGroupeAutres2.ListeVerbesC
-        liste.SelectedIndex = liste.Items.IndexOf("chasser  --> chanter   ")
+        Choisir(MyProject.Forms.PremierGroupeAutres2.ListeVerbesC, "chasser  --> chanter   ")
         Assert.Equal("chasser", ModulePremierGroupe.AconjuguerG1)
         Assert.True(MyProject.Forms.PremierGroupeN.Visible)
         Assert.Equal("je chasse", Temps(MyProject.Forms.PremierGroupeN, "present")(0))
         Assert.Equal("chasser", MyProject.Forms.PremierGroupeN.infinitif.Text)
 
-        liste = MyProject.Forms.PremierGroupeAutres2.ListeVerbesMO
-        liste.SelectedIndex = liste.Items.IndexOf("manger --> manger ")
+        Choisir(MyProject.Forms.PremierGroupeAutres2.ListeVerbesMO, "manger --> manger ")
         Assert.True(MyProject.Forms.PremierGroupeGer.Visible)
         Assert.Equal("nous mangeons", Temps(MyProject.Forms.PremierGroupeGer, "present")(3))
 
         ' The blank entry at the end of the F - G list keeps the verb chosen before.
-        liste = MyProject.Forms.PremierGroupeAutres2.ListeVerbesFG
-        liste.SelectedIndex = liste.Items.IndexOf("")
+        Choisir(MyProject.Forms.PremierGroupeAutres2.ListeVerbesFG, "")
         Assert.Equal("manger", ModulePremierGroupe.AconjuguerG1)
     End Sub
 
     <Fact>
     Public Sub Deuxieme_groupe_une_entree_ouvre_finir_avec_son_verbe()
         Cliquer(Principale(), "autresVerbes2")
-        Dim liste = MyProject.Forms.DeuxiemeGroupeAutres.ListeVerbesF
-        liste.SelectedIndex = liste.Items.IndexOf("fleurir ")
+        Choisir(MyProject.Forms.DeuxiemeGroupeAutres.ListeVerbesF, "fleurir ")
         Assert.True(MyProject.Forms.DeuxiemeGroupeN.Visible)
         Assert.Equal("nous fleurissons", Temps(MyProject.Forms.DeuxiemeGroupeN, "present")(3))
         Assert.Equal("fleurir", MyProject.Forms.DeuxiemeGroupeN.infinitif.Text)
@@ -38,8 +34,7 @@ Public Class ListesTests
     <Fact>
     Public Sub Troisieme_groupe_une_entree_ouvre_son_modele_avec_son_verbe()
         Cliquer(Principale(), "TroisiemeCG")
-        Dim liste = MyProject.Forms.TroisiemeGroupeP.ListeVerbesS
-        liste.SelectedIndex = liste.Items.IndexOf("secourir -->  courir")
+        Choisir(MyProject.Forms.TroisiemeGroupeP.ListeVerbesS, "secourir -->  courir")
         Assert.Equal("secourir", ModuleTroisiemeGroupe.Aconjuguer)
         Assert.True(MyProject.Forms.TroisiemeCourir.Visible)
         Assert.Equal("je secours", Temps(MyProject.Forms.TroisiemeCourir, "present")(0))

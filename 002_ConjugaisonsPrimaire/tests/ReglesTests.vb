@@ -4,11 +4,6 @@
 ''' </summary>
 Public Class ReglesTests
 
-    Private Shared Function Choisir(ByVal liste As ComboBox, ByVal entree As String) As ComboBox
-        liste.SelectedIndex = liste.Items.IndexOf(entree)
-        Return liste
-    End Function
-
     <Fact>
     Public Sub J_apostrophe_devant_une_voyelle_a_la_premiere_personne_seulement()
         Cliquer(Principale(), "AutresVarbes")
