@@ -17,7 +17,7 @@ Public Class PremierGroupeCer
         For i = 0 To 2
             ' Only the first person elides je to j', and only when the infinitive starts with one
             ' of the listed letters.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 txt = txt & pronom(6) & vbTab & radi1 & terminaison(i) & vbNewLine
             Else
                 txt = txt & pronom(i) & vbTab & radi1 & terminaison(i) & vbNewLine
@@ -57,7 +57,7 @@ Public Class PremierGroupeCer
         ' so the c keeps its soft sound.
         Dim terminaison() As String = {"çais  ", "çais  ", "çait  ", "cions ", "ciez  ", "çaient"}
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 txt = txt & pronom(6) & vbTab & radi & terminaison(i) & vbNewLine
             Else
                 txt = txt & pronom(i) & vbTab & radi & terminaison(i) & vbNewLine
@@ -81,7 +81,7 @@ Public Class PremierGroupeCer
         Dim txt As String = ""
         Dim terminaison() As String = {"cerai ", "ceras ", "cera  ", "cerons", "cerez ", "ceront"}
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 ' Only an e-ending stem takes è in the future. An é-ending stem keeps
                 ' radical.Text, as in "je rapiécerai".
                 If peser = True Then
@@ -143,7 +143,7 @@ Public Class PremierGroupeCer
         Dim txt As String = ""
         Dim terminaison() As String = {"çai   ", "ças   ", "ça    ", "çâmes ", "çâtes ", "cèrent"}
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 txt = txt & pronom(6) & vbTab & radi & terminaison(i) & vbNewLine
             Else
                 txt = txt & pronom(i) & vbTab & radi & terminaison(i) & vbNewLine
