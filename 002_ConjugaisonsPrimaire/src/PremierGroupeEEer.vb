@@ -1,10 +1,11 @@
 Public Class PremierGroupeEEer
     ''' <summary>
-    ''' Set only in Activated. True when the last e of the stem is its second-to-last letter.
+    ''' Set in Activated and when a verb is picked in Verbes. True when the last e of the stem is its second-to-last letter.
     ''' </summary>
     Dim peser As Boolean  'boolean diphtongue réduite avec é accentué
     Dim radi1, radi2 As String ' diphtongues
     Dim premiereL, derniereL As String  ' lettre variables
+    Dim dernierAconjuguer As String ' dernier verbe chargé depuis AconjuguerG1
     ''' <summary>
     ''' The tabs align the verb column. Index 6, "j' ", is the elided first person and is not part
     ''' of the 0–5 person order.
@@ -256,11 +257,13 @@ Public Class PremierGroupeEEer
     End Sub
 
     ''' <summary>
-    ''' Activated runs each time the form regains focus. This resets every label from AconjuguerG1
-    ''' and replaces any verb picked in Verbes.
+    ''' Activated runs each time the form regains focus. The labels are reloaded from AconjuguerG1
+    ''' only when that verb has changed, so a verb picked in Verbes is kept.
     ''' </summary>
     Private Sub PremierGroupeN_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         Dim chaine, sauv As String
+        If AconjuguerG1 = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = AconjuguerG1
         chaine = AconjuguerG1 'verbe à conjuguer
         ' chaine must hold at least one character, or Substring throws. derniereL is set only
         ' here, so choosing a verb in Verbes keeps the auxiliary chosen at this point.
@@ -306,8 +309,7 @@ Public Class PremierGroupeEEer
         infinitif.Text = Verbes.SelectedItem.ToString.Trim(Chr(32))
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2) 'affichage du radical
         participe.Text = radical.Text & "é" 'affichage du participe passé
-        ' peser and radi2 are not recomputed here, so futur keeps the peser value from the last
-        ' Activated.
+        ' peser and radi2 are recomputed below with the same rules as in Activated.
         premiereL = infinitif.Text.Substring(0, 1) ' récupération de la première lettre
         pos = radical.Text.LastIndexOf("é") ' position du é dans le radical
         sauv = radical.Text.Substring(radical.Text.Length - 1)
@@ -316,5 +318,14 @@ Public Class PremierGroupeEEer
         Else
             radi1 = radical.Text
         End If
+        pos = radical.Text.LastIndexOf("e") ' position du e dans le radical
+        If pos = radical.Text.Length - 2 Then
+            radi2 = radical.Text.Substring(0, pos) & "è" & radical.Text.Substring(pos + 1)
+            peser = True
+        Else
+            peser = False
+            radi2 = radical.Text
+        End If
+        If peser = True Then radi1 = radi2
     End Sub
 End Class
