@@ -24,7 +24,7 @@ Public Class PremierGroupeETerExceptions
         For index = 0 To 5
             ' Only the first person singular changes, using pronom(6) "j'" when the infinitive
             ' begins with one of these letters; the comparison is case-sensitive.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é" Or premiereL = "h") And index = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é" Or premiereL = "h") And index = 0 Then
                 listeConjugations = listeConjugations & pronom(6) & vbTab & radical.Text & suffixe(index) & vbCrLf
             Else
                 listeConjugations = listeConjugations & pronom(index) & vbTab & radical.Text & suffixe(index) & vbCrLf
@@ -60,7 +60,7 @@ Public Class PremierGroupeETerExceptions
 
 
         For index = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é" Or premiereL = "h") And index = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é" Or premiereL = "h") And index = 0 Then
                 listeConjugations = listeConjugations & pronom(6) & vbTab & radical.Text & suffixes(index) & vbCrLf
             Else
                 listeConjugations = listeConjugations & pronom(index) & vbTab & radical.Text & suffixes(index) & vbCrLf
@@ -88,7 +88,7 @@ Public Class PremierGroupeETerExceptions
         Dim listeConjugations As String = ""
 
         For index = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é" Or premiereL = "h") And index = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é" Or premiereL = "h") And index = 0 Then
                 listeConjugations = listeConjugations & pronom(6) & vbTab & radical.Text & suffixes(index) & vbCrLf
             Else
                 listeConjugations = listeConjugations & pronom(index) & vbTab & radical.Text & suffixes(index) & vbCrLf
@@ -141,7 +141,7 @@ Public Class PremierGroupeETerExceptions
         Dim listeConjugations As String = ""
 
         For index = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é" Or premiereL = "h") And index = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é" Or premiereL = "h") And index = 0 Then
                 listeConjugations = listeConjugations & pronom(6) & vbTab & radical.Text & suffixes(index) & vbCrLf
             Else
                 listeConjugations = listeConjugations & pronom(index) & vbTab & radical.Text & suffixes(index) & vbCrLf
