@@ -26,7 +26,7 @@ Public Class PremierGroupeEer
         For i = 0 To 2
             ' Only the first person is elided, and only when the infinitive starts with one of
             ' these letters.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "h" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 conj += pronom(6) + Chr(9) + radi1 + fin(i) + vbCrLf
 
             Else
@@ -66,7 +66,7 @@ Public Class PremierGroupeEer
         Dim conj As String
         conj = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "h" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 conj += pronom(6) + Chr(9) + radical.Text + fin(i) + vbCrLf
             Else
                 conj += pronom(i) + Chr(9) + radical.Text + fin(i) + vbCrLf
@@ -88,7 +88,7 @@ Public Class PremierGroupeEer
         Dim conj As String
         conj = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "h" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 ' When peser is set, radi1 carries the è on all six persons, as in je lèverai and
                 ' nous lèverons.
                 If peser Then
@@ -147,7 +147,7 @@ Public Class PremierGroupeEer
         Dim conj As String
         conj = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "h" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 conj += pronom(6) + Chr(9) + radical.Text + fin(i) + vbCrLf
             Else
                 conj += pronom(i) + Chr(9) + radical.Text + fin(i) + vbCrLf
@@ -314,7 +314,7 @@ Public Class PremierGroupeEer
         fin = radical.Text.Substring(radical.Text.Length - 1)
         ' An é that is second from the end of the stem, or third from the end when the stem does
         ' not end in i, becomes è. For example, céd gives cèd and régl gives règl.
-        If temps = radical.Text.Length - 2 Or (temps = radical.Text.Length - 3 And fin <> "i") Then
+        If temps >= 0 And (temps = radical.Text.Length - 2 Or (temps = radical.Text.Length - 3 And fin <> "i")) Then
             radi1 = radical.Text.Substring(0, temps) + "è" + radical.Text.Substring(temps + 1)
         Else
             radi1 = radical.Text
@@ -360,6 +360,8 @@ Public Class PremierGroupeEer
         End If
         If peser Then
             radi1 = radi2
+        Else
+            radi1 = radical.Text
         End If
     End Sub
 End Class
