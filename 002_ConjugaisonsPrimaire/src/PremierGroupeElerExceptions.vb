@@ -14,7 +14,7 @@ Public Class PremierGroupeElerExceptions
         For i = 0 To 5
             ' When the infinitive starts with one of these letters, the first person takes the
             ' elided pronoun at index 6.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 textetotal = textetotal + pronom(6) + vbTab + radical.Text + terminaison(i) + vbCrLf
             Else
                 textetotal = textetotal + pronom(i) + vbTab + radical.Text + terminaison(i) + vbCrLf
@@ -41,7 +41,7 @@ Public Class PremierGroupeElerExceptions
         Dim textetotal As String = ""
         Dim i As Integer
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 textetotal = textetotal + pronom(6) + vbTab + radical.Text + terminaison(i) + vbCrLf
             Else
                 textetotal = textetotal + pronom(i) + vbTab + radical.Text + terminaison(i) + vbCrLf
@@ -64,7 +64,7 @@ Public Class PremierGroupeElerExceptions
         Dim textetotal As String = ""
         Dim i As Integer
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 textetotal = textetotal + pronom(6) + vbTab + radical.Text + terminaison(i) + vbCrLf
             Else
                 textetotal = textetotal + pronom(i) + vbTab + radical.Text + terminaison(i) + vbCrLf
@@ -106,7 +106,7 @@ Public Class PremierGroupeElerExceptions
         Dim textetotal As String = ""
         Dim i As Integer
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 textetotal = textetotal + pronom(6) + vbTab + radical.Text + terminaison(i) + vbCrLf
             Else
                 textetotal = textetotal + pronom(i) + vbTab + radical.Text + terminaison(i) + vbCrLf
