@@ -1,6 +1,7 @@
 Public Class PremierGroupeGer
     Dim radi1 As String
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 is the elided "j'" used before a vowel or é. Indexes 0 to 5 follow the six persons.
     ''' </summary>
@@ -106,7 +107,10 @@ Public Class PremierGroupeGer
         Dim Fin() As String = {"eai  ", "eas  ", "ea   ", "eâmes", "eâtes", "èrent"}
         Dim resultat As String = ""
         For I = 0 To 5
-            resultat = resultat + pronom(I) + vbTab + radical.Text + Fin(I) + vbCrLf
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
+                resultat = resultat + pronom(6) + vbTab + radical.Text + Fin(I) + vbCrLf
+            Else : resultat = resultat + pronom(I) + vbTab + radical.Text + Fin(I) + vbCrLf
+            End If
         Next I
         Conjugaison.Text = resultat
         Dim posit As Integer = 1
@@ -185,10 +189,12 @@ Public Class PremierGroupeGer
 
 
     ''' <summary>
-    ''' Activated fires each time the form regains focus, so this reloads AconjuguerG1 and replaces
-    ''' any verb picked in Verbes.
+    ''' Activated fires each time the form regains focus; AconjuguerG1 is loaded only when it has
+    ''' changed since the last load, so a verb picked in Verbes is kept.
     ''' </summary>
     Private Sub PremierGroupeGer_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        If AconjuguerG1 = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = AconjuguerG1
         infinitif.Text = AconjuguerG1
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2)
         participe.Text = radical.Text & "é"
