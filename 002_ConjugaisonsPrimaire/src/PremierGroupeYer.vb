@@ -1,5 +1,6 @@
 Public Class PremierGroupeYer
     Dim premiereL As String   'première lettre à conjuguer
+    Dim dernierAconjuguer As String   'dernier verbe préréglé appliqué
     ''' <summary>
     ''' Index 6 is the elided "j'" form and is never reached by the loop counter. The tab counts
     ''' line up the verb column after pronouns of different lengths.
@@ -197,8 +198,10 @@ Public Class PremierGroupeYer
         premiereL = infinitif.Text.Substring(0, 1)
     End Sub
     Private Sub PremierGroupeYer_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' This repeats the derivation in Verbes_SelectedIndexChanged on every activation, so both
-        ' handlers must stay in step.
+        ' This repeats the derivation in Verbes_SelectedIndexChanged whenever the preset verb has
+        ' changed since the last activation, so both handlers must stay in step.
+        If AconjuguerG1 = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = AconjuguerG1
         infinitif.Text = AconjuguerG1
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text & "yé"
