@@ -262,11 +262,18 @@ Public Class TroisiemeBoire
 
     End Sub
 
+    ''' <summary>
+    ''' Last value of Aconjuguer applied on activation.
+    ''' </summary>
+    Dim dernierAconjuguer As String
+
     Private Sub TroisiemeBoire_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
-        ' Activated fires each time the form regains focus. So returning to this window replaces a
-        ' verb picked in Verbes with Aconjuguer and recomputes the stem, participle and first
-        ' letter.
+        ' Activated fires each time the form regains focus. Aconjuguer is applied only when it
+        ' differs from the last value applied, so a verb picked in Verbes is kept on return; a
+        ' new value recomputes the stem, participle and first letter.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer : radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 4)
         participe.Text = radical.Text + "u"
         premiereL = infinitif.Text.Substring(0, 1)
