@@ -1,5 +1,6 @@
 Public Class TroisiemeBouillir
 	Dim premiereL As String
+	Dim dernierAconjuguer As String
 	''' <summary>
 	''' Index 6 is the elided first person, used instead of index 0 before a vowel. The tabs keep
 	''' the verb column aligned, and the longer "il, elle, on " needs none.
@@ -12,7 +13,7 @@ Public Class TroisiemeBouillir
 		Do While i <= 5
 			' Uses "j'" only for the first person and only when the infinitive starts with one of
 			' the listed characters.
-			If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+			If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
 				ligne = ligne & pronom(6) & vbTab & radical.Text & pronom1(i) & vbCrLf
 			Else
 				ligne = ligne & pronom(i) & vbTab & radical.Text & pronom1(i) & vbCrLf
@@ -41,7 +42,7 @@ Public Class TroisiemeBouillir
 		Dim ligne As String = ""
 		Dim i As Integer = 0
 		Do While i <= 5
-			If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+			If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
 				ligne = ligne & pronom(6) & vbTab & radical.Text & pronom1(i) & vbCrLf
 			Else
 				ligne = ligne & pronom(i) & vbTab & radical.Text & pronom1(i) & vbCrLf
@@ -69,7 +70,7 @@ Public Class TroisiemeBouillir
 		Dim ligne As String = ""
 		Dim i As Integer = 0
 		Do While i <= 5
-			If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+			If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
 				ligne = ligne & pronom(6) & vbTab & radical.Text & pronom1(i) & vbCrLf
 			Else
 				ligne = ligne & pronom(i) & vbTab & radical.Text & pronom1(i) & vbCrLf
@@ -118,7 +119,7 @@ Public Class TroisiemeBouillir
 		Dim pronom1() As String = {"illis   ", "illis   ", "illit   ", "illîmes ", "illîtes ", "illirent"}
 		Dim r As String = (radical.Text.Substring(0, Len(radical.Text) - 1))
 		Do While i <= 5
-			If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+			If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
 				ligne = ligne & pronom(6) & vbTab & radical.Text & pronom1(i) & vbCrLf
 			Else
 				ligne = ligne & pronom(i) & vbTab & radical.Text & pronom1(i) & vbCrLf
@@ -207,8 +208,10 @@ Public Class TroisiemeBouillir
 	End Sub
 
 	Private Sub TroisiemeBouillir_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
-		' Activated fires each time the window regains focus. Each time, it replaces the verb
-		' picked in Verbes with ModuleTroisiemeGroupe.Aconjuguer.
+		' Activated fires each time the window regains focus. The verb picked in Verbes is
+		' replaced only when ModuleTroisiemeGroupe.Aconjuguer has changed since last applied.
+		If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+		dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
 		Me.infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
 		Dim r As String = (infinitif.Text.Substring(0, Len(infinitif.Text) - 5))
 		radical.Text = r
