@@ -1,5 +1,6 @@
 Public Class TroisiemeConclure
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 is the elided form used only for "je". The tabs line up the verb column after
     ''' pronouns of different lengths.
@@ -195,6 +196,8 @@ Public Class TroisiemeConclure
     End Sub
 
     Private Sub TroisiemeConclure_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         ' This is the same derivation as for a list choice, so the stem, participle and first
         ' letter stay consistent.
