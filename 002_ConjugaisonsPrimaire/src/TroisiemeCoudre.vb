@@ -2,6 +2,7 @@ Public Class TroisiemeCoudre
 
     ' Déclaration des variables
     Dim premiereL As String
+    Dim dernierAconjuguer As String
 
     ''' <summary>
     ''' Indices 0 to 5 follow the person order of every ending array. Index 6 is the elided first
@@ -26,7 +27,7 @@ Public Class TroisiemeCoudre
         Do
             ' Only the first person is elided, and only when the stored first letter of the
             ' infinitive is in this list.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 Phrase = Phrase + pronom(6) + Chr(9) + radical.Text + presentC(i) + Chr(13) + Chr(10)
             Else
                 Phrase = Phrase + pronom(i) + Chr(9) + radical.Text + presentC(i) + Chr(13) + Chr(10)
@@ -61,7 +62,7 @@ Public Class TroisiemeCoudre
         Phrase = ""
         i = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 Phrase = Phrase + pronom(6) + Chr(9) + radical.Text + imparfaitC(i) + Chr(13) + Chr(10)
             Else
                 Phrase = Phrase + pronom(i) + Chr(9) + radical.Text + imparfaitC(i) + Chr(13) + Chr(10)
@@ -92,7 +93,7 @@ Public Class TroisiemeCoudre
         Phrase = ""
         i = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 Phrase = Phrase + pronom(6) + Chr(9) + radical.Text + futurC(i) + Chr(13) + Chr(10)
             Else
                 Phrase = Phrase + pronom(i) + Chr(9) + radical.Text + futurC(i) + Chr(13) + Chr(10)
@@ -150,7 +151,7 @@ Public Class TroisiemeCoudre
         Phrase = ""
         i = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 Phrase = Phrase + pronom(6) + Chr(9) + radical.Text + passeSimpleC(i) + Chr(13) + Chr(10)
             Else
                 Phrase = Phrase + pronom(i) + Chr(9) + radical.Text + passeSimpleC(i) + Chr(13) + Chr(10)
@@ -262,8 +263,10 @@ Public Class TroisiemeCoudre
     End Sub
 
     Private Sub TroisiemeCoudre_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' Activated fires each time the form regains focus. This resets the verb to Aconjuguer and
-        ' replaces any choice made in the list.
+        ' Activated fires each time the form regains focus. The verb is set to Aconjuguer only
+        ' when Aconjuguer has changed, so a choice made in the list is kept.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text + "su"
