@@ -13,7 +13,7 @@ Public Class TroisiemeCourir
         Do
             ' Only the first person singular (i = 0) takes the elided pronoun. The others always
             ' use their own entry.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 resultat = resultat & pronom(6) & vbTab & radical.Text & terminaison(i) & vbNewLine
             Else
                 resultat = resultat & pronom(i) & vbTab & radical.Text & terminaison(i) & vbNewLine
@@ -42,7 +42,7 @@ Public Class TroisiemeCourir
         Dim resultat As String = ""
         Dim i As Integer = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 resultat = resultat & pronom(6) & vbTab & radical.Text & terminaison(i) & vbNewLine
             Else
                 resultat = resultat & pronom(i) & vbTab & radical.Text & terminaison(i) & vbNewLine
@@ -66,7 +66,7 @@ Public Class TroisiemeCourir
         Dim resultat As String = ""
         Dim i As Integer = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 resultat = resultat & pronom(6) & vbTab & radical.Text & terminaison(i) & vbNewLine
             Else
                 resultat = resultat & pronom(i) & vbTab & radical.Text & terminaison(i) & vbNewLine
@@ -110,7 +110,7 @@ Public Class TroisiemeCourir
         Dim resultat As String = ""
         Dim i As Integer = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 resultat = resultat & pronom(6) & vbTab & radical.Text & terminaison(i) & vbNewLine
             Else
                 resultat = resultat & pronom(i) & vbTab & radical.Text & terminaison(i) & vbNewLine
