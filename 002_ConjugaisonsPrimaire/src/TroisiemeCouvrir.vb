@@ -5,6 +5,7 @@
 Public Class TroisiemeCouvrir
 
     Private premiereL As String
+    Private dernierAconjuguer As String
     ''' <summary>
     ''' Tabs line the forms up in one column, and "il, elle, on " is long enough to need none. Index
     ''' 6 is the elided "j'" form used in place of index 0.
@@ -206,8 +207,10 @@ Public Class TroisiemeCouvrir
     End Sub
 
     Private Sub TroisiemeCouvrir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Activated fires every time the window regains focus, so this resets the verb to
-        ' Aconjuguer and replaces any choice made in Verbes.
+        ' Activated fires every time the window regains focus, so the verb is reset to
+        ' Aconjuguer only when that value differs from the one last applied here.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text & "ert"
