@@ -24,7 +24,7 @@ Public Class TroisiemeCraindre
 
             ' Only the first person (a = 0) takes the elided pronoun, and only when premiereL
             ' matches one of the listed letters; every other row uses pronom(a).
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And a = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And a = 0 Then
 
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(a) & vbCrLf
 
@@ -78,7 +78,7 @@ Public Class TroisiemeCraindre
 
         While a <= 5
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And a = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And a = 0 Then
 
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(a) & vbCrLf
 
@@ -124,7 +124,7 @@ Public Class TroisiemeCraindre
 
         While a <= 5
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And a = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And a = 0 Then
 
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(a) & vbCrLf
 
@@ -206,7 +206,7 @@ Public Class TroisiemeCraindre
         a = 0
         While a <= 5
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And a = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And a = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(a) & vbCrLf
             Else
                 texte = texte & pronom(a) & vbTab & radical.Text & terminaison(a) & vbCrLf
