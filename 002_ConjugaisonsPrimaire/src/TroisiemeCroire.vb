@@ -19,7 +19,7 @@ Public Class TroisiemeCroire
         Do
             ' Only the first person singular elides, so the letter test is combined with i = 0.
             ' premiereL is set only in Activated.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 k = k & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
 
             Else
@@ -54,7 +54,7 @@ Public Class TroisiemeCroire
         k = ""
         i = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 k = k & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
                 k = k & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
@@ -84,7 +84,7 @@ Public Class TroisiemeCroire
         k = ""
         i = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 k = k & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
                 k = k & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
@@ -140,7 +140,7 @@ Public Class TroisiemeCroire
         k = ""
         i = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 ' Simple past endings go straight onto the full stem, so "cr" & "us" gives "crus".
                 k = k & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
