@@ -1,6 +1,7 @@
 Public Class TroisiemeDevoir
 
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 is the elided "j'", used only for the first person singular before a vowel. The tab
     ''' counts differ so the verbs line up in one column.
@@ -209,6 +210,8 @@ Public Class TroisiemeDevoir
 
     Private Sub TroisiemeDevoir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles MyBase.Activated
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 5)
         participe.Text = radical.Text & "û"
