@@ -1,6 +1,7 @@
 Public Class TroisiemeEcrire
 
     Dim premiereL As String 'ajout du 10/02/2008
+    Dim dernierAconjuguer As String
     Dim pronom(6) As String
     Sub New()
 
@@ -287,10 +288,13 @@ Public Class TroisiemeEcrire
 
 
     ''' <summary>
-    ''' Activated runs every time the window gets focus again, so it resets all three labels to
-    ''' ModuleTroisiemeGroupe.Aconjuguer. This replaces any verb picked earlier in the list.
+    ''' Activated runs every time the window gets focus again. It sets all three labels from
+    ''' ModuleTroisiemeGroupe.Aconjuguer only when that value has changed since it was last applied,
+    ''' so a verb picked in the list is kept.
     ''' </summary>
     Private Sub TroisiemeEcrire_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2)
         participe.Text = radical.Text & "t"
