@@ -24,7 +24,7 @@ Public Class TroisiemeLuire
         Do
             ' Only the first row (i = 0) can take the elided pronoun. The other rows always use
             ' pronom(i).
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 phraseConjuguee = phraseConjuguee & pronom(6) & ControlChars.Tab + radical.Text & terminaisons(i) & ControlChars.CrLf
             Else
                 phraseConjuguee = phraseConjuguee & pronom(i) & ControlChars.Tab + radical.Text & terminaisons(i) & ControlChars.CrLf
@@ -53,7 +53,7 @@ Public Class TroisiemeLuire
         ' Padded to seven characters to match the seven-character highlight.
         terminaisons = {"isais  ", "isais  ", "isait  ", "isions ", "isiez  ", "isaient"}
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 phraseConjuguee = phraseConjuguee & pronom(6) & ControlChars.Tab + radical.Text & terminaisons(i) & ControlChars.CrLf
             Else
                 phraseConjuguee = phraseConjuguee & pronom(i) & ControlChars.Tab + radical.Text & terminaisons(i) & ControlChars.CrLf
@@ -77,7 +77,7 @@ Public Class TroisiemeLuire
         Dim i As Integer = 0
         terminaisons = {"irai ", "iras ", "ira  ", "irons", "irez ", "iront"}
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 phraseConjuguee = phraseConjuguee & pronom(6) & ControlChars.Tab + radical.Text & terminaisons(i) & ControlChars.CrLf
             Else
                 phraseConjuguee = phraseConjuguee & pronom(i) & ControlChars.Tab + radical.Text & terminaisons(i) & ControlChars.CrLf
@@ -126,7 +126,7 @@ Public Class TroisiemeLuire
         ' Padded to seven characters to match the seven-character highlight.
         terminaisons = {"isis   ", "isis   ", "isit   ", "isîmes ", "isîtes ", "isirent"}
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 phraseConjuguee = phraseConjuguee & pronom(6) & ControlChars.Tab + radical.Text & terminaisons(i) & ControlChars.CrLf
             Else
                 phraseConjuguee = phraseConjuguee & pronom(i) & ControlChars.Tab + radical.Text & terminaisons(i) & ControlChars.CrLf
