@@ -10,6 +10,11 @@ Public Class TroisiemePlaire
     ''' for row 0 only.
     ''' </summary>
     Dim pronom() As String = {"je 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	", "j' 		"}
+    ''' <summary>
+    ''' Value of Aconjuguer last loaded on activation, so a later activation keeps the verb picked
+    ''' in Verbes.
+    ''' </summary>
+    Dim dernierAconjuguer As String
 
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
         ' Every ending is padded to six characters so the highlight loop below can select a fixed
@@ -182,10 +187,12 @@ Public Class TroisiemePlaire
     End Sub
 
     ''' <summary>
-    ''' Activated fires every time the form regains focus, so a verb picked in Verbes is replaced by
-    ''' Aconjuguer on return.
+    ''' Activated fires every time the form regains focus; Aconjuguer is loaded only when it differs
+    ''' from the value last loaded, so a verb picked in Verbes is kept on return.
     ''' </summary>
     Private Sub TroisiemePlaire_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 4)
         participe.Text = radical.Text & "u"
