@@ -17,7 +17,7 @@ Public Class TroisiemePrendre
             ' Only the first person takes the elided pronom(6), and only when the infinitive
             ' starts with one of the listed characters. For example, "apprendre" gives "j'
             ' apprends".
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And m = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And m = 0 Then
                 'Des exceptions selon les différents temps, que je n'ai pas inclues dans les déclarations pour me reserver plus de marge de manoeuvre
                 conjug = conjug & pronom(6) & vbTab & radical.Text & ending(m) & vbCrLf
             Else
@@ -50,7 +50,7 @@ Public Class TroisiemePrendre
         Dim conjug As String = ""
         Dim m As Integer
         For m = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And m = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And m = 0 Then
                 conjug = conjug & pronom(6) & vbTab & radical.Text & ending(m) & vbCrLf
             Else
                 conjug = conjug & pronom(m) & vbTab & radical.Text & ending(m) & vbCrLf
@@ -75,7 +75,7 @@ Public Class TroisiemePrendre
         Dim conjug As String = ""
         Dim m As Integer
         For m = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And m = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And m = 0 Then
                 conjug = conjug & pronom(6) & vbTab & radical.Text & ending(m) & vbCrLf
             Else
                 conjug = conjug & pronom(m) & vbTab & radical.Text & ending(m) & vbCrLf
@@ -123,7 +123,7 @@ Public Class TroisiemePrendre
         Dim conjug As String = ""
         Dim m As Integer
         For m = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And m = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And m = 0 Then
                 conjug = conjug & pronom(6) & vbTab & radical.Text & ending(m) & vbCrLf
             Else
                 conjug = conjug & pronom(m) & vbTab & radical.Text & ending(m) & vbCrLf
