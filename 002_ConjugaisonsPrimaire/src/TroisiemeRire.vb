@@ -17,7 +17,7 @@ Public Class TroisiemeRire
         For i = 0 To 5
             ' Only the first row switches to pronom(6), and only when premiereL is one of the
             ' listed characters.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 participeZero += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             Else
                 participeZero += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
@@ -46,7 +46,7 @@ Public Class TroisiemeRire
         Dim terminaisons() As String
         terminaisons = New String(5) {"iais  ", "iais  ", "iait  ", "iions ", "iiez  ", "iaient"}
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 participeZero += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             Else
                 participeZero += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
@@ -72,7 +72,7 @@ Public Class TroisiemeRire
         Dim terminaisons() As String
         terminaisons = New String(5) {"irai ", "iras ", "ira  ", "irons", "irez ", "iront"}
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 participeZero += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             Else
                 participeZero += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
@@ -120,7 +120,7 @@ Public Class TroisiemeRire
         terminaisons = New String(5) {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
         participeZero = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 participeZero += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             Else
                 participeZero += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
