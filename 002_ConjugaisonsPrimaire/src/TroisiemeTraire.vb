@@ -1,5 +1,6 @@
 Public Class TroisiemeTraire
     Dim premiereL As String 'Cette variable contiendra la premiere lettre de l'infinitif
+    Dim dernierAconjuguer As String 'Dernier verbe reçu du menu principal
     ''' <summary>
     ''' Entries 0 to 5 follow person order; entry 6, "j' ", only replaces "je" before a vowel. Tabs
     ''' pad the short pronouns so the stems line up; "il, elle, on " is long enough without one.
@@ -187,10 +188,12 @@ Public Class TroisiemeTraire
 
 
     ''' <summary>
-    ''' Activated fires each time the form regains focus, so these four fields are rebuilt from
-    ''' Aconjuguer every time, replacing any verb picked in the list.
+    ''' Activated fires each time the form regains focus; these four fields are rebuilt from
+    ''' Aconjuguer only when it differs from the verb last taken from the menu.
     ''' </summary>
     Private Sub TroisiemeTraire_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer ' On initialise l'infinitif avec le verbe que l'utilisateur a sélectionné a partir du menu principal
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3) ' On extrais le radical de l'infinitif de la longueur de l'infinitif - la terminaison 
         participe.Text = radical.Text & "it" ' On ajoute "it" au radical pour avoir le participe passé.
