@@ -14,6 +14,10 @@ Public Class TroisiemeVenir
     ''' Tabs keep the verb forms in one column; index 6 is the elided form used before a vowel.
     ''' </summary>
     Dim pronom() As String = {"je " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab, "j' " & vbTab & vbTab}
+    ''' <summary>
+    ''' Value of Aconjuguer last applied by the activation handler.
+    ''' </summary>
+    Dim dernierAconjuguer As String
 
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
         ' Every ending is padded to 7 characters so the colouring loop below can use one fixed
@@ -244,9 +248,11 @@ Public Class TroisiemeVenir
 
     ''' <summary>
     ''' This repeats the derivation above for Aconjuguer. Activated fires each time the form becomes
-    ''' active, so it can overwrite a verb chosen in the combo box.
+    ''' active, so the derivation only runs when Aconjuguer has changed since it was last applied.
     ''' </summary>
     Private Sub TroisiemeVenir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         Dim verbeChoisi As String = Aconjuguer
         derniereL = verbeChoisi.Substring(Len(verbeChoisi) - 1, 1)
         If derniereL = "*" Then
