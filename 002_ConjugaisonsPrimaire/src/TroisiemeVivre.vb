@@ -1,6 +1,7 @@
 Option Explicit On
 Public Class TroisiemeVivre
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Entries 0 and 6 are both 5 characters before the extra tab, so using the elided "j'" leaves
     ''' the highlight offsets unchanged. The tabs line the stems up in one column.
@@ -214,7 +215,9 @@ Public Class TroisiemeVivre
 
     Private Sub TroisiemeVivre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Activated runs every time the window regains focus, not only the first time. So the
-        ' labels are reset to Aconjuguer, replacing any verb picked from the list.
+        ' labels are reset to Aconjuguer only when it differs from the value last applied.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 4)
         participe.Text = radical.Text & "écu"
