@@ -6,6 +6,7 @@
 Public Class TroisiemeVouloir
 
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' The tabs pad each pronoun so the verb forms line up in one column. Index 6 is the elided
     ''' first person.
@@ -249,10 +250,12 @@ Public Class TroisiemeVouloir
     End Sub
 
     ''' <summary>
-    ''' This runs each time the window is activated and resets everything from Aconjuguer, so a verb
-    ''' picked in Verbes is replaced when the window regains focus.
+    ''' This runs each time the window is activated and resets everything from Aconjuguer only when
+    ''' Aconjuguer has changed, so a verb picked in Verbes is kept when the window regains focus.
     ''' </summary>
     Private Sub TroisiemeVouloir_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         ''Change le texte affiché pour l'infinitif ainsi que le radical (infinitif - "ouloir" > "v")
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 6)
