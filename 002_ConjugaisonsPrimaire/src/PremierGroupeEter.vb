@@ -17,7 +17,7 @@ Public Class PremierGroupeEter
         For k = 0 To 5
             ' The first person switches to the elided pronoun when the verb's first letter is one
             ' of those listed. The comparison is case-sensitive.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else
                 texte = texte & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
@@ -50,7 +50,7 @@ Public Class PremierGroupeEter
 
         For k = 0 To 5
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else
                 texte = texte & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
@@ -82,7 +82,7 @@ Public Class PremierGroupeEter
         Dim texte As String = ""
 
         For k = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else
                 texte = texte & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
@@ -140,7 +140,7 @@ Public Class PremierGroupeEter
         Dim texte As String = ""
 
         For k = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else
                 texte = texte & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf

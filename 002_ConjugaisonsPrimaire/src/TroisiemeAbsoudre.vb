@@ -16,7 +16,7 @@ Partial Public Class TroisiemeAbsoudre
         For i = 0 To 5
             ' Only the first person singular is elided, and only the infinitive's first letter is
             ' tested.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
                 texte = texte & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
@@ -42,7 +42,7 @@ Partial Public Class TroisiemeAbsoudre
         Dim terminaison() As String = {"lvais  ", "lvais  ", "lvait  ", "lvions ", "lviez  ", "lvaient"}
         Dim texte As String = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
                 texte = texte & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
@@ -64,7 +64,7 @@ Partial Public Class TroisiemeAbsoudre
         Dim terminaison() As String = {"udrai ", "udras ", "udra  ", "udrons", "udrez ", "udront"}
         Dim texte As String = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
                 texte = texte & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf

@@ -21,7 +21,7 @@ Public Class TroisiemeAcquerir
 
             ' Only on the first line, a first letter from this list swaps in the elided pronoun
             ' pronom(6).
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
 
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
 
@@ -67,7 +67,7 @@ Public Class TroisiemeAcquerir
 
         Do
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
 
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
 
@@ -107,7 +107,7 @@ Public Class TroisiemeAcquerir
 
         Do
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
 
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
 
@@ -179,7 +179,7 @@ Public Class TroisiemeAcquerir
 
         Do
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
 
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
 

@@ -16,7 +16,7 @@ Public Class TroisiemeAssaillir
         For i = 0 To 5
             ' When premiereL is one of the listed letters, row 0 gets pronom(6), so "je" becomes
             ' "j'".
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 sResult = sResult & pronom(6) & vbTab & radical.Text & terminaisons(i) & vbCrLf
             Else
                 sResult = sResult & pronom(i) & vbTab & radical.Text & terminaisons(i) & vbCrLf
@@ -48,7 +48,7 @@ Public Class TroisiemeAssaillir
 
         sResult = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 sResult = sResult & pronom(6) & vbTab & radical.Text & terminaisons(i) & vbCrLf
             Else
                 sResult = sResult & pronom(i) & vbTab & radical.Text & terminaisons(i) & vbCrLf
@@ -78,7 +78,7 @@ Public Class TroisiemeAssaillir
         sResult = ""
 
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 sResult = sResult & pronom(6) & vbTab & radical.Text & terminaisons(i) & vbCrLf
             Else
                 sResult = sResult & pronom(i) & vbTab & radical.Text & terminaisons(i) & vbCrLf
@@ -130,7 +130,7 @@ Public Class TroisiemeAssaillir
 
         sResult = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 sResult = sResult & pronom(6) & vbTab & radical.Text & terminaisons(i) & vbCrLf
             Else
                 sResult = sResult & pronom(i) & vbTab & radical.Text & terminaisons(i) & vbCrLf

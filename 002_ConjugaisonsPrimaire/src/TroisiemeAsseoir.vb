@@ -15,7 +15,7 @@ Public Class TroisiemeAsseoir
         For index = 0 To 5
             ' Only the first-person line can take the elided pronoun. The other persons always use
             ' pronom(index).
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And index = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And index = 0 Then
                 sortie = sortie & pronom(6) & vbTab & radical.Text & terminaison(index) & vbCrLf
             Else
                 sortie = sortie & pronom(index) & vbTab & radical.Text & terminaison(index) & vbCrLf
@@ -43,7 +43,7 @@ Public Class TroisiemeAsseoir
         Dim terminaison() As String = {"oyais  ", "oyais  ", "oyait  ", "oyions ", "oyiez  ", "oyaient"}
         sortie = ""
         For index = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And index = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And index = 0 Then
                 sortie = sortie & pronom(6) & vbTab & radical.Text & terminaison(index) & vbCrLf
             Else
                 sortie = sortie & pronom(index) & vbTab & radical.Text & terminaison(index) & vbCrLf
@@ -67,7 +67,7 @@ Public Class TroisiemeAsseoir
         Dim terminaison() As String = {"oirai ", "oiras ", "oira  ", "oirons", "oirez ", "oiront"}
         sortie = ""
         For index = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And index = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And index = 0 Then
                 sortie = sortie & pronom(6) & vbTab & radical.Text & terminaison(index) & vbCrLf
             Else
                 sortie = sortie & pronom(index) & vbTab & radical.Text & terminaison(index) & vbCrLf
@@ -116,7 +116,7 @@ Public Class TroisiemeAsseoir
         Dim terminaison() As String = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
         sortie = ""
         For index = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And index = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And index = 0 Then
                 sortie = sortie & pronom(6) & vbTab & radical.Text & terminaison(index) & vbCrLf
             Else
                 sortie = sortie & pronom(index) & vbTab & radical.Text & terminaison(index) & vbCrLf

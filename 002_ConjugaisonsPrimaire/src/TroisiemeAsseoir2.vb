@@ -26,7 +26,7 @@ Public Class TroisiemeAsseoir2
         j = 0
         While j <= 5
             ' Only the first person singular takes the elided pronoun.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
                 a = a & pronom(6) & vbTab & radical.Text & terminaison(j) & vbNewLine
             Else
                 a = a & pronom(j) & vbTab & radical.Text & terminaison(j) & vbNewLine
@@ -60,7 +60,7 @@ Public Class TroisiemeAsseoir2
         a = ""
         j = 0
         While j <= 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
                 a = a & pronom(6) & vbTab & radical.Text & terminaison(j) & vbNewLine
             Else
                 a = a & pronom(j) & vbTab & radical.Text & terminaison(j) & vbNewLine
@@ -89,7 +89,7 @@ Public Class TroisiemeAsseoir2
         a = ""
         j = 0
         While j <= 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
                 a = a & pronom(6) & vbTab & radical.Text & terminaison(j) & vbNewLine
             Else
                 a = a & pronom(j) & vbTab & radical.Text & terminaison(j) & vbNewLine
@@ -145,7 +145,7 @@ Public Class TroisiemeAsseoir2
         a = ""
         j = 0
         While j <= 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
                 a = a & pronom(6) & vbTab & radical.Text & terminaison(j) & vbNewLine
             Else
                 a = a & pronom(j) & vbTab & radical.Text & terminaison(j) & vbNewLine

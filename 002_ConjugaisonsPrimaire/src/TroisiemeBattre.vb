@@ -16,7 +16,7 @@ Public Class TroisiemeBattre
         For I = 0 To 5
             ' Elision applies only to the first person, and only when the infinitive starts with
             ' one of the letters tested here.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             Else
                 texte = texte & pronom(I) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
@@ -51,7 +51,7 @@ Public Class TroisiemeBattre
         Dim I As Integer
 
         For I = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             Else
                 texte = texte & pronom(I) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
@@ -80,7 +80,7 @@ Public Class TroisiemeBattre
         Dim I As Integer
 
         For I = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             Else
                 texte = texte & pronom(I) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
@@ -136,7 +136,7 @@ Public Class TroisiemeBattre
         texte = ""
 
         For I = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And I = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine
             Else
                 texte = texte & pronom(I) & ControlChars.Tab & radical.Text & terminaison(I) & ControlChars.NewLine

@@ -25,7 +25,7 @@ Public Class TroisiemeBoire
         Do
             ' When the infinitive starts with a listed letter, the first row uses pronom(6). For
             ' "emboire" this gives "j'" instead of "je".
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 str = str + pronom(6) + vbTab + radical.Text + t(i) + vbNewLine
             Else
                 str = str + pronom(i) + vbTab + radical.Text + t(i) + vbNewLine
@@ -59,7 +59,7 @@ Public Class TroisiemeBoire
         str = "" : i = 0
 
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 str = str + pronom(6) + vbTab + radical.Text + t(i) + vbNewLine
             Else
                 str = str + pronom(i) + vbTab + radical.Text + t(i) + vbNewLine
@@ -91,7 +91,7 @@ Public Class TroisiemeBoire
         str = "" : i = 0
 
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 str = str + pronom(6) + vbTab + radical.Text + t(i) + vbNewLine
             Else
                 str = str + pronom(i) + vbTab + radical.Text + t(i) + vbNewLine
@@ -151,7 +151,7 @@ Public Class TroisiemeBoire
 
 
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 str = str + pronom(6) + vbTab + radical.Text + t(i) + vbNewLine
             Else
                 str = str + pronom(i) + vbTab + radical.Text + t(i) + vbNewLine

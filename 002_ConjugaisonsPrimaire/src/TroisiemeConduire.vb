@@ -20,7 +20,7 @@ Public Class TroisiemeConduire
         STR = ""
         For i = 0 To 5
             'si verbe commence par a,e,i,o,u,é
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 STR = STR & pronom(6) & vbTab & radical.Text & Terminaison(i) & vbNewLine
             Else
                 STR = STR & pronom(i) & vbTab & radical.Text & Terminaison(i) & vbNewLine
@@ -52,7 +52,7 @@ Public Class TroisiemeConduire
         STR = ""
         For i = 0 To 5
             'si verbe commence par a,e,i,o,u,é
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 STR = STR & pronom(6) & vbTab & radical.Text & Terminaison(i) & vbNewLine
             Else
                 STR = STR & pronom(i) & vbTab & radical.Text & Terminaison(i) & vbNewLine
@@ -79,7 +79,7 @@ Public Class TroisiemeConduire
         STR = ""
         For i = 0 To 5
             'si verbe commence par a,e,i,o,u,é
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 STR = STR & pronom(6) & vbTab & radical.Text & Terminaison(i) & vbNewLine
             Else
                 STR = STR & pronom(i) & vbTab & radical.Text & Terminaison(i) & vbNewLine
@@ -132,7 +132,7 @@ Public Class TroisiemeConduire
         STR = ""
         For i = 0 To 5
             'si verbe commence par a,e,i,o,u,é
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 STR = STR & pronom(6) & vbTab & radical.Text & Terminaison(i) & vbNewLine
             Else
                 STR = STR & pronom(i) & vbTab & radical.Text & Terminaison(i) & vbNewLine

@@ -20,7 +20,7 @@ Public Class TroisiemeConnaitre
     For i = 0 To 5
       ' Only the first person singular (i = 0) changes, from "je" to "j'", depending on the first
       ' letter of the verb.
-      If ((premiereL = "a") Or (premiereL = "e") Or (premiereL = "i") Or (premiereL = "0") Or (premiereL = "u") Or (premiereL = "é")) And i = 0 Then
+      If ((premiereL = "a") Or (premiereL = "e") Or (premiereL = "i") Or (premiereL = "o") Or (premiereL = "u") Or (premiereL = "é")) And i = 0 Then
         Conjug = Conjug & pronom(6) & vbTab & radical.Text & verb(i) & vbCrLf
       Else
         Conjug = Conjug & pronom(i) & vbTab & radical.Text & verb(i) & vbCrLf
@@ -51,7 +51,7 @@ Public Class TroisiemeConnaitre
     Dim i As Integer
     Conjug = ""
     For i = 0 To 5
-      If ((premiereL = "a") Or (premiereL = "e") Or (premiereL = "i") Or (premiereL = "0") Or (premiereL = "u") Or (premiereL = "é")) And i = 0 Then
+      If ((premiereL = "a") Or (premiereL = "e") Or (premiereL = "i") Or (premiereL = "o") Or (premiereL = "u") Or (premiereL = "é")) And i = 0 Then
         Conjug = Conjug & pronom(6) & vbTab & radical.Text & verb(i) & vbCrLf
       Else
         Conjug = Conjug & pronom(i) & vbTab & radical.Text & verb(i) & vbCrLf
@@ -78,7 +78,7 @@ Public Class TroisiemeConnaitre
     Dim i As Integer
     Conjug = ""
     For i = 0 To 5
-      If ((premiereL = "a") Or (premiereL = "e") Or (premiereL = "i") Or (premiereL = "0") Or (premiereL = "u") Or (premiereL = "é")) And i = 0 Then
+      If ((premiereL = "a") Or (premiereL = "e") Or (premiereL = "i") Or (premiereL = "o") Or (premiereL = "u") Or (premiereL = "é")) And i = 0 Then
         Conjug = Conjug & pronom(6) & vbTab & radical.Text & verb(i) & vbCrLf
       Else
         Conjug = Conjug & pronom(i) & vbTab & radical.Text & verb(i) & vbCrLf
@@ -127,7 +127,7 @@ Public Class TroisiemeConnaitre
     Dim i As Integer
     Conjug = ""
     For i = 0 To 5
-      If ((premiereL = "a") Or (premiereL = "e") Or (premiereL = "i") Or (premiereL = "0") Or (premiereL = "u") Or (premiereL = "é")) And i = 0 Then
+      If ((premiereL = "a") Or (premiereL = "e") Or (premiereL = "i") Or (premiereL = "o") Or (premiereL = "u") Or (premiereL = "é")) And i = 0 Then
         Conjug = Conjug & pronom(6) & vbTab & radical.Text & verb(i) & vbCrLf
       Else
         Conjug = Conjug & pronom(i) & vbTab & radical.Text & verb(i) & vbCrLf

@@ -18,7 +18,7 @@ Public Class TroisiemeCroitre
         For t As Integer = 0 To 5
             ' Only the first-person row switches to "j'", and only when premiereL is one of the
             ' listed letters.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And t = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And t = 0 Then
                 Res = Res & pronom(6) & vbTab & radical.Text & term(t) & vbCrLf
             Else
                 Res = Res & pronom(t) & vbTab & radical.Text & term(t) & vbCrLf
@@ -49,7 +49,7 @@ Public Class TroisiemeCroitre
         term = New String() {"oissais  ", "oissais  ", "oissait  ", "oissions ", "oissiez  ", "oissaient"}
         Res = ""
         For t As Integer = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And t = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And t = 0 Then
                 Res = Res & pronom(6) & vbTab & radical.Text & term(t) & vbCrLf
             Else
                 Res = Res & pronom(t) & vbTab & radical.Text & term(t) & vbCrLf
@@ -75,7 +75,7 @@ Public Class TroisiemeCroitre
         term = New String() {"oîtrai ", "oîtras ", "oîtra  ", "oîtrons", "oîtrez ", "oîtront"}
         Res = ""
         For t As Integer = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And t = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And t = 0 Then
                 Res = Res & pronom(6) & vbTab & radical.Text & term(t) & vbCrLf
             Else
                 Res = Res & pronom(t) & vbTab & radical.Text & term(t) & vbCrLf
@@ -123,7 +123,7 @@ Public Class TroisiemeCroitre
         term = New String() {"ûs   ", "ûs   ", "ût   ", "ûmes ", "ûtes ", "ûrent"}
         Res = ""
         For t As Integer = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And t = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And t = 0 Then
                 Res = Res & pronom(6) & vbTab & radical.Text & term(t) & vbCrLf
             Else
                 Res = Res & pronom(t) & vbTab & radical.Text & term(t) & vbCrLf

@@ -23,7 +23,7 @@ Public Class TroisiemeCueillir
 
             ' Before one of the listed first letters, only the first person switches to the elided
             ' "j' " of pronom(6).
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 a = a + pronom(6) + Chr(9) + radical.Text + terminaisons(i) + Chr(13) + Chr(10)
 
             Else
@@ -60,7 +60,7 @@ Public Class TroisiemeCueillir
         For i = 0 To 5
 
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 a = a + pronom(6) + Chr(9) + radical.Text + terminaisons(i) + Chr(13) + Chr(10)
 
             Else
@@ -90,7 +90,7 @@ Public Class TroisiemeCueillir
 
         a = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 a = a + pronom(6) + Chr(9) + radical.Text + terminaisons(i) + Chr(13) + Chr(10)
             Else
                 a = a + pronom(i) + Chr(9) + radical.Text + terminaisons(i) + Chr(13) + Chr(10)
@@ -146,7 +146,7 @@ Public Class TroisiemeCueillir
         For i = 0 To 5
 
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 a = a + pronom(6) + Chr(9) + radical.Text + terminaisons(i) + Chr(13) + Chr(10)
 
             Else

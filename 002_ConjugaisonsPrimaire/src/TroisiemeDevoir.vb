@@ -17,7 +17,7 @@ Public Class TroisiemeDevoir
         Dim s As String = ""
         For i = 0 To 5
             ' Only row 0 (je) changes; the other pronouns never elide.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") _
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") _
             And i = 0 Then
                 s = s & pronom(6) & vbTab & radical.Text & terminaisons(i) & vbCrLf
             Else
@@ -45,7 +45,7 @@ Public Class TroisiemeDevoir
         Dim terminaisons() As String = {"evais  ", "evais  ", "evait  ", "evions ", "eviez  ", "evaient"}
         Dim s As String = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") _
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") _
             And i = 0 Then
                 s = s & pronom(6) & vbTab & radical.Text & terminaisons(i) & vbCrLf
             Else
@@ -71,7 +71,7 @@ Public Class TroisiemeDevoir
         Dim terminaisons() As String = {"evrai ", "evras ", "evra  ", "evrons", "evrez ", "evront"}
         Dim s As String = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") _
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") _
             And i = 0 Then
                 s = s & pronom(6) & vbTab & radical.Text & terminaisons(i) & vbCrLf
             Else
@@ -115,7 +115,7 @@ Public Class TroisiemeDevoir
         Dim terminaisons() As String = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
         Dim s As String = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") _
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") _
             And i = 0 Then
                 s = s & pronom(6) & vbTab & radical.Text & terminaisons(i) & vbCrLf
             Else

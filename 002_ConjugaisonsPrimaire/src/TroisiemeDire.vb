@@ -26,7 +26,7 @@ Public Class TroisiemeDire
         For i = 0 To 5
             ' Only the first person singular switches to pronom(6); the other persons always keep
             ' their own pronoun.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 conjugue = conjugue & pronom(6) & Chr(9) & radical.Text & finverbe(i) & vbCrLf
             Else
                 conjugue = conjugue & pronom(i) & Chr(9) & radical.Text & finverbe(i) & vbCrLf
@@ -55,7 +55,7 @@ Public Class TroisiemeDire
         finverbe = {"isais  ", "isais  ", "isait  ", "isions ", "isiez  ", "isaient"}
         conjugue = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 conjugue = conjugue & pronom(6) & Chr(9) & radical.Text & finverbe(i) & vbCrLf
             Else
                 conjugue = conjugue & pronom(i) & Chr(9) & radical.Text & finverbe(i) & vbCrLf
@@ -80,7 +80,7 @@ Public Class TroisiemeDire
         finverbe = {"irai ", "iras ", "ira  ", "irons", "irez ", "iront"}
         conjugue = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 conjugue = conjugue & pronom(6) & Chr(9) & radical.Text & finverbe(i) & vbCrLf
             Else
                 conjugue = conjugue & pronom(i) & Chr(9) & radical.Text & finverbe(i) & vbCrLf
@@ -125,7 +125,7 @@ Public Class TroisiemeDire
         finverbe = {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
         conjugue = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 conjugue = conjugue & pronom(6) & Chr(9) & radical.Text & finverbe(i) & vbCrLf
             Else
                 conjugue = conjugue & pronom(i) & Chr(9) & radical.Text & finverbe(i) & vbCrLf

@@ -25,7 +25,7 @@ Public Class TroisiemeDormir
 
             ' Only the first person of a verb starting with a vowel takes the elided "j' " at
             ' pronom(6). Every other row uses its own pronoun.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And cpt = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And cpt = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & ending(cpt) & vbCrLf
             Else
                 texte = texte & pronom(cpt) & vbTab & radical.Text & ending(cpt) & vbCrLf
@@ -53,7 +53,7 @@ Public Class TroisiemeDormir
         texte = ""
         For cpt = 0 To 5
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And cpt = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And cpt = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & ending(cpt) & vbCrLf
             Else
                 texte = texte & pronom(cpt) & vbTab & radical.Text & ending(cpt) & vbCrLf
@@ -78,7 +78,7 @@ Public Class TroisiemeDormir
         texte = ""
         For cpt = 0 To 5
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And cpt = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And cpt = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & ending(cpt) & vbCrLf
             Else
                 texte = texte & pronom(cpt) & vbTab & radical.Text & ending(cpt) & vbCrLf
@@ -121,7 +121,7 @@ Public Class TroisiemeDormir
         texte = ""
         For cpt = 0 To 5
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And cpt = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And cpt = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & ending(cpt) & vbCrLf
             Else
                 texte = texte & pronom(cpt) & vbTab & radical.Text & ending(cpt) & vbCrLf

@@ -35,7 +35,7 @@ Public Class TroisiemeEcrire
         For i = 0 To 5
             ' The elided pronoun applies only to the first person singular (i = 0); every other
             ' row uses pronom(i).
-            If ((premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0) Then
+            If ((premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0) Then
                 Phrase = Phrase & pronom(6) & vbTab & radical.Text & terminaisonP(i) & vbNewLine
             Else
                 Phrase = Phrase & pronom(i) & vbTab & radical.Text & terminaisonP(i) & vbNewLine
@@ -69,7 +69,7 @@ Public Class TroisiemeEcrire
         terminaisonI(4) = "viez  "
         terminaisonI(5) = "vaient"
         For i = 0 To 5 'AJOUT
-            If ((premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0) Then
+            If ((premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0) Then
                 Phrase = Phrase & pronom(6) & vbTab & radical.Text & terminaisonI(i) & vbNewLine
             Else
                 Phrase = Phrase & pronom(i) & vbTab & radical.Text & terminaisonI(i) & vbNewLine
@@ -96,7 +96,7 @@ Public Class TroisiemeEcrire
         terminaisonF(4) = "rez "
         terminaisonF(5) = "ront"
         For i = 0 To 5
-            If ((premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0) Then
+            If ((premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0) Then
                 Phrase = Phrase & pronom(6) & vbTab & radical.Text & terminaisonF(i) & vbNewLine
             Else
                 Phrase = Phrase & pronom(i) & vbTab & radical.Text & terminaisonF(i) & vbNewLine
@@ -147,7 +147,7 @@ Public Class TroisiemeEcrire
         terminaisonPs(4) = "vîtes "
         terminaisonPs(5) = "virent"
         For i = 0 To 5
-            If ((premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0) Then
+            If ((premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0) Then
                 Phrase = Phrase & pronom(6) & vbTab & radical.Text & terminaisonPs(i) & vbNewLine
             Else
                 Phrase = Phrase & pronom(i) & vbTab & radical.Text & terminaisonPs(i) & vbNewLine

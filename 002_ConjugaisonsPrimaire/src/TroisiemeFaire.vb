@@ -37,7 +37,7 @@ Public Class TroisiemeFaire
 
             ' Only the first person singular elides, so the first-letter test is joined with i =
             ' 0.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte + pronom(6) + ControlChars.Tab + radical.Text + fin(i) + ControlChars.NewLine
 
             Else
@@ -74,7 +74,7 @@ Public Class TroisiemeFaire
         Dim texte As String = ""
         For i = 0 To 5 'donner les différentes terminaisons
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte + pronom(6) + ControlChars.Tab + radical.Text + fin(i) + ControlChars.NewLine
 
             Else
@@ -104,7 +104,7 @@ Public Class TroisiemeFaire
         Dim texte As String = ""
         For i = 0 To 5 'donner les différentes terminaisons
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte + pronom(6) + ControlChars.Tab + radical.Text + fin(i) + ControlChars.NewLine
 
             Else
@@ -157,7 +157,7 @@ Public Class TroisiemeFaire
         Dim texte As String = ""
         For i = 0 To 5 'donner les différentes terminaisons
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte + pronom(6) + ControlChars.Tab + radical.Text + fin(i) + ControlChars.NewLine
 
             Else

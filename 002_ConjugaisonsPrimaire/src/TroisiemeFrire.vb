@@ -20,7 +20,7 @@ Public Class TroisiemeFrire
             If (infinitif.Text) = "frire" And k > 2 Then Exit Do
             ' A verb starting with a listed letter gets the elided "j' " from pronom(6) in the
             ' first person. pronom(6) has an extra tab so the columns still line up.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
                 conjug = conjug & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else : conjug = conjug & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If
@@ -53,7 +53,7 @@ Public Class TroisiemeFrire
         Dim k As Integer = 0
         Do
             If (infinitif.Text) = "frire" And k > 2 Then Exit Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
                 conjug = conjug & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else : conjug = conjug & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If
@@ -81,7 +81,7 @@ Public Class TroisiemeFrire
         Dim k As Integer = 0
         Do
             If (infinitif.Text) = "frire" And k > 2 Then Exit Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
                 conjug = conjug & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else : conjug = conjug & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If
@@ -134,7 +134,7 @@ Public Class TroisiemeFrire
         Dim k As Integer = 0
         Do
             If (infinitif.Text) = "frire" And k > 2 Then Exit Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And k = 0 Then
                 conjug = conjug & pronom(6) & vbTab & radical.Text & terminaison(k) & vbCrLf
             Else : conjug = conjug & pronom(k) & vbTab & radical.Text & terminaison(k) & vbCrLf
             End If

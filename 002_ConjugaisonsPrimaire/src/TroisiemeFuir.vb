@@ -17,7 +17,7 @@ Public Class TroisiemeFuir
         Do
             ' Only the first person elides, and only when the verb starts with one of these
             ' letters. The comparison is case-sensitive, so an uppercase first letter keeps "je".
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 lignes = lignes & pronom(6) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 lignes = lignes & pronom(i) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
@@ -54,7 +54,7 @@ Public Class TroisiemeFuir
         Dim lignes As String = ""
         Dim i As Integer = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 lignes = lignes & pronom(6) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 lignes = lignes & pronom(i) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
@@ -78,7 +78,7 @@ Public Class TroisiemeFuir
         Dim lignes As String = ""
         Dim i As Integer = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 lignes = lignes & pronom(6) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 lignes = lignes & pronom(i) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
@@ -122,7 +122,7 @@ Public Class TroisiemeFuir
         Dim lignes As String = ""
         Dim i As Integer = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 lignes = lignes & pronom(6) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 lignes = lignes & pronom(i) & Chr(9) & radical.Text & terminaison(i) & vbCrLf

@@ -17,7 +17,7 @@ Public Class TroisiemeLire
         For Cpt = 0 To 5
             ' When the verb starts with one of these letters, row 0 uses pronom(6), so élire gives
             ' "j' élis".
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And Cpt = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And Cpt = 0 Then
                 Texte += pronom(6) & vbTab & radical.Text & terminaison(Cpt) & vbCr & vbLf
             Else
                 Texte += pronom(Cpt) & vbTab & radical.Text & terminaison(Cpt) & vbCr & vbLf
@@ -50,7 +50,7 @@ Public Class TroisiemeLire
         Dim Texte As String = ""
 
         For Cpt = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And Cpt = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And Cpt = 0 Then
                 Texte += pronom(6) & vbTab & radical.Text & terminaison(Cpt) & vbCr & vbLf
             Else
                 Texte += pronom(Cpt) & vbTab & radical.Text & terminaison(Cpt) & vbCr & vbLf
@@ -74,7 +74,7 @@ Public Class TroisiemeLire
         Dim Texte As String = ""
 
         For Cpt = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And Cpt = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And Cpt = 0 Then
                 Texte += pronom(6) & vbTab & radical.Text & terminaison(Cpt) & vbCr & vbLf
             Else
                 Texte += pronom(Cpt) & vbTab & radical.Text & terminaison(Cpt) & vbCr & vbLf
@@ -119,7 +119,7 @@ Public Class TroisiemeLire
         Dim Texte As String = ""
 
         For Cpt = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And Cpt = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And Cpt = 0 Then
                 Texte += pronom(6) & vbTab & radical.Text & terminaison(Cpt) & vbCr & vbLf
             Else
                 Texte += pronom(Cpt) & vbTab & radical.Text & terminaison(Cpt) & vbCr & vbLf

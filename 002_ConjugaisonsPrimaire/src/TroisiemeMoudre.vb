@@ -23,7 +23,7 @@ Public Class TroisiemeMoudre
             ' The elided pronom(6) replaces "je" only on the first line, and only when the verb's
             ' first character matches one of these single lowercase characters. For "émoudre" this
             ' gives "j'" then "émouds".
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 L = L & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
                 L = L & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
@@ -49,7 +49,7 @@ Public Class TroisiemeMoudre
         Dim i As Integer
         Dim L As String = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 L = L & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
                 L = L & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
@@ -76,7 +76,7 @@ Public Class TroisiemeMoudre
         Dim L As String = ""
 
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 L = L & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
                 L = L & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf
@@ -127,7 +127,7 @@ Public Class TroisiemeMoudre
         Dim i As Integer
         Dim L As String = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 L = L & pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
             Else
                 L = L & pronom(i) & vbTab & radical.Text & terminaison(i) & vbCrLf

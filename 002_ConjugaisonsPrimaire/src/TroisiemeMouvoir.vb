@@ -19,7 +19,7 @@ Public Class TroisiemeMouvoir
         Do
             ' Only the first row can take the elided "j' " (pronom(6)), and only when the
             ' infinitive starts with one of the listed letters.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
                 Str = Str & pronom(6) & vbTab & radical.Text & suffix(j) & vbCrLf
             Else
                 Str = Str & pronom(j) & vbTab & radical.Text & suffix(j) & vbCrLf
@@ -48,7 +48,7 @@ Public Class TroisiemeMouvoir
         Dim Str As String = ""
         Dim j As Integer = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
                 Str = Str & pronom(6) & vbTab & radical.Text & suffix(j) & vbCrLf
             Else
                 Str = Str & pronom(j) & vbTab & radical.Text & suffix(j) & vbCrLf
@@ -72,7 +72,7 @@ Public Class TroisiemeMouvoir
         Dim Str As String = ""
         Dim j As Integer = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
                 Str = Str & pronom(6) & vbTab & radical.Text & suffix(j) & vbCrLf
             Else
                 Str = Str & pronom(j) & vbTab & radical.Text & suffix(j) & vbCrLf
@@ -116,7 +116,7 @@ Public Class TroisiemeMouvoir
         Dim Str As String = ""
         Dim j As Integer = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And j = 0 Then
                 Str = Str & pronom(6) & vbTab & radical.Text & suffix(j) & vbCrLf
             Else
                 Str = Str & pronom(j) & vbTab & radical.Text & suffix(j) & vbCrLf

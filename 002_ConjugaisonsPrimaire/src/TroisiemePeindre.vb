@@ -15,7 +15,7 @@ Public Class TroisiemePeindre
             ' Only row 0 switches to "j'", and only when the verb starts with one of the listed
             ' letters, e.g. "j'atteins" but "je peins".
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or _
-                premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+                premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 a = a + pronom(6) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 a = a + pronom(i) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
@@ -43,7 +43,7 @@ Public Class TroisiemePeindre
         Dim a As String = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or _
-                premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+                premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 a = a + pronom(6) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 a = a + pronom(i) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
@@ -66,7 +66,7 @@ Public Class TroisiemePeindre
         Dim a As String = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or _
-                premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+                premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 a = a + pronom(6) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 a = a + pronom(i) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
@@ -110,7 +110,7 @@ Public Class TroisiemePeindre
         Dim a As String = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or _
-                premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+                premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 a = a + pronom(6) & Chr(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 a = a + pronom(i) & Chr(9) & radical.Text & terminaison(i) & vbCrLf

@@ -27,7 +27,7 @@ Public Class TroisiemePlaire
             If infinitif.Text = "taire" And x = 2 Then
                 textelu = textelu & pronom(x) & vbTab & radical.Text & "ait   " & vbCrLf
             Else
-                If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And x = 0 Then
+                If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And x = 0 Then
                     textelu = textelu & pronom(6) & vbTab & radical.Text & terminaison(x) & vbCrLf
                 Else
                     textelu = textelu & pronom(x) & vbTab & radical.Text & terminaison(x) & vbCrLf
@@ -53,7 +53,7 @@ Public Class TroisiemePlaire
         Dim terminaison() As String = {"aisais  ", "aisais  ", "aisait  ", "aisions ", "aisiez  ", "aisaient"}
         Dim textelu As String = ""
         For x As Integer = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And x = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And x = 0 Then
                 textelu = textelu & pronom(6) & vbTab & radical.Text & terminaison(x) & vbCrLf
             Else
                 textelu = textelu & pronom(x) & vbTab & radical.Text & terminaison(x) & vbCrLf
@@ -73,7 +73,7 @@ Public Class TroisiemePlaire
         Dim terminaison() As String = {"airai ", "airas ", "aira  ", "airons", "airez ", "airont"}
         Dim textelu As String = ""
         For x As Integer = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And x = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And x = 0 Then
                 textelu = textelu & pronom(6) & vbTab & radical.Text & terminaison(x) & vbCrLf
             Else
                 textelu = textelu & pronom(x) & vbTab & radical.Text & terminaison(x) & vbCrLf
@@ -112,7 +112,7 @@ Public Class TroisiemePlaire
         Dim terminaison() As String = {"us   ", "us   ", "ut   ", "ûmes ", "ûtes ", "urent"}
         Dim textelu As String = ""
         For x As Integer = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And x = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And x = 0 Then
                 textelu = textelu & pronom(6) & vbTab & radical.Text & terminaison(x) & vbCrLf
             Else
                 textelu = textelu & pronom(x) & vbTab & radical.Text & terminaison(x) & vbCrLf

@@ -29,7 +29,7 @@ Public Class TroisiemePouvoir
         Do
             ' When the infinitive starts with one of the listed letters, the first person takes
             ' pronom(6) ("j'") instead of "je".
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             Else
                 texte = texte & pronom(compteur) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
@@ -59,7 +59,7 @@ Public Class TroisiemePouvoir
         texte = ""
         compteur = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             Else
                 texte = texte & pronom(compteur) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
@@ -84,7 +84,7 @@ Public Class TroisiemePouvoir
         texte = ""
         compteur = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             Else
                 texte = texte & pronom(compteur) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
@@ -110,7 +110,7 @@ Public Class TroisiemePouvoir
         texte = ""
         compteur = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine
             Else
                 texte = texte & pronom(compteur) & ControlChars.Tab & radical.Text & suffixe(compteur) & ControlChars.NewLine

@@ -20,7 +20,7 @@ Public Class TroisiemeRecevoir
         texte = ""
         For nombre = 0 To 5 Step 1
             ' Only the first person changes form. premiereL is the first letter of the infinitive.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
                 texte = texte & pronom(6) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             Else
                 texte = texte & pronom(nombre) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
@@ -48,7 +48,7 @@ Public Class TroisiemeRecevoir
         Dim terminaison() As String = New String() {"cevais  ", "cevais  ", "cevait  ", "cevions ", "ceviez  ", "cevaient"}
         texte = ""
         For nombre = 0 To 5 Step 1
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
                 texte = texte & pronom(6) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             Else
                 texte = texte & pronom(nombre) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
@@ -71,7 +71,7 @@ Public Class TroisiemeRecevoir
         Dim terminaison() As String = New String() {"cevrai ", "cevras ", "cevra  ", "cevrons", "cevrez ", "cevront"}
         texte = ""
         For nombre = 0 To 5 Step 1
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
                 texte = texte & pronom(6) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             Else
                 texte = texte & pronom(nombre) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
@@ -111,7 +111,7 @@ Public Class TroisiemeRecevoir
         Dim texte As String
         texte = ""
         For nombre = 0 To 5 Step 1
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And nombre = 0 Then
                 texte = texte & pronom(6) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine
             Else
                 texte = texte & pronom(nombre) & ChrW(9) & radical.Text & terminaison(nombre) & vbNewLine

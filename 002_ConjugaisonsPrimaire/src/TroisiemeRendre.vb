@@ -19,7 +19,7 @@ Public Class TroisiemeRendre
         For count = 0 To 5
             ' When the infinitive starts with one of the letters listed here, the first person
             ' singular uses the elided pronoun in pronom(6). Only row 0 is affected.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And count = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And count = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
             Else
                 texte = texte & pronom(count) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
@@ -51,7 +51,7 @@ Public Class TroisiemeRendre
         Dim texte As String
         texte = ""
         For count = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" _
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" _
             Or premiereL = "é") And count = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
             Else
@@ -79,7 +79,7 @@ Public Class TroisiemeRendre
         Dim texte As String
         texte = ""
         For count = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" _
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" _
             Or premiereL = "é") And count = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
 
@@ -136,7 +136,7 @@ Public Class TroisiemeRendre
 
         texte = ""
         For count = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" _
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" _
             Or premiereL = "é") And count = 0 Then
                 texte = texte & pronom(6) & ControlChars.Tab & radical.Text & terminaison(count) & Chr(13) & Chr(10)
             Else

@@ -17,7 +17,7 @@ Public Class TroisiemeRompre
         For i = 0 To 5
             ' The first person takes the elided pronoun only when premiereL is one of the listed
             ' letters. Every other person always uses its own entry.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte2 = texte2 + pronom(6) + Chr(9) + radical.Text + terminaison2(i) + vbNewLine
             Else
                 texte2 = texte2 + pronom(i) + Chr(9) + radical.Text + terminaison2(i) + vbNewLine
@@ -46,7 +46,7 @@ Public Class TroisiemeRompre
         Dim texte2 As String = ""
 
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte2 = texte2 + pronom(6) + Chr(9) + radical.Text + terminaison2(i) + vbNewLine
             Else
                 texte2 = texte2 + pronom(i) + Chr(9) + radical.Text + terminaison2(i) + vbNewLine
@@ -69,7 +69,7 @@ Public Class TroisiemeRompre
         Dim texte2 As String = ""
 
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte2 = texte2 + pronom(6) + Chr(9) + radical.Text + terminaison2(i) + vbNewLine
             Else
                 texte2 = texte2 + pronom(i) + Chr(9) + radical.Text + terminaison2(i) + vbNewLine
@@ -112,7 +112,7 @@ Public Class TroisiemeRompre
         Dim texte2 As String = ""
         Dim i As Integer
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte2 = texte2 + pronom(6) + Chr(9) + radical.Text + terminaison2(i) + vbNewLine
             Else
                 texte2 = texte2 + pronom(i) + Chr(9) + radical.Text + terminaison2(i) + vbNewLine

@@ -32,7 +32,7 @@ Public Class TroisiemeSavoir
         ' length of temps.
         Do
             'si le verbe commence par une voyelle --> pronomJ'
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & temps(compteur) & vbCrLf
             Else
                 texte = texte & pronom(compteur) & vbTab & radical.Text & temps(compteur) & vbCrLf
@@ -72,7 +72,7 @@ Public Class TroisiemeSavoir
 
         Do
             'si le verbe commence par une voyelle --> pronomJ'
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & temps(compteur) & vbCrLf
             Else
                 texte = texte & pronom(compteur) & vbTab & radical.Text & temps(compteur) & vbCrLf
@@ -107,7 +107,7 @@ Public Class TroisiemeSavoir
 
         Do
             'si le verbe commence par une voyelle --> pronomJ'
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & temps(compteur) & vbCrLf
             Else
                 texte = texte & pronom(compteur) & vbTab & radical.Text & temps(compteur) & vbCrLf
@@ -171,7 +171,7 @@ Public Class TroisiemeSavoir
 
         Do
             'si le verbe commence par une voyelle --> pronomJ'
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & temps(compteur) & vbCrLf
             Else
                 texte = texte & pronom(compteur) & vbTab & radical.Text & temps(compteur) & vbCrLf

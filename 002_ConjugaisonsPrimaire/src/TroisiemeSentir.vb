@@ -31,7 +31,7 @@ Public Class TroisiemeSentir
         output = ""
         For i = 0 To 5
             ' Only row 0 elides. The test is case-sensitive and accepts only the letters listed.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 output = output & pronom(6) & ChrW(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 output = output & pronom(i) & ChrW(9) & radical.Text & terminaison(i) & vbCrLf
@@ -62,7 +62,7 @@ Public Class TroisiemeSentir
         Dim i As Int32
         output = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 output = output & pronom(6) & ChrW(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 output = output & pronom(i) & ChrW(9) & radical.Text & terminaison(i) & vbCrLf
@@ -86,7 +86,7 @@ Public Class TroisiemeSentir
         Dim i As Int32
         output = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 output = output & pronom(6) & ChrW(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 output = output & pronom(i) & ChrW(9) & radical.Text & terminaison(i) & vbCrLf
@@ -133,7 +133,7 @@ Public Class TroisiemeSentir
         Dim i As Int32
         output = ""
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 output = output & pronom(6) & ChrW(9) & radical.Text & terminaison(i) & vbCrLf
             Else
                 output = output & pronom(i) & ChrW(9) & radical.Text & terminaison(i) & vbCrLf

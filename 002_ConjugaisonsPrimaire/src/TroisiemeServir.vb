@@ -21,7 +21,7 @@ Public Class TroisiemeServir
         Do
             ' The elided pronoun applies only to the first row, and only when the first letter is
             ' one of those listed.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             Else
                 texte = texte & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf
@@ -49,7 +49,7 @@ Public Class TroisiemeServir
         texte = ""
         compteur = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             Else
                 texte = texte & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf
@@ -76,7 +76,7 @@ Public Class TroisiemeServir
         texte = ""
         compteur = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             Else
                 texte = texte & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf
@@ -121,7 +121,7 @@ Public Class TroisiemeServir
         texte = ""
         compteur = 0
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & desinence(compteur) & vbCrLf
             Else
                 texte = texte & pronom(compteur) & vbTab & radical.Text & desinence(compteur) & vbCrLf

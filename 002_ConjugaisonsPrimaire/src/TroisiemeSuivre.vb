@@ -18,7 +18,7 @@ Public Class TroisiemeSuivre
             ' The parentheses are needed because And binds tighter than Or. Without them, every
             ' listed letter but the last would match on all six persons.
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" _
-            Or premiereL = "0" Or premiereL = "u" _
+            Or premiereL = "o" Or premiereL = "u" _
             Or premiereL = "é") _
             And i = 0 Then
                 ' pronom(6) is the elided "j' " form, used only for the first person singular.
@@ -54,7 +54,7 @@ Public Class TroisiemeSuivre
         resultat = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" _
-            Or premiereL = "0" Or premiereL = "u" _
+            Or premiereL = "o" Or premiereL = "u" _
             Or premiereL = "é") _
             And i = 0 Then
                 resultat = resultat & pronom(6) & vbTab & radical.Text & consTerminaison(i) & vbCrLf
@@ -83,7 +83,7 @@ Public Class TroisiemeSuivre
         resultat = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" _
-            Or premiereL = "0" Or premiereL = "u" _
+            Or premiereL = "o" Or premiereL = "u" _
             Or premiereL = "é") _
             And i = 0 Then
                 resultat = resultat & pronom(6) & vbTab & radical.Text & consTerminaison(i) & vbCrLf
@@ -135,7 +135,7 @@ Public Class TroisiemeSuivre
         resultat = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" _
-            Or premiereL = "0" Or premiereL = "u" _
+            Or premiereL = "o" Or premiereL = "u" _
             Or premiereL = "é") _
             And i = 0 Then
                 resultat = resultat & pronom(6) & vbTab & radical.Text & consTerminaison(i) & vbCrLf

@@ -15,7 +15,7 @@ Public Class TroisiemeTraire
         Dim texte As String = ""
         For i = 0 To 5
             'On y ajoute une terminaison parmi les différentes propositions
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte & pronom(6) & Chr(9) & radical.Text & present(i) & Chr(13) & Chr(10)
             Else
                 texte = texte & pronom(i) & Chr(9) & radical.Text & present(i) & Chr(13) & Chr(10)
@@ -48,7 +48,7 @@ Public Class TroisiemeTraire
         Dim texte As String = ""
         For i = 0 To 5
             'On y ajoute une terminaison parmi les différentes propositions
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte & pronom(6) & Chr(9) & radical.Text & imparfait(i) & Chr(13) & Chr(10)
             Else
                 texte = texte & pronom(i) & Chr(9) & radical.Text & imparfait(i) & Chr(13) & Chr(10)
@@ -77,7 +77,7 @@ Public Class TroisiemeTraire
         Dim texte As String = ""
         For i = 0 To 5
             'On y ajoute une terminaison parmi les différentes propositions
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte & pronom(6) & Chr(9) & radical.Text & futur(i) & Chr(13) & Chr(10)
             Else
                 texte = texte & pronom(i) & Chr(9) & radical.Text & futur(i) & Chr(13) & Chr(10)

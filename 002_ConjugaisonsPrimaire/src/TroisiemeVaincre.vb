@@ -18,7 +18,7 @@ Public Class TroisiemeVaincre
         For i = 0 To 5
             ' When the infinitive starts with one of these letters, the first person uses
             ' pronom(6) ("j'") instead of "je". The other persons are unaffected.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaisonPresent(i) & vbCrLf
             Else : texte = texte & pronom(i) & vbTab & radical.Text & terminaisonPresent(i) & vbCrLf
             End If
@@ -47,7 +47,7 @@ Public Class TroisiemeVaincre
         Dim i As Integer
 
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaisonImparfait(i) & vbCrLf
             Else : texte = texte & pronom(i) & vbTab & radical.Text & terminaisonImparfait(i) & vbCrLf
             End If
@@ -74,7 +74,7 @@ Public Class TroisiemeVaincre
         Dim i As Integer
 
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaisonFutur(i) & vbCrLf
             Else : texte = texte & pronom(i) & vbTab & radical.Text & terminaisonFutur(i) & vbCrLf
             End If
@@ -120,7 +120,7 @@ Public Class TroisiemeVaincre
         Dim i As Integer
 
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte = texte & pronom(6) & vbTab & radical.Text & terminaisonPasseSimple(i) & vbCrLf
             Else : texte = texte & pronom(i) & vbTab & radical.Text & terminaisonPasseSimple(i) & vbCrLf
             End If

@@ -24,7 +24,7 @@ Public Class TroisiemeValoir
         nouveautext = ""
         For compteur = 0 To 5
             ' Application d'une règle de la grammaire française pour l'emploi 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 ' Only the first row switches to j', and only when the verb begins with one of the
                 ' listed letters. With "équivaloir" this gives "j'" followed by "équivaux".
                 nouveautext += pronom(6) + vbTab + radical.Text + terminaison(compteur) + vbCrLf
@@ -62,7 +62,7 @@ Public Class TroisiemeValoir
 
         For compteur = 0 To 5
             ' Application d'une règle de la grammaire française pour l'emploi 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 nouveautext += pronom(6) + vbTab + radical.Text + terminaison(compteur) + vbCrLf
             Else
 
@@ -95,7 +95,7 @@ Public Class TroisiemeValoir
         nouveautext = ""
         For compteur = 0 To 5
             ' Application d'une règle de la grammaire française pour l'emploi 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 nouveautext += pronom(6) + vbTab + radical.Text + terminaison(compteur) + vbCrLf
 
             Else
@@ -158,7 +158,7 @@ Public Class TroisiemeValoir
 
         For compteur = 0 To 5
             ' Application d'une règle de la grammaire française pour l'emploi 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur = 0 Then
                 nouveautext += pronom(6) + vbTab + radical.Text + terminaison(compteur) + vbCrLf
 
             Else

@@ -18,7 +18,7 @@ Public Class TroisiemeVivre
         Do Until compteur_terminaison > 5
             ' The elided "j'" replaces "je" only on the first person singular, and only when
             ' premiereL is one of the listed letters.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur_terminaison = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur_terminaison = 0 Then
                 verbe = verbe & pronom(6) & vbTab & radical.Text & terminaison(compteur_terminaison) & vbCrLf
             Else
                 verbe = verbe & pronom(compteur_terminaison) & vbTab & radical.Text & terminaison(compteur_terminaison) & vbCrLf
@@ -48,7 +48,7 @@ Public Class TroisiemeVivre
         compteur_terminaison = 0
         verbe = ""
         Do Until compteur_terminaison > 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur_terminaison = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur_terminaison = 0 Then
                 verbe = verbe & pronom(6) & vbTab & radical.Text & terminaison(compteur_terminaison) & vbCrLf
             Else
                 verbe = verbe & pronom(compteur_terminaison) & vbTab & radical.Text & terminaison(compteur_terminaison) & vbCrLf
@@ -73,7 +73,7 @@ Public Class TroisiemeVivre
         compteur_terminaison = 0
         verbe = ""
         Do Until compteur_terminaison > 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur_terminaison = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur_terminaison = 0 Then
                 verbe = verbe & pronom(6) & vbTab & radical.Text & terminaison(compteur_terminaison) & vbCrLf
             Else
                 verbe = verbe & pronom(compteur_terminaison) & vbTab & radical.Text & terminaison(compteur_terminaison) & vbCrLf
@@ -122,7 +122,7 @@ Public Class TroisiemeVivre
         verbe = ""
         compteur_terminaison = 0
         Do Until compteur_terminaison > 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And compteur_terminaison = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And compteur_terminaison = 0 Then
                 verbe = verbe & pronom(6) & vbTab & radical.Text & terminaison(compteur_terminaison) & vbCrLf
             Else
                 verbe = verbe & pronom(compteur_terminaison) & vbTab & radical.Text & terminaison(compteur_terminaison) & vbCrLf

@@ -30,7 +30,7 @@ Public Class TroisiemeVoir
         Do
             ' The first person singular uses the elided form pronom(6) when premiereL is one of
             ' the listed characters. Every other person always uses pronom(i).
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte += pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
 
             Else
@@ -75,7 +75,7 @@ Public Class TroisiemeVoir
         i = 0
 
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte += pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
 
             Else
@@ -123,7 +123,7 @@ Public Class TroisiemeVoir
             If infinitif.Text = "prévoir" Then
                 texte += pronom(i) & vbTab & radical.Text & terminaison2(i) & vbCrLf
 
-            ElseIf (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            ElseIf (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte += pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
 
             Else
@@ -189,7 +189,7 @@ Public Class TroisiemeVoir
         i = 0
 
         Do
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 texte += pronom(6) & vbTab & radical.Text & terminaison(i) & vbCrLf
 
             Else

@@ -28,7 +28,7 @@ Public Class TroisiemeVouloir
         For i = 0 To 5
             ' Only the first person switches to the elided pronom(6), and only when the infinitive
             ' starts with one of the listed characters.
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 chaine_verbe = chaine_verbe + pronom(6) + Chr(9) + radical.Text + terminaison(i) + vbCrLf
             Else
                 chaine_verbe = chaine_verbe + pronom(i) + Chr(9) + radical.Text + terminaison(i) + vbCrLf
@@ -59,7 +59,7 @@ Public Class TroisiemeVouloir
         chaine_verbe = ""
 
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 chaine_verbe = chaine_verbe + pronom(6) + Chr(9) + radical.Text + terminaison(i) + vbCrLf
             Else
                 chaine_verbe = chaine_verbe + pronom(i) + Chr(9) + radical.Text + terminaison(i) + vbCrLf
@@ -86,7 +86,7 @@ Public Class TroisiemeVouloir
         chaine_verbe = ""
 
         For i = 0 To 5
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 chaine_verbe = chaine_verbe + pronom(6) + Chr(9) + radical.Text + terminaison(i) + vbCrLf
             Else
                 chaine_verbe = chaine_verbe + pronom(i) + Chr(9) + radical.Text + terminaison(i) + vbCrLf
@@ -140,7 +140,7 @@ Public Class TroisiemeVouloir
 
         For i = 0 To 5
 
-            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "0" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
+            If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
                 chaine_verbe = chaine_verbe + pronom(6) + Chr(9) + radical.Text + terminaison(i) + vbCrLf
             Else
                 chaine_verbe = chaine_verbe + pronom(i) + Chr(9) + radical.Text + terminaison(i) + vbCrLf
