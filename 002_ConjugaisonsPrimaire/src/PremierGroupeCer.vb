@@ -2,6 +2,7 @@ Public Class PremierGroupeCer
     Dim peser As Boolean
     Dim radi1 As String
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     Dim radi As String
     ''' <summary>
     ''' Index 6 is the elided form used instead of index 0. The tabs keep the endings aligned in
@@ -243,8 +244,10 @@ Public Class PremierGroupeCer
 
     Private Sub PremierGroupeCer_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Dim i As Integer
-        ' This runs on every activation, so a verb chosen in Verbes is replaced by AconjuguerG1
-        ' whenever the form regains focus.
+        ' This runs on every activation, but AconjuguerG1 replaces a verb chosen in Verbes only when
+        ' it has changed since it was last applied.
+        If AconjuguerG1 = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = AconjuguerG1
         infinitif.Text = AconjuguerG1.ToString
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text & "cé"

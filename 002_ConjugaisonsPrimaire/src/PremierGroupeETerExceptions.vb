@@ -9,6 +9,7 @@ Public Class PremierGroupeETerExceptions
     '   ETer
 
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' The tabs keep the verb column aligned, and entry 6 is the elided form used in place of entry
     ''' 0.
@@ -223,11 +224,13 @@ Public Class PremierGroupeETerExceptions
     End Sub
 
     ''' <summary>
-    ''' This runs every time the form is activated, so it puts AconjuguerG1 back and replaces any
-    ''' verb chosen in Verbes.
+    ''' This runs every time the form is activated. It puts AconjuguerG1 back only when it has
+    ''' changed since it was last applied, so a verb chosen in Verbes is kept.
     ''' </summary>
     Private Sub PremierGroupeETerExceptions_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 
+        If AconjuguerG1 = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = AconjuguerG1
         infinitif.Text = AconjuguerG1
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 4)
         participe.Text = radical.Text & "eté"

@@ -9,6 +9,7 @@ Public Class PremierGroupeEer
     ''' être in compound tenses.
     ''' </summary>
     Dim radi1, radi2, premiereL, derniereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' The tabs line up the verb column. Index 6 holds the elided form used in place of index 0
     ''' before a vowel.
@@ -288,10 +289,12 @@ Public Class PremierGroupeEer
     Private Sub PremierGroupeN_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         'le text du label infinitif vienty de la premiere forme cliquee dans l'autre fenettre
         Dim verbe As String
+        If AconjuguerG1 = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = AconjuguerG1
         verbe = AconjuguerG1
-        ' This runs every time the window is activated, so it resets the form to AconjuguerG1 and
-        ' replaces any verb picked from the list. A trailing "*" marks a verb conjugated with être
-        ' and is removed from the shown infinitive.
+        ' This runs every time the window is activated. It resets the form to AconjuguerG1 only when
+        ' it has changed since it was last applied, so a verb picked from the list is kept. A
+        ' trailing "*" marks a verb conjugated with être and is removed from the shown infinitive.
         derniereL = verbe.Substring(Len(verbe) - 1, 1)
         If derniereL = "*" Then
             infinitif.Text = verbe.Substring(0, Len(AconjuguerG1) - 1)

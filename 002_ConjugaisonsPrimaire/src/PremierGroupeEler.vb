@@ -1,5 +1,6 @@
 Public Class PremierGroupeEler
     Dim premiereL As String ' Variable qui récupère la 1ère lettre du verbe
+    Dim dernierAconjuguer As String
     'On déclare la variable de la formation des temps(phrases a completer)
     Private pronom() As String = {"je " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab, "j' " & vbTab & vbTab} 'Mon tableau des pronoms
 
@@ -209,8 +210,11 @@ Public Class PremierGroupeEler
     End Sub
 
     Private Sub PremierGroupeEler_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Activated runs each time the form becomes active again, so it resets all three labels
-        ' from AconjuguerG1 and replaces any verb picked in Verbes.
+        ' Activated runs each time the form becomes active again. It resets all three labels from
+        ' AconjuguerG1 only when it has changed since it was last applied, so a verb picked in
+        ' Verbes is kept.
+        If AconjuguerG1 = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = AconjuguerG1
         infinitif.Text = AconjuguerG1 ' Donc lorsque l'on sélectionne un verbe sur la Page d'accueil on récupère le verbe saisi 'AconjuguerG1' du module 'ModulePremierGroupe'.
         ' The infinitive must have at least two characters, or Substring throws. For example,
         ' "appeler" gives the radical "appel" and the participle "appelé".

@@ -1,5 +1,6 @@
 Public Class PremierGroupeElerExceptions
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Tabs pad each pronoun so the forms line up in one column. Index 6 is the elided first
     ''' person, used only in place of index 0.
@@ -181,8 +182,10 @@ Public Class PremierGroupeElerExceptions
     End Sub
 
     Private Sub PremierGroupeElerExceptions_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Activated runs each time the window regains focus, so this resets the verb to
-        ' AconjuguerG1 and replaces any pick from Verbes.
+        ' Activated runs each time the window regains focus. It resets the verb to AconjuguerG1 only
+        ' when it has changed since it was last applied, so a pick from Verbes is kept.
+        If AconjuguerG1 = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = AconjuguerG1
         infinitif.Text = AconjuguerG1
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 4)
         participe.Text = radical.Text + "elé"

@@ -1,5 +1,6 @@
 Public Class PremierGroupeEter
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' The tabs line up the verb column. Index 6 is the elided "j'" form, used only in place of
     ''' index 0.
@@ -245,10 +246,13 @@ Public Class PremierGroupeEter
     End Sub
 
     ''' <summary>
-    ''' Activated fires every time the form regains focus. Each time, the verb from
-    ''' ModulePremierGroupe.AconjuguerG1 replaces any verb picked in Verbes.
+    ''' Activated fires every time the form regains focus. The verb from
+    ''' ModulePremierGroupe.AconjuguerG1 replaces a verb picked in Verbes only when it has changed
+    ''' since it was last applied.
     ''' </summary>
     Private Sub PremierGroupeEter_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+        If ModulePremierGroupe.AconjuguerG1 = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModulePremierGroupe.AconjuguerG1
         infinitif.Text = ModulePremierGroupe.AconjuguerG1
         'Stocker le radical
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2)

@@ -1,6 +1,7 @@
 'Verbes du troisème groupe
 Partial Public Class TroisiemeAbsoudre
     Private premiereL As String
+    Private dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 is the elided form, used only for the first person singular; the tabs line up the
     ''' verb column.
@@ -167,10 +168,12 @@ Partial Public Class TroisiemeAbsoudre
     End Sub
 
     ''' <summary>
-    ''' Activated fires each time the form regains focus, so the labels are reset from Aconjuguer,
-    ''' replacing a verb picked in the list.
+    ''' Activated fires each time the form regains focus. The labels are reset from Aconjuguer only
+    ''' when it has changed since it was last applied, so a verb picked in the list is kept.
     ''' </summary>
     Private Sub TroisiemeAbsoudre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 4) 'contrôle du participe présent de tous les verbes
         participe.Text = radical.Text & "us"

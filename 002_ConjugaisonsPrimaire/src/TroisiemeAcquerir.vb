@@ -1,5 +1,6 @@
 Public Class TroisiemeAcquerir
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' The tabs align the column after the pronoun. Index 6 is used only in place of index 0.
     ''' </summary>
@@ -299,8 +300,10 @@ Public Class TroisiemeAcquerir
     End Sub
 
     Private Sub TroisiemeAcquerir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Activated fires each time the form regains focus, so this resets the labels from
-        ' Aconjuguer and replaces any verb picked in Verbes.
+        ' Activated fires each time the form regains focus. It resets the labels from Aconjuguer
+        ' only when it has changed since it was last applied, so a verb picked in Verbes is kept.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         ' This derivation must stay in step with Verbes_SelectedIndexChanged.
         radical.Text = infinitif.Text.Substring(0, (Len(infinitif.Text) - 4))

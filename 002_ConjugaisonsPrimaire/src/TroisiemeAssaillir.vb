@@ -1,5 +1,6 @@
 Public Class TroisiemeAssaillir
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 ("j'") is only used for the first person, in place of "je". The tabs line the forms
     ''' up in one column.
@@ -221,10 +222,12 @@ Public Class TroisiemeAssaillir
     End Sub
 
     ''' <summary>
-    ''' Activated fires each time the window regains focus. It reloads Aconjuguer, which replaces
-    ''' any verb picked in Verbes.
+    ''' Activated fires each time the window regains focus. It reloads Aconjuguer only when it has
+    ''' changed since it was last applied, so a verb picked in Verbes is kept.
     ''' </summary>
     Private Sub TroisiemeAssaillir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2)
         participe.Text = radical.Text & "i"

@@ -1,5 +1,6 @@
 Public Class TroisiemeAsseoir
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 holds the elided "j'" form. It is used instead of index 0 when premiereL matches the
     ''' test in each simple-tense handler.
@@ -211,9 +212,12 @@ Public Class TroisiemeAsseoir
 
     ''' <summary>
     ''' This runs every time the window is activated. Stem, participle and premiereL are rebuilt
-    ''' from Aconjuguer, which replaces any verb chosen in Verbes since it was last set.
+    ''' from Aconjuguer only when it has changed since it was last applied, so a verb chosen in
+    ''' Verbes is kept.
     ''' </summary>
     Private Sub TroisiemeAsseoir_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 4)
         participe.Text = radical.Text & "is"

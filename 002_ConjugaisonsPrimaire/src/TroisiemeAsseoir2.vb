@@ -9,6 +9,7 @@ Public Class TroisiemeAsseoir2
     ''' is compared with a list of letters to choose the elided first-person pronoun.
     ''' </summary>
     Private premiereL As String
+    Private dernierAconjuguer As String
     ''' <summary>
     ''' Indexes 0 to 5 follow the six persons, and index 6 is the elided "j'" used in place of index
     ''' 0. The tabs pad each pronoun so the verb forms line up in one column.
@@ -260,8 +261,10 @@ Public Class TroisiemeAsseoir2
     End Sub
 
     Private Sub TroisiemeAsseoir2_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Activated fires each time the form regains focus, so this resets the labels to
-        ' Aconjuguer and replaces any verb picked in the list.
+        ' Activated fires each time the form regains focus. It resets the labels to Aconjuguer only
+        ' when it has changed since it was last applied, so a verb picked in the list is kept.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 4)
         participe.Text = radical.Text & "is"

@@ -1,5 +1,6 @@
 Public Class TroisiemeBattre
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Tabs pad each pronoun so the verb forms line up in one column. Index 6, the elided "j'",
     ''' only ever replaces index 0.
@@ -223,10 +224,12 @@ Public Class TroisiemeBattre
     End Sub
 
     ''' <summary>
-    ''' Activated runs each time the window regains focus, so the verb reverts to Aconjuguer then,
-    ''' replacing any pick from Verbes.
+    ''' Activated runs each time the window regains focus. The verb reverts to Aconjuguer only when
+    ''' it has changed since it was last applied, so a pick from Verbes is kept.
     ''' </summary>
     Private Sub TroisiemeBattre_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 4)
         participe.Text = radical.Text & "ttu"

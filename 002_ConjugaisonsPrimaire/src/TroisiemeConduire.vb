@@ -5,6 +5,7 @@ Public Class TroisiemeConduire
     ''' to decide whether the first person takes the elided pronoun.
     ''' </summary>
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Indexes 0 to 5 are the six persons, and index 6 is the elided form used in place of index 0.
     ''' The tab counts line the stems up in one column.
@@ -217,10 +218,12 @@ Public Class TroisiemeConduire
     End Sub
 
     ''' <summary>
-    ''' Runs every time the form becomes active, so the verb is reset from Aconjuguer and replaces
-    ''' any verb picked in the list.
+    ''' Runs every time the form becomes active. The verb is reset from Aconjuguer only when it has
+    ''' changed since it was last applied, so a verb picked in the list is kept.
     ''' </summary>
     Private Sub TroisiemeConduire_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2)
         participe.Text = radical.Text & "t"

@@ -2,6 +2,7 @@ Public Class TroisiemeConnaitre
 
   'declaration des variables globales locales
   Dim premiereL As String
+  Dim dernierAconjuguer As String
   ''' <summary>
   ''' Each pronoun is padded with tabs so the verb forms line up in a column. Index 6 is the elided
   ''' "j'", used only in place of "je" when the verb starts with a vowel.
@@ -209,8 +210,10 @@ Public Class TroisiemeConnaitre
   End Sub
 
   Private Sub TroisiemeConnaitre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-    ' This runs each time the form is activated, so it resets the verb to Aconjuguer and replaces
-    ' any choice made in Verbes.
+    ' This runs each time the form is activated. It resets the verb to Aconjuguer only when it has
+    ' changed since it was last applied, so a choice made in Verbes is kept.
+    If Aconjuguer = dernierAconjuguer Then Exit Sub
+    dernierAconjuguer = Aconjuguer
     infinitif.Text = Aconjuguer
     radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 5)
     participe.Text = radical.Text & "u"

@@ -1,5 +1,6 @@
 Public Class TroisiemeCourir
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 is the elided "j'" that replaces "je" before a vowel. The trailing tabs line the
     ''' forms up in one column.
@@ -198,9 +199,11 @@ Public Class TroisiemeCourir
 
     Private Sub TroisiemeCourir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
-        ' Activated fires every time the form regains focus. This resets the labels to the
-        ' module's verb, replacing any choice made in the list. The value needs at least two
-        ' characters for the Substring below.
+        ' Activated fires every time the form regains focus. It resets the labels to the module's
+        ' verb only when it has changed since it was last applied, so a choice made in the list is
+        ' kept. The value needs at least two characters for the Substring below.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2)
         participe.Text = radical.Text & "u"

@@ -1,5 +1,6 @@
 Public Class TroisiemeCraindre
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Seven entries: the six persons in order, then the elided "j' " at index 6 for the first
     ''' person before a listed letter. The trailing tabs line up the verb column.
@@ -328,8 +329,10 @@ Public Class TroisiemeCraindre
     End Sub
 
     Private Sub TroisiemeCraindre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' This runs on every activation, so it resets the labels to Aconjuguer each time the
-        ' window regains focus.
+        ' This runs on every activation. It resets the labels to Aconjuguer only when it has changed
+        ' since it was last applied, so a verb picked in Verbes is kept.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer 'infinitif
         radical.Text = infinitif.Text.Substring(0, (Len(infinitif.Text) - 4))
         participe.Text = radical.Text & "nt"

@@ -1,6 +1,7 @@
 Public Class TroisiemeCroitre
 
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Indexes 0 to 5 follow person order; index 6 is the elided first person, used in place of
     ''' index 0. Tab counts differ so that the verb forms line up after pronouns of different
@@ -220,8 +221,10 @@ Public Class TroisiemeCroitre
     End Sub
 
     Private Sub TroisiemeCroitre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' This runs on every activation. Coming back to the window resets the labels from
-        ' Aconjuguer, even after a verb was picked in the list.
+        ' This runs on every activation. Coming back to the window resets the labels from Aconjuguer
+        ' only when it has changed since it was last applied, so a verb picked in the list is kept.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
 
         radical.Text = infinitif.Text.Substring(0, (Len(infinitif.Text) - 5))

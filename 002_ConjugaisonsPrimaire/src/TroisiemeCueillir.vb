@@ -1,6 +1,7 @@
 Public Class TroisiemeCueillir
 
     Dim premiereL As String
+    Dim dernierAconjuguer As String
 
     ''' <summary>
     ''' The tabs keep the conjugated forms in one column; "il, elle, on " is long enough to need
@@ -250,8 +251,10 @@ Public Class TroisiemeCueillir
     End Sub
 
     Private Sub TroisiemeCueillir_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' Activated fires each time the form regains focus, so the verb is reset from Aconjuguer
-        ' and a choice made in Verbes is replaced.
+        ' Activated fires each time the form regains focus. The verb is reset from Aconjuguer only
+        ' when it has changed since it was last applied, so a choice made in Verbes is kept.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer  'on change le verbe d'infinitif
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2) 'on actualise le radical en enlevant les deux dernières lettres de l'infinitif (ir)
         participe.Text = radical.Text + "i" 'on ajoute 'i' au participe passé

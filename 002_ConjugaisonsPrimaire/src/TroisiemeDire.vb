@@ -6,6 +6,7 @@ Public Class TroisiemeDire
     Dim pronom() As String = {"je " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " _
      & Chr(9), "ils, elles " & Chr(9), "j' " & Chr(9) & Chr(9)}
     Dim premiereL As String
+    Dim dernierAconjuguer As String
 
 
     Sub New()
@@ -207,10 +208,12 @@ Public Class TroisiemeDire
         premiereL = infinitif.Text.Substring(0, 1)
     End Sub
     ''' <summary>
-    ''' Activated fires each time the form regains focus, so this reloads Aconjuguer and replaces
-    ''' any verb chosen in Verbes.
+    ''' Activated fires each time the form regains focus. It reloads Aconjuguer only when it has
+    ''' changed since it was last applied, so a verb chosen in Verbes is kept.
     ''' </summary>
     Private Sub TroisiemeDire_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text & "it"

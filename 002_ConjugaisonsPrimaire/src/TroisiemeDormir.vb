@@ -7,6 +7,7 @@ Public Class TroisiemeDormir
     ''' tenses then take the avoir branch.
     ''' </summary>
     Dim premiereL, derniereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Tabs pad each pronoun to a common column. Index 6 is the elided form used before a vowel.
     ''' </summary>
@@ -271,8 +272,10 @@ Public Class TroisiemeDormir
     End Sub
 
     Private Sub TroisiemeDormir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' This runs on every activation, so the verb from Aconjuguer replaces any verb picked in
-        ' the combo box whenever the form regains focus.
+        ' This runs on every activation. The verb from Aconjuguer replaces the verb picked in the
+        ' combo box only when it has changed since it was last applied.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         Dim verbe As String = Aconjuguer
         derniereL = verbe.Substring(Len(verbe) - 1, 1)
         If derniereL = "*" Then infinitif.Text = verbe.Substring(0, Len(Aconjuguer) - 1) Else infinitif.Text = verbe

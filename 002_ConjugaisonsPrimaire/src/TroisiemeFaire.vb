@@ -9,6 +9,7 @@ Public Class TroisiemeFaire
     ''' comparison with it is false and "je" is used.
     ''' </summary>
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Indexes 0 to 5 follow person order; index 6 is the elided form that replaces index 0 before
     ''' a vowel. The tabs line the verb forms up in one column, which is why "il, elle, on " carries
@@ -269,10 +270,13 @@ Public Class TroisiemeFaire
     End Sub
 
     ''' <summary>
-    ''' Activated fires each time the window regains focus, so the labels are reloaded from
-    ''' ModuleTroisiemeGroupe.Aconjuguer then, replacing a verb picked in Verbes.
+    ''' Activated fires each time the window regains focus. The labels are reloaded from
+    ''' ModuleTroisiemeGroupe.Aconjuguer only when it has changed since it was last applied, so a
+    ''' verb picked in Verbes is kept.
     ''' </summary>
     Private Sub TroisiemeFaire_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         'On calcule le Radical du verbe
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 4)

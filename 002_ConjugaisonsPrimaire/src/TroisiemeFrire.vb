@@ -1,6 +1,7 @@
 Public Class TroisiemeFrire
 #Region "Déclaration de pronom au niveau du formulaire"
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' The tabs align the pronouns into one column. Index 6 is the elided form for the first person
     ''' only.
@@ -227,11 +228,14 @@ Public Class TroisiemeFrire
 #End Region
 
     ''' <summary>
-    ''' This runs every time the form becomes active, so it resets the verb, stem, participle and
-    ''' first letter from Aconjuguer. That replaces any verb chosen in the list.
+    ''' This runs every time the form becomes active. It resets the verb, stem, participle and first
+    ''' letter from Aconjuguer only when it has changed since it was last applied, so a verb chosen
+    ''' in the list is kept.
     ''' </summary>
     Private Sub TroisiemeFrire_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         'Lance en automatic le verbe sélectionné avec un autre verbe du troisième groupe
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = (infinitif.Text).Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text + "it"

@@ -1,5 +1,6 @@
 Public Class TroisiemeLire
     Dim premiereL As String
+    Dim dernierAconjuguer As String
 
     ''' <summary>
     ''' The tabs line the verb forms up in one column. Index 6 is the elided first person and is
@@ -216,11 +217,13 @@ Public Class TroisiemeLire
     End Sub
 
     ''' <summary>
-    ''' This runs every time the form is activated, so the verb is reloaded from Aconjuguer and
-    ''' replaces any choice made in Verbes.
+    ''' This runs every time the form is activated. The verb is reloaded from Aconjuguer only when
+    ''' it has changed since it was last applied, so a choice made in Verbes is kept.
     ''' </summary>
     Private Sub TroisiemeLire_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text & "u"

@@ -8,6 +8,7 @@ Public Class TroisiemeLuire
     ''' the elided pronoun.
     ''' </summary>
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' The tabs pad each pronoun so the verb forms line up, and the longer pronouns get fewer tabs.
     ''' Index 6 is the elided "j'", used in place of index 0.
@@ -208,11 +209,12 @@ Public Class TroisiemeLuire
     End Sub
 
     ''' <summary>
-    ''' This runs on every activation, so the fields are reloaded from
-    ''' ModuleTroisiemeGroupe.Aconjuguer whenever the window regains focus. That replaces any verb
-    ''' chosen in Verbes.
+    ''' This runs on every activation. The fields are reloaded from ModuleTroisiemeGroupe.Aconjuguer
+    ''' only when it has changed since it was last applied, so a verb chosen in Verbes is kept.
     ''' </summary>
     Private Sub TroisiemeLuire_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text + "i"

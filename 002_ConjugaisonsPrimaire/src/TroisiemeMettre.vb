@@ -1,6 +1,7 @@
 Public Class TroisiemeMettre
 
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' The tabs after each pronoun line up the verb column. Index 6 is never used on its own, only
     ''' in place of index 0.
@@ -231,10 +232,12 @@ Public Class TroisiemeMettre
 
 
     ''' <summary>
-    ''' Activated fires every time the form regains focus, so the labels are reset from Aconjuguer
-    ''' each time.
+    ''' Activated fires every time the form regains focus. The labels are reset from Aconjuguer only
+    ''' when it has changed since it was last applied, so a verb picked in Verbes is kept.
     ''' </summary>
     Private Sub TroisiemeMettre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 5)
         participe.Text = radical.Text & "is"

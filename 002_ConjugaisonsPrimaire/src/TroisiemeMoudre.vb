@@ -1,5 +1,6 @@
 Public Class TroisiemeMoudre
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     Private pronom() As String = {"je " & vbTab & vbTab,
             "tu " & vbTab & vbTab,
             "il, elle, on ",
@@ -228,10 +229,13 @@ Public Class TroisiemeMoudre
     End Sub
 
     ''' <summary>
-    ''' This runs each time the window is activated, so the labels are reset from
-    ''' ModuleTroisiemeGroupe.Aconjuguer, replacing any verb picked in Verbes.
+    ''' This runs each time the window is activated. The labels are reset from
+    ''' ModuleTroisiemeGroupe.Aconjuguer only when it has changed since it was last applied, so a
+    ''' verb picked in Verbes is kept.
     ''' </summary>
     Private Sub TroisiemeMoudre_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text & "lu"

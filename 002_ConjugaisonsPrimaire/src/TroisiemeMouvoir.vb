@@ -3,6 +3,7 @@
 ''' </summary>
 Public Class TroisiemeMouvoir
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 holds the elided first person, so indices 0 to 5 stay aligned with the suffix
     ''' arrays. The tabs line the verb forms up in one column.
@@ -206,12 +207,14 @@ Public Class TroisiemeMouvoir
     End Sub
 
     ''' <summary>
-    ''' Activated runs each time the window regains focus. It reloads Aconjuguer and replaces any
-    ''' verb picked in the list.
+    ''' Activated runs each time the window regains focus. It reloads Aconjuguer only when it has
+    ''' changed since it was last applied, so a verb picked in the list is kept.
     ''' </summary>
     Private Sub TroisiemeMouvoir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 
 
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 6)
         If infinitif.Text = "émouvoir" Or infinitif.Text = "promouvoir" Then

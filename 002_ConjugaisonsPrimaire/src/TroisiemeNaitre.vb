@@ -1,5 +1,6 @@
 Public Class TroisiemeNaitre
     Dim premiereL As String, derniereL As String
+    Dim dernierAconjuguer As String
 
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
         Dim pronom(), terminaisons(), rad As String, i As Integer
@@ -224,7 +225,10 @@ Public Class TroisiemeNaitre
 
     Private Sub TroisiemeNaitre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Activated runs each time the form regains focus. It reloads the verb from
-        ' ModuleTroisiemeGroupe.Aconjuguer, so any verb chosen in the list is replaced then.
+        ' ModuleTroisiemeGroupe.Aconjuguer only when it has changed since it was last applied, so a
+        ' verb chosen in the list is kept.
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         derniereL = infinitif.Text.Substring(Len(infinitif.Text) - 1, 1)
 

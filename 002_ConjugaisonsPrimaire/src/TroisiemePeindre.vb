@@ -1,5 +1,6 @@
 Public Class TroisiemePeindre
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 is the elided form, used only in place of index 0. The tabs keep the verb column
     ''' aligned.
@@ -204,8 +205,10 @@ Public Class TroisiemePeindre
     End Sub
     'FORMULAIRE ACTIVE
     Private Sub TroisiemePeindre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' Activated fires each time the form regains focus, so the verb is reset to Aconjuguer and
-        ' a list choice is replaced.
+        ' Activated fires each time the form regains focus. The verb is reset to Aconjuguer only
+        ' when it has changed since it was last applied, so a list choice is kept.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, (Len(infinitif.Text) - 4))
         participe.Text = radical.Text & "nt"

@@ -1,6 +1,7 @@
 Public Class TroisiemePrendre
 #Region "Déclaration des Variables"
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Tabs pad the pronouns so the verb forms line up in one column.
     ''' </summary>
@@ -209,10 +210,13 @@ Public Class TroisiemePrendre
 #End Region
 #Region "Obtenu de l'autre forme"
     ''' <summary>
-    ''' This runs every time the form regains focus, so it replaces any verb picked in the list with
-    ''' Aconjuguer. Aconjuguer needs at least five characters, or Substring throws.
+    ''' This runs every time the form regains focus. It replaces a verb picked in the list with
+    ''' Aconjuguer only when it has changed since it was last applied. Aconjuguer needs at least
+    ''' five characters, or Substring throws.
     ''' </summary>
     Private Sub TroisiemePrendre_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 5)
         participe.Text = radical.Text & "is"

@@ -4,6 +4,7 @@
 ''' </summary>
 Public Class TroisiemeRecevoir
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' The tabs line the verb forms up in one column. Index 6 is the elided first person, used in
     ''' place of index 0 when premiereL is one of the letters tested in each tense.
@@ -193,8 +194,11 @@ Public Class TroisiemeRecevoir
     End Sub
 
     Private Sub TroisiemeRecevoir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Activated fires each time the window regains focus, so the labels go back to
-        ' ModuleTroisiemeGroupe.Aconjuguer and replace any verb chosen from the list.
+        ' Activated fires each time the window regains focus. The labels go back to
+        ' ModuleTroisiemeGroupe.Aconjuguer only when it has changed since it was last applied, so a
+        ' verb chosen from the list is kept.
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         radical.Text = infinitif.Text().Substring(0, Len(infinitif.Text) - 6)
         participe.Text = radical.Text & "çu"

@@ -4,6 +4,7 @@ Public Class TroisiemeRendre
     ''' "j'".
     ''' </summary>
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' The tab counts differ so the verb forms line up in one column after pronouns of unequal
     ''' length. Index 6 is the elided first person, used in place of index 0.
@@ -224,10 +225,13 @@ Public Class TroisiemeRendre
     End Sub
 
     ''' <summary>
-    ''' Activated fires each time the form regains focus, not only when first shown. This resets the
-    ''' labels to Aconjuguer and replaces a verb picked in Verbes.
+    ''' Activated fires each time the form regains focus, not only when first shown. It resets the
+    ''' labels to Aconjuguer only when it has changed since it was last applied, so a verb picked in
+    ''' Verbes is kept.
     ''' </summary>
     Private Sub TroisiemeRendre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2)
         participe.Text = radical.Text & "u"

@@ -1,5 +1,6 @@
 Public Class TroisiemeRire
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 is the elided form used for the first person. The tab counts keep the verb forms in
     ''' one column whatever the pronoun length.
@@ -210,8 +211,11 @@ Public Class TroisiemeRire
     End Sub
 
     Private Sub TroisiemeRire_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Activated fires each time the form regains focus, so a verb picked in Verbes is replaced
-        ' by Aconjuguer again. Aconjuguer needs at least three characters.
+        ' Activated fires each time the form regains focus. A verb picked in Verbes is replaced by
+        ' Aconjuguer only when it has changed since it was last applied. Aconjuguer needs at least
+        ' three characters.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text & "i"

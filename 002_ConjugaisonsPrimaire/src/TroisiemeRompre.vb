@@ -1,5 +1,6 @@
 Public Class TroisiemeRompre
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 holds the elided first person pronoun. The tabs pad each pronoun so that the verb
     ''' forms line up in one column.
@@ -199,10 +200,12 @@ Public Class TroisiemeRompre
     End Sub
 
     ''' <summary>
-    ''' Activated fires each time the form regains focus, so this resets the verb to Aconjuguer and
-    ''' replaces any choice made in the list.
+    ''' Activated fires each time the form regains focus. It resets the verb to Aconjuguer only when
+    ''' it has changed since it was last applied, so a choice made in the list is kept.
     ''' </summary>
     Private Sub TroisiemeRompre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 2)
         participe.Text = radical.Text + "u"

@@ -9,6 +9,7 @@ Public Class TroisiemeSentir
     ''' tenses.
     ''' </summary>
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Last character of the raw choice, before the "*" is stripped. Only "*" selects the être
     ''' branch.
@@ -291,14 +292,16 @@ Public Class TroisiemeSentir
     End Sub
 
     ''' <summary>
-    ''' This runs on every activation, so the labels are reset from ModuleTroisiemeGroupe.Aconjuguer
-    ''' whenever the form regains focus. A choice made in the combo lasts only until then.
+    ''' This runs on every activation. The labels are reset from ModuleTroisiemeGroupe.Aconjuguer
+    ''' only when it has changed since it was last applied, so a choice made in the combo is kept.
     ''' </summary>
     Private Sub TroisiemeSentir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 
         Dim choisie As String
         ' The same rules as the combo apply: at least three letters, with an optional trailing
         ' "*".
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         choisie = ModuleTroisiemeGroupe.Aconjuguer
         derniereL = choisie.Substring(Len(choisie) - 1, 1)
         If derniereL = "*" Then

@@ -4,6 +4,7 @@
 ''' </summary>
 Public Class TroisiemeServir
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 is the elided "j'" that replaces index 0 for verbs starting with a vowel. The tabs
     ''' keep the verb forms aligned in one column.
@@ -219,8 +220,10 @@ Public Class TroisiemeServir
     End Sub
 
     Private Sub TroisiemeServir_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Activated fires each time the form regains focus, so this overwrites any verb picked
-        ' from the list with Aconjuguer.
+        ' Activated fires each time the form regains focus. It overwrites a verb picked from the
+        ' list with Aconjuguer only when it has changed since it was last applied.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = (infinitif.Text).Substring(0, (Len(infinitif.Text) - 3))
         participe.Text = radical.Text & "vi"

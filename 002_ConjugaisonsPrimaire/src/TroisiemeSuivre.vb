@@ -1,5 +1,6 @@
 Public Class TroisiemeSuivre
     Dim premiereL As String        'declaration variable premiereL
+    Dim dernierAconjuguer As String
 
     ''' <summary>
     ''' Each pronoun carries trailing tabs so the verb column lines up. Index 6 is the elided first
@@ -219,8 +220,10 @@ Public Class TroisiemeSuivre
     End Sub
 
     Private Sub TroisiemeSuivre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        ' Activated fires every time the form regains focus. Each time, this resets the display to
-        ' Aconjuguer and replaces a verb chosen in Verbes.
+        ' Activated fires every time the form regains focus. It resets the display to Aconjuguer
+        ' only when it has changed since it was last applied, so a verb chosen in Verbes is kept.
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text & "vi"

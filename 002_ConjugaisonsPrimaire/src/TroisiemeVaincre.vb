@@ -1,6 +1,7 @@
 Public Class TroisiemeVaincre
 
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' The tab counts keep the verb forms aligned in one column. Index 6 is the elided first-person
     ''' form and is used only for i = 0.
@@ -209,8 +210,10 @@ Public Class TroisiemeVaincre
     End Sub
 
     Private Sub TroisiemeVaincre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' This runs each time the form is activated, so it replaces any verb chosen in Verbes with
-        ' ModuleTroisiemeGroupe.Aconjuguer.
+        ' This runs each time the form is activated. It replaces a verb chosen in Verbes with
+        ' ModuleTroisiemeGroupe.Aconjuguer only when it has changed since it was last applied.
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text & "cu"

@@ -6,6 +6,7 @@ Public Class TroisiemeValoir
 
 
     Private premiereL As String
+    Private dernierAconjuguer As String
     ''' <summary>
     ''' Entries 0 to 5 are the six persons, padded with tabs so the verb forms line up. Entry 6 is
     ''' the elided "j'". It is only used in place of entry 0.
@@ -268,11 +269,14 @@ Public Class TroisiemeValoir
     End Sub
 
     ''' <summary>
-    ''' This runs every time the form is activated, so it reloads the verb from
-    ''' ModuleTroisiemeGroupe.Aconjuguer. That replaces any verb chosen in the list. The value needs
-    ''' at least four characters, or Substring throws.
+    ''' This runs every time the form is activated. It reloads the verb from
+    ''' ModuleTroisiemeGroupe.Aconjuguer only when it has changed since it was last applied, so a
+    ''' verb chosen in the list is kept. The value needs at least four characters, or Substring
+    ''' throws.
     ''' </summary>
     Private Sub TroisiemeValoir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        If ModuleTroisiemeGroupe.Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = ModuleTroisiemeGroupe.Aconjuguer
         infinitif.Text = ModuleTroisiemeGroupe.Aconjuguer
         ' Affichage du verbe infinitif et identification du nombre de caractères
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 4)

@@ -4,6 +4,7 @@ Public Class TroisiemeVoir
     ''' handlers read it, so one of those must have run first.
     ''' </summary>
     Dim premiereL As String
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Each pronoun carries its own number of tabs so the verb forms line up in one column. Index 6
     ''' is the elided "j'" used only for the first person.
@@ -356,10 +357,12 @@ Public Class TroisiemeVoir
     End Sub
 
     ''' <summary>
-    ''' Activated fires each time the form regains focus. So this resets the labels from Aconjuguer,
-    ''' replacing any verb picked in Verbes.
+    ''' Activated fires each time the form regains focus. It resets the labels from Aconjuguer only
+    ''' when it has changed since it was last applied, so a verb picked in Verbes is kept.
     ''' </summary>
     Private Sub TroisiemeVoir_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         radical.Text = infinitif.Text.Substring(0, Len(infinitif.Text) - 3)
         participe.Text = radical.Text & "u"

@@ -4,6 +4,7 @@
 ''' </summary>
 Public Class TroisiemeJoindre
     Dim premiereL As String    'initiale du verbe à conjuguer
+    Dim dernierAconjuguer As String
     ''' <summary>
     ''' Index 6 is the elided form used instead of index 0 before a vowel. The tabs after each
     ''' pronoun line up the verb column.
@@ -220,9 +221,12 @@ Public Class TroisiemeJoindre
 
     ''' <summary>
     ''' This runs each time the form becomes active. It resets the verb, radical, participle and
-    ''' initial from Aconjuguer, replacing any verb picked in the list.
+    ''' initial from Aconjuguer only when it has changed since it was last applied, so a verb picked
+    ''' in the list is kept.
     ''' </summary>
     Private Sub TroisiemeJoindre_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Aconjuguer = dernierAconjuguer Then Exit Sub
+        dernierAconjuguer = Aconjuguer
         infinitif.Text = Aconjuguer
         ' Aconjuguer needs at least four characters, for the same reason as in
         ' Verbes_SelectedIndexChanged.
