@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The rules that the conjugation windows rest on: "j'" before a vowel, the "*" and "#" marks
-''' that the lists put after a verb, and Activated putting a window back on its module's verb.
+''' that the lists put after a verb, and Activated keeping the verb picked in a window's list.
 ''' </summary>
 Public Class ReglesTests
 
@@ -13,6 +13,12 @@ Public Class ReglesTests
         Assert.Equal({"j'aime", "tu aimes"}, premier.Take(2))
         Choisir(MyProject.Forms.PremierGroupeAutres2.ListeVerbesE, "écouter --> chanter ")
         Assert.Equal("j'écouterai", Temps(MyProject.Forms.PremierGroupeN, "futur")(0))
+        Cliquer(MyProject.Forms.PremierGroupeAutres, "verbeGer")
+        Dim ger = MyProject.Forms.PremierGroupeGer
+        Activer(ger)
+        Choisir(ger.Verbes, "ouvrager")
+        Cliquer(ger, "PasseSimple")
+        Assert.Equal("j'ouvrageai", Lignes(ger.Conjugaison.Text)(0))
 
         Cliquer(Principale(), "autresVerbes2")
         Choisir(MyProject.Forms.DeuxiemeGroupeAutres.ListeVerbesO, "obéir")
@@ -57,7 +63,7 @@ Public Class ReglesTests
     End Sub
 
     <Fact>
-    Public Sub Activated_remet_la_fenetre_sur_le_verbe_de_son_module()
+    Public Sub Activated_garde_le_verbe_choisi_dans_la_liste()
         Cliquer(Principale(), "AutresVarbes")
         Cliquer(MyProject.Forms.PremierGroupeAutres, "verbeGer")
         Dim ger = MyProject.Forms.PremierGroupeGer
@@ -65,14 +71,16 @@ Public Class ReglesTests
         Choisir(ger.Verbes, "bouger ")
         Cliquer(ger, "present")
         Assert.Equal("nous bougeons", Lignes(ger.Conjugaison.Text)(3))
-        Assert.Equal("nous mangeons", Temps(ger, "present")(3))
-        Assert.Equal("manger", ger.infinitif.Text)
+        Assert.Equal("nous bougeons", Temps(ger, "present")(3))
+        Assert.Equal("bouger", ger.infinitif.Text)
 
         Cliquer(Principale(), "TroisiemeCG")
         Choisir(MyProject.Forms.TroisiemeGroupeP.ListeVerbesC, "courir --> courir")
         Dim courir = MyProject.Forms.TroisiemeCourir
         Activer(courir)
         Choisir(courir.Verbes, "secourir")
-        Assert.Equal("je cours", Temps(courir, "present")(0))
+        Assert.Equal("je secours", Temps(courir, "present")(0))
+        Choisir(MyProject.Forms.TroisiemeGroupeP.ListeVerbesA, "accourir --> courir")
+        Assert.Equal("j'accours", Temps(courir, "present")(0))
     End Sub
 End Class
