@@ -283,7 +283,7 @@ Public Class PremierGroupeEEer
         ' The é becomes è when it is the second-to-last letter of the stem, or the third-to-last
         ' when the stem does not end in "i". For example, "céd" (é at 1, length 3) gives "cèd",
         ' and "régl" (é at 1, length 4) gives "règl".
-        If i = radical.Text.Length - 2 Or (i = radical.Text.Length - 3 And sauv <> "i") Then
+        If i >= 0 And (i = radical.Text.Length - 2 Or (i = radical.Text.Length - 3 And sauv <> "i")) Then
             radi1 = radical.Text.Substring(0, i) & "è" & radical.Text.Substring(i + 1) 'é accentué
         Else
             radi1 = radical.Text
@@ -313,7 +313,7 @@ Public Class PremierGroupeEEer
         premiereL = infinitif.Text.Substring(0, 1) ' récupération de la première lettre
         pos = radical.Text.LastIndexOf("é") ' position du é dans le radical
         sauv = radical.Text.Substring(radical.Text.Length - 1)
-        If pos = radical.Text.Length - 2 Or (pos = radical.Text.Length - 3 And sauv <> "i") Then
+        If pos >= 0 And (pos = radical.Text.Length - 2 Or (pos = radical.Text.Length - 3 And sauv <> "i")) Then
             radi1 = radical.Text.Substring(0, pos) & "è" & radical.Text.Substring(pos + 1) 'é accentué
         Else
             radi1 = radical.Text

@@ -181,7 +181,7 @@ Public Class PremierGroupeGer
         ' For a stem like "protég" (6 letters, é at index 4 = Length - 2), radi1 becomes "protèg".
         ' It is used for the forms whose ending is a silent e. With no é near the end, radi1 stays
         ' equal to the stem.
-        If position = radical.Text.Length - 2 Or position = radical.Text.Length - 3 Then
+        If position >= 0 And (position = radical.Text.Length - 2 Or position = radical.Text.Length - 3) Then
             radi1 = radical.Text.Substring(0, position) & "è" & radical.Text.Substring(position + 1)
         Else : radi1 = radical.Text
         End If
@@ -200,7 +200,7 @@ Public Class PremierGroupeGer
         participe.Text = radical.Text & "é"
         premiereL = infinitif.Text.Substring(0, 1)
         Dim position As Integer = radical.Text.LastIndexOf("é")
-        If position = radical.Text.Length - 2 Or position = radical.Text.Length - 3 Then
+        If position >= 0 And (position = radical.Text.Length - 2 Or position = radical.Text.Length - 3) Then
             radi1 = radical.Text.Substring(0, position) & "è" & radical.Text.Substring(position + 1)
         Else : radi1 = radical.Text
         End If
