@@ -7,7 +7,7 @@ Public Class AuxiliaireEtre
 
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
         Dim position As Integer
-        Dim pres(5) As String, temps(5) As String, texte As String
+        Dim pres(5) As String, pronom(5) As String, texte As String
         Dim i As Integer
 
         ' Every form must be exactly 6 characters, padded with trailing spaces. The colouring loop
@@ -22,17 +22,17 @@ Public Class AuxiliaireEtre
 
         ' The tabs line the forms up in one column. "il, elle, on " has no tab because it is
         ' already wide enough.
-        temps(0) = "je " & vbTab & vbTab
-        temps(1) = "tu " & vbTab & vbTab
-        temps(2) = "il, elle, on "
-        temps(3) = "nous " & vbTab
-        temps(4) = "vous " & vbTab
-        temps(5) = "ils, elles " & vbTab
+        pronom(0) = "je " & vbTab & vbTab
+        pronom(1) = "tu " & vbTab & vbTab
+        pronom(2) = "il, elle, on "
+        pronom(3) = "nous " & vbTab
+        pronom(4) = "vous " & vbTab
+        pronom(5) = "ils, elles " & vbTab
 
 
         texte = ""
         For i = 0 To 5
-            texte = texte & temps(i) & vbTab & pres(i) & vbCrLf
+            texte = texte & pronom(i) & vbTab & pres(i) & vbCrLf
         Next
 
         Conjugaison.Text = texte
@@ -65,7 +65,7 @@ Public Class AuxiliaireEtre
 
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
         Dim position As Integer
-        Dim imparf(5) As String, temps(5) As String, texte As String
+        Dim imparf(5) As String, pronom(5) As String, texte As String
         Dim i As Integer
 
         ' Imparfait forms are padded to 7 characters, the length of "étaient", so the selection
@@ -77,17 +77,17 @@ Public Class AuxiliaireEtre
         imparf(4) = "étiez  "
         imparf(5) = "étaient"
 
-        temps(0) = "j' " & vbTab & vbTab
-        temps(1) = "tu " & vbTab & vbTab
-        temps(2) = "il, elle, on "
-        temps(3) = "nous " & vbTab
-        temps(4) = "vous " & vbTab
-        temps(5) = "ils, elles " & vbTab
+        pronom(0) = "j' " & vbTab & vbTab
+        pronom(1) = "tu " & vbTab & vbTab
+        pronom(2) = "il, elle, on "
+        pronom(3) = "nous " & vbTab
+        pronom(4) = "vous " & vbTab
+        pronom(5) = "ils, elles " & vbTab
 
 
         texte = ""
         For i = 0 To 5
-            texte = texte & temps(i) & vbTab & imparf(i) & vbCrLf
+            texte = texte & pronom(i) & vbTab & imparf(i) & vbCrLf
         Next
 
         Conjugaison.Text = texte
@@ -116,7 +116,7 @@ Public Class AuxiliaireEtre
 
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
         Dim position As Integer
-        Dim fut(5) As String, temps(5) As String, texte As String
+        Dim fut(5) As String, pronom(5) As String, texte As String
         Dim i As Integer
 
         fut(0) = "serai "
@@ -126,17 +126,17 @@ Public Class AuxiliaireEtre
         fut(4) = "serez "
         fut(5) = "seront"
 
-        temps(0) = "je " & vbTab & vbTab
-        temps(1) = "tu " & vbTab & vbTab
-        temps(2) = "il, elle, on "
-        temps(3) = "nous " & vbTab
-        temps(4) = "vous " & vbTab
-        temps(5) = "ils, elles " & vbTab
+        pronom(0) = "je " & vbTab & vbTab
+        pronom(1) = "tu " & vbTab & vbTab
+        pronom(2) = "il, elle, on "
+        pronom(3) = "nous " & vbTab
+        pronom(4) = "vous " & vbTab
+        pronom(5) = "ils, elles " & vbTab
 
 
         texte = ""
         For i = 0 To 5
-            texte = texte & temps(i) & vbTab & fut(i) & vbCrLf
+            texte = texte & pronom(i) & vbTab & fut(i) & vbCrLf
         Next
 
         Conjugaison.Text = texte
@@ -202,7 +202,7 @@ Public Class AuxiliaireEtre
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
         Dim position As Integer
-        Dim pasSim(5) As String, temps(5) As String, texte As String
+        Dim pasSim(5) As String, pronom(5) As String, texte As String
         Dim i As Integer
 
         ' Each entry is padded to 6 characters to match the width used by the colouring loop, as
@@ -214,17 +214,17 @@ Public Class AuxiliaireEtre
         pasSim(4) = "fûtes "
         pasSim(5) = "furent"
 
-        temps(0) = "je " & vbTab & vbTab
-        temps(1) = "tu " & vbTab & vbTab
-        temps(2) = "il, elle, on "
-        temps(3) = "nous " & vbTab
-        temps(4) = "vous " & vbTab
-        temps(5) = "ils, elles " & vbTab
+        pronom(0) = "je " & vbTab & vbTab
+        pronom(1) = "tu " & vbTab & vbTab
+        pronom(2) = "il, elle, on "
+        pronom(3) = "nous " & vbTab
+        pronom(4) = "vous " & vbTab
+        pronom(5) = "ils, elles " & vbTab
 
 
         texte = ""
         For i = 0 To 5
-            texte = texte & temps(i) & vbTab & pasSim(i) & vbCrLf
+            texte = texte & pronom(i) & vbTab & pasSim(i) & vbCrLf
         Next
 
         Conjugaison.Text = texte
@@ -251,7 +251,7 @@ Public Class AuxiliaireEtre
     End Sub
 
     Private Sub PasseCompose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseCompose.Click
-        Dim Auxilliaire(5) As String, temps(5) As String, texte As String
+        Dim Auxilliaire(5) As String, pronom(5) As String, texte As String
         Dim i As Integer
 
         Auxilliaire(0) = "ai "
@@ -261,12 +261,12 @@ Public Class AuxiliaireEtre
         Auxilliaire(4) = "avez "
         Auxilliaire(5) = "ont "
 
-        temps(0) = "j' " & vbTab & vbTab
-        temps(1) = "tu " & vbTab & vbTab
-        temps(2) = "il, elle, on "
-        temps(3) = "nous " & vbTab
-        temps(4) = "vous " & vbTab
-        temps(5) = "ils, elles " & vbTab
+        pronom(0) = "j' " & vbTab & vbTab
+        pronom(1) = "tu " & vbTab & vbTab
+        pronom(2) = "il, elle, on "
+        pronom(3) = "nous " & vbTab
+        pronom(4) = "vous " & vbTab
+        pronom(5) = "ils, elles " & vbTab
 
 
         texte = ""
@@ -274,7 +274,7 @@ Public Class AuxiliaireEtre
             ' The participle comes from the label's text, so changing that label changes all four
             ' compound tenses. Each auxiliary carries its own trailing space to separate it from
             ' the participle.
-            texte = texte & temps(i) & vbTab & Auxilliaire(i) & participe.Text & vbCrLf
+            texte = texte & pronom(i) & vbTab & Auxilliaire(i) & participe.Text & vbCrLf
         Next
 
         Conjugaison.Text = texte
@@ -282,7 +282,7 @@ Public Class AuxiliaireEtre
     End Sub
 
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
-        Dim Auxilliaire(5) As String, temps(5) As String, texte As String
+        Dim Auxilliaire(5) As String, pronom(5) As String, texte As String
         Dim i As Integer
 
         Auxilliaire(0) = "avais "
@@ -292,17 +292,17 @@ Public Class AuxiliaireEtre
         Auxilliaire(4) = "aviez "
         Auxilliaire(5) = "avaient "
 
-        temps(0) = "j' " & vbTab & vbTab
-        temps(1) = "tu " & vbTab & vbTab
-        temps(2) = "il, elle, on "
-        temps(3) = "nous " & vbTab
-        temps(4) = "vous " & vbTab
-        temps(5) = "ils, elles " & vbTab
+        pronom(0) = "j' " & vbTab & vbTab
+        pronom(1) = "tu " & vbTab & vbTab
+        pronom(2) = "il, elle, on "
+        pronom(3) = "nous " & vbTab
+        pronom(4) = "vous " & vbTab
+        pronom(5) = "ils, elles " & vbTab
 
 
         texte = ""
         For i = 0 To 5
-            texte = texte & temps(i) & vbTab & Auxilliaire(i) & participe.Text & vbCrLf
+            texte = texte & pronom(i) & vbTab & Auxilliaire(i) & participe.Text & vbCrLf
         Next
 
         Conjugaison.Text = texte
@@ -310,7 +310,7 @@ Public Class AuxiliaireEtre
     End Sub
 
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
-        Dim Auxilliaire(5) As String, temps(5) As String, texte As String
+        Dim Auxilliaire(5) As String, pronom(5) As String, texte As String
         Dim i As Integer
 
         Auxilliaire(0) = "eus "
@@ -320,17 +320,17 @@ Public Class AuxiliaireEtre
         Auxilliaire(4) = "eûtes "
         Auxilliaire(5) = "eurent "
 
-        temps(0) = "j' " & vbTab & vbTab
-        temps(1) = "tu " & vbTab & vbTab
-        temps(2) = "il, elle, on "
-        temps(3) = "nous " & vbTab
-        temps(4) = "vous " & vbTab
-        temps(5) = "ils, elles " & vbTab
+        pronom(0) = "j' " & vbTab & vbTab
+        pronom(1) = "tu " & vbTab & vbTab
+        pronom(2) = "il, elle, on "
+        pronom(3) = "nous " & vbTab
+        pronom(4) = "vous " & vbTab
+        pronom(5) = "ils, elles " & vbTab
 
 
         texte = ""
         For i = 0 To 5
-            texte = texte & temps(i) & vbTab & Auxilliaire(i) & participe.Text & vbCrLf
+            texte = texte & pronom(i) & vbTab & Auxilliaire(i) & participe.Text & vbCrLf
         Next
 
         Conjugaison.Text = texte
@@ -338,7 +338,7 @@ Public Class AuxiliaireEtre
     End Sub
 
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
-        Dim Auxilliaire(5) As String, temps(5) As String, texte As String
+        Dim Auxilliaire(5) As String, pronom(5) As String, texte As String
         Dim i As Integer
 
         Auxilliaire(0) = "aurai "
@@ -348,17 +348,17 @@ Public Class AuxiliaireEtre
         Auxilliaire(4) = "aurez "
         Auxilliaire(5) = "auront "
 
-        temps(0) = "j' " & vbTab & vbTab
-        temps(1) = "tu " & vbTab & vbTab
-        temps(2) = "il, elle, on "
-        temps(3) = "nous " & vbTab
-        temps(4) = "vous " & vbTab
-        temps(5) = "ils, elles " & vbTab
+        pronom(0) = "j' " & vbTab & vbTab
+        pronom(1) = "tu " & vbTab & vbTab
+        pronom(2) = "il, elle, on "
+        pronom(3) = "nous " & vbTab
+        pronom(4) = "vous " & vbTab
+        pronom(5) = "ils, elles " & vbTab
 
 
         texte = ""
         For i = 0 To 5
-            texte = texte & temps(i) & vbTab & Auxilliaire(i) & participe.Text & vbCrLf
+            texte = texte & pronom(i) & vbTab & Auxilliaire(i) & participe.Text & vbCrLf
         Next
 
         Conjugaison.Text = texte
