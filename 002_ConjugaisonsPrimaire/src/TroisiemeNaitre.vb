@@ -3,17 +3,17 @@ Public Class TroisiemeNaitre
     Dim dernierAconjuguer As String
 
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
-        Dim pronom(), terminaisons(), rad As String, i As Integer
+        Dim pronom(), terminaisons(), texte As String, i As Integer
         ' Each ending is padded with spaces to exactly 7 characters. This lets one fixed offset
         ' colour every line, so a longer ending would need a matching change to the selection.
         terminaisons = {"ais    ", "ais    ", "aît    ", "aissons", "aissez ", "aissent"}
         ' "il, elle, on " is long enough to need no tab of its own to line up with the others.
         pronom = {"je " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
-        rad = ""
+        texte = ""
         For i = 0 To 5
-            rad = rad & pronom(i) & vbTab & radical.Text & terminaisons(i) & vbCrLf
+            texte = texte & pronom(i) & vbTab & radical.Text & terminaisons(i) & vbCrLf
         Next i
-        Conjugaison.Text = rad
+        Conjugaison.Text = texte
 
         i = 1
         ' InStr returns 0 once no LF remains. The built text always ends with CRLF, so the last
@@ -29,14 +29,14 @@ Public Class TroisiemeNaitre
     End Sub
 
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
-        Dim pronom(), listeTerm(), rad As String, i As Integer
+        Dim pronom(), listeTerm(), texte As String, i As Integer
         listeTerm = {"aissais  ", "aissais  ", "aissait  ", "aissions ", "aissiez  ", "aissaient"}
         pronom = {"je " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
-        rad = ""
+        texte = ""
         For i = 0 To 5
-            rad = rad & pronom(i) & vbTab & radical.Text & listeTerm(i) & vbCrLf
+            texte = texte & pronom(i) & vbTab & radical.Text & listeTerm(i) & vbCrLf
         Next i
-        Conjugaison.Text = rad
+        Conjugaison.Text = texte
 
         i = 1
         Do While i <> 0
@@ -50,14 +50,14 @@ Public Class TroisiemeNaitre
     End Sub
 
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
-        Dim pronom(), listeTerm(), rad As String, i As Integer
+        Dim pronom(), listeTerm(), texte As String, i As Integer
         listeTerm = {"aîtrai ", "aîtras ", "aîtra  ", "aîtrons", "aîtrez ", "aîtront"}
         pronom = {"je " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
-        rad = ""
+        texte = ""
         For i = 0 To 5
-            rad = rad & pronom(i) & vbTab & radical.Text & listeTerm(i) & vbCrLf
+            texte = texte & pronom(i) & vbTab & radical.Text & listeTerm(i) & vbCrLf
         Next i
-        Conjugaison.Text = rad
+        Conjugaison.Text = texte
 
         i = 1
         Do While i <> 0
@@ -69,14 +69,14 @@ Public Class TroisiemeNaitre
     End Sub
 
     Private Sub imperatif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imperatif.Click
-        Dim listeTerm(), rad As String, i As Integer
+        Dim listeTerm(), texte As String, i As Integer
         ' The imperative has no subject pronouns and only three persons: tu, nous and vous.
         listeTerm = {"ais    ", "aissons", "aissez "}
-        rad = ""
+        texte = ""
         For i = 0 To 2
-            rad = rad & radical.Text & listeTerm(i) & vbCrLf
+            texte = texte & radical.Text & listeTerm(i) & vbCrLf
         Next i
-        Conjugaison.Text = rad
+        Conjugaison.Text = texte
 
         i = 1
         Do While i <> 0
@@ -88,14 +88,14 @@ Public Class TroisiemeNaitre
     End Sub
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
-        Dim pronom(), listeTerm(), rad As String, i As Integer
+        Dim pronom(), listeTerm(), texte As String, i As Integer
         listeTerm = {"aquis   ", "aquis   ", "aquit   ", "aquîmes ", "aquîtes ", "aquirent"}
         pronom = {"je " & vbTab & vbTab, "tu " & vbTab & vbTab, "il, elle, on ", "nous " & vbTab, "vous " & vbTab, "ils, elles " & vbTab}
-        rad = ""
+        texte = ""
         For i = 0 To 5
-            rad = rad & pronom(i) & vbTab & radical.Text & listeTerm(i) & vbCrLf
+            texte = texte & pronom(i) & vbTab & radical.Text & listeTerm(i) & vbCrLf
         Next i
-        Conjugaison.Text = rad
+        Conjugaison.Text = texte
 
         i = 1
         Do While i <> 0

@@ -8,8 +8,8 @@ Public Class TroisiemeRire
     Private pronom() As String = New String(6) {"je " + Chr(9) + Chr(9), "tu " + Chr(9) + Chr(9), "il, elle, on ", "nous " + Chr(9), "vous " + Chr(9), "ils, elles " + Chr(9), "j' " + Chr(9) + Chr(9)}
 
     Private Sub present_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles present.Click
-        Dim participeZero As String
-        participeZero = ""
+        Dim texte As String
+        texte = ""
         Dim i As Integer
         Dim terminaisons() As String
         ' Every ending is padded with spaces to four characters so one fixed highlight length fits
@@ -19,12 +19,12 @@ Public Class TroisiemeRire
             ' Only the first row switches to pronom(6), and only when premiereL is one of the
             ' listed characters.
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                participeZero += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
+                texte += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             Else
-                participeZero += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
+                texte += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             End If
         Next i
-        Conjugaison.Text = participeZero
+        Conjugaison.Text = texte
         Dim position As Integer
         position = 1
         ' position starts at 1, so the search begins at the second character. The loop ends when
@@ -41,19 +41,19 @@ Public Class TroisiemeRire
     End Sub
 
     Private Sub imparfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imparfait.Click
-        Dim participeZero As String
-        participeZero = ""
+        Dim texte As String
+        texte = ""
         Dim i As Integer
         Dim terminaisons() As String
         terminaisons = New String(5) {"iais  ", "iais  ", "iait  ", "iions ", "iiez  ", "iaient"}
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                participeZero += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
+                texte += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             Else
-                participeZero += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
+                texte += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             End If
         Next i
-        Conjugaison.Text = participeZero
+        Conjugaison.Text = texte
         Dim position As Integer
         position = 1
         Do While position <> 0
@@ -67,19 +67,19 @@ Public Class TroisiemeRire
     End Sub
 
     Private Sub futur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles futur.Click
-        Dim participeZero As String
-        participeZero = ""
+        Dim texte As String
+        texte = ""
         Dim i As Integer
         Dim terminaisons() As String
         terminaisons = New String(5) {"irai ", "iras ", "ira  ", "irons", "irez ", "iront"}
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                participeZero += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
+                texte += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             Else
-                participeZero += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
+                texte += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             End If
         Next i
-        Conjugaison.Text = participeZero
+        Conjugaison.Text = texte
         Dim position As Integer
         position = 1
         Do While position <> 0
@@ -93,16 +93,16 @@ Public Class TroisiemeRire
     End Sub
 
     Private Sub imperatif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imperatif.Click
-        Dim participeZero As String
-        participeZero = ""
+        Dim texte As String
+        texte = ""
         Dim i As Integer
         Dim terminaisons() As String
         ' The imperative has only three persons and no pronoun column.
         terminaisons = New String(2) {"is  ", "ions", "iez "}
         For i = 0 To 2
-            participeZero += (radical.Text & terminaisons(i) & vbCrLf)
+            texte += (radical.Text & terminaisons(i) & vbCrLf)
         Next i
-        Conjugaison.Text = participeZero
+        Conjugaison.Text = texte
         Dim position As Integer
         position = 1
         Do While position <> 0
@@ -114,20 +114,20 @@ Public Class TroisiemeRire
     End Sub
 
     Private Sub PasseSimple_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseSimple.Click
-        Dim participeZero As String
+        Dim texte As String
 
         Dim i As Integer
         Dim terminaisons() As String
         terminaisons = New String(5) {"is   ", "is   ", "it   ", "îmes ", "îtes ", "irent"}
-        participeZero = ""
+        texte = ""
         For i = 0 To 5
             If (premiereL = "a" Or premiereL = "e" Or premiereL = "i" Or premiereL = "o" Or premiereL = "u" Or premiereL = "é") And i = 0 Then
-                participeZero += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
+                texte += (pronom(6) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             Else
-                participeZero += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
+                texte += (pronom(i) & Chr(9) & radical.Text & terminaisons(i) & vbCrLf)
             End If
         Next i
-        Conjugaison.Text = participeZero
+        Conjugaison.Text = texte
         Dim position As Integer
         position = 1
         Do While position <> 0
@@ -141,7 +141,7 @@ Public Class TroisiemeRire
     End Sub
 
     Private Sub PasseCompose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseCompose.Click
-        Dim participeZero As String
+        Dim texte As String
         Dim terminaisons() As String
         terminaisons = New String(5) {"ai ", "as ", "a ", "avons ", "avez ", "ont "}
         Dim pronom() As String
@@ -149,53 +149,53 @@ Public Class TroisiemeRire
         ' "avoir" starts with a vowel. Compound tenses get no red highlight.
         pronom = New String(5) {"j' " + Chr(9) + Chr(9), "tu " + Chr(9) + Chr(9), "il, elle, on ", "nous " + Chr(9), "vous " + Chr(9), "ils, elles " + Chr(9)}
         Dim i As Integer
-        participeZero = ""
+        texte = ""
         For i = 0 To 5
-            participeZero += (pronom(i) & Chr(9) & terminaisons(i) & participe.Text & vbCrLf)
+            texte += (pronom(i) & Chr(9) & terminaisons(i) & participe.Text & vbCrLf)
         Next i
-        Conjugaison.Text = participeZero
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
-        Dim participeZero As String
+        Dim texte As String
         Dim terminaisons() As String
         terminaisons = New String(5) {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
         Dim pronom() As String
         pronom = New String(5) {"j' " + Chr(9) + Chr(9), "tu " + Chr(9) + Chr(9), "il, elle, on ", "nous " + Chr(9), "vous " + Chr(9), "ils, elles " + Chr(9)}
         Dim i As Integer
-        participeZero = ""
+        texte = ""
         For i = 0 To 5
-            participeZero += (pronom(i) & Chr(9) & terminaisons(i) & participe.Text & vbCrLf)
+            texte += (pronom(i) & Chr(9) & terminaisons(i) & participe.Text & vbCrLf)
         Next i
-        Conjugaison.Text = participeZero
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
-        Dim participeZero As String
+        Dim texte As String
         Dim terminaisons() As String
         terminaisons = New String(5) {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
         Dim pronom() As String
         pronom = New String(5) {"j' " + Chr(9) + Chr(9), "tu " + Chr(9) + Chr(9), "il, elle, on ", "nous " + Chr(9), "vous " + Chr(9), "ils, elles " + Chr(9)}
         Dim i As Integer
-        participeZero = ""
+        texte = ""
         For i = 0 To 5
-            participeZero += (pronom(i) & Chr(9) & terminaisons(i) & participe.Text & vbCrLf)
+            texte += (pronom(i) & Chr(9) & terminaisons(i) & participe.Text & vbCrLf)
         Next i
-        Conjugaison.Text = participeZero
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
-        Dim participeZero As String
+        Dim texte As String
         Dim terminaisons() As String
         terminaisons = New String(5) {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
         Dim pronom() As String
         pronom = New String(5) {"j' " + Chr(9) + Chr(9), "tu " + Chr(9) + Chr(9), "il, elle, on ", "nous " + Chr(9), "vous " + Chr(9), "ils, elles " + Chr(9)}
         Dim i As Integer
-        participeZero = ""
+        texte = ""
         For i = 0 To 5
-            participeZero += (pronom(i) & Chr(9) & terminaisons(i) & participe.Text & vbCrLf)
+            texte += (pronom(i) & Chr(9) & terminaisons(i) & participe.Text & vbCrLf)
         Next i
-        Conjugaison.Text = participeZero
+        Conjugaison.Text = texte
     End Sub
 
     Private Sub radical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radical.Click
