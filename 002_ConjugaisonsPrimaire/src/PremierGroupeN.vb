@@ -148,7 +148,7 @@ Public Class PremierGroupeN
 
     Private Sub PasseCompose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseCompose.Click
         Dim termv() As String = New String() {"suis ", "es ", "est ", "est ", "sommes ", "êtes ", "sont ", "sont "}
-        Dim term2() As String = New String() {"je 		", "tu 		", "il, on 	", "elle 		", "nous 	", "vous 	", "ils 		", "elles 	"}
+        Dim pronomCompose() As String = New String() {"je 		", "tu 		", "il, on 	", "elle 		", "nous 	", "vous 	", "ils 		", "elles 	"}
         Dim term() As String = New String() {"ai ", "as ", "a ", "avons ", "avez ", "ont "}
         Dim pronomP() As String = New String() {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
         'conjugaison du verbe au passé composé
@@ -164,13 +164,13 @@ Public Class PremierGroupeN
             Next
         Else
             For i = 0 To 2
-                chaine = chaine & term2(i) & vbTab & termv(i) & participe.Text & vbNewLine
+                chaine = chaine & pronomCompose(i) & vbTab & termv(i) & participe.Text & vbNewLine
             Next
-            chaine = chaine & term2(3) & vbTab & termv(3) & participe.Text & "e" & vbNewLine
+            chaine = chaine & pronomCompose(3) & vbTab & termv(3) & participe.Text & "e" & vbNewLine
             For i = 4 To 6
-                chaine = chaine & term2(i) & vbTab & termv(i) & participe.Text & "s" & vbNewLine
+                chaine = chaine & pronomCompose(i) & vbTab & termv(i) & participe.Text & "s" & vbNewLine
             Next
-            chaine = chaine & term2(7) & vbTab & termv(7) & participe.Text & "es" & vbNewLine
+            chaine = chaine & pronomCompose(7) & vbTab & termv(7) & participe.Text & "es" & vbNewLine
         End If
         ' Compound tenses are shown without red endings.
         Me.Conjugaison.Text = chaine
@@ -178,7 +178,7 @@ Public Class PremierGroupeN
 
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
         Dim termv() As String = New String() {"étais ", "étais ", "était ", "était ", "étions ", "étiez ", "étaient ", "étaient "}
-        Dim term2() As String = New String() {"j' 		", "tu 		", "il, on 	", "elle 		", "nous 	", "vous 	", "ils 		", "elles 	"}
+        Dim pronomCompose() As String = New String() {"j' 		", "tu 		", "il, on 	", "elle 		", "nous 	", "vous 	", "ils 		", "elles 	"}
         Dim term() As String = New String() {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "}
         Dim pronomP() As String = New String() {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
         'conjugaison de verbe au plus que parfait
@@ -191,20 +191,20 @@ Public Class PremierGroupeN
             Next
         Else
             For i = 0 To 2
-                chaine = chaine & term2(i) & vbTab & termv(i) & participe.Text & vbNewLine
+                chaine = chaine & pronomCompose(i) & vbTab & termv(i) & participe.Text & vbNewLine
             Next
-            chaine = chaine & term2(3) & vbTab & termv(3) & participe.Text & "e" & vbNewLine
+            chaine = chaine & pronomCompose(3) & vbTab & termv(3) & participe.Text & "e" & vbNewLine
             For i = 4 To 6
-                chaine = chaine & term2(i) & vbTab & termv(i) & participe.Text & "s" & vbNewLine
+                chaine = chaine & pronomCompose(i) & vbTab & termv(i) & participe.Text & "s" & vbNewLine
             Next
-            chaine = chaine & term2(7) & vbTab & termv(7) & participe.Text & "es" & vbNewLine
+            chaine = chaine & pronomCompose(7) & vbTab & termv(7) & participe.Text & "es" & vbNewLine
         End If
         Me.Conjugaison.Text = chaine
     End Sub
 
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
         Dim termv() As String = New String() {"fus  ", "fus  ", "fut  ", "fut  ", "fûmes ", "fûtes ", "furent ", "furent "}
-        Dim term2() As String = New String() {"je 		", "tu 		", "il, on 	", "elle 		", "nous 	", "vous 	", "ils 		", "elles 	"}
+        Dim pronomCompose() As String = New String() {"je 		", "tu 		", "il, on 	", "elle 		", "nous 	", "vous 	", "ils 		", "elles 	"}
         Dim term() As String = New String() {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "}
         Dim pronomP() As String = New String() {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
         'conjugaison du verbe au passé antérieur
@@ -217,20 +217,20 @@ Public Class PremierGroupeN
             Next
         Else
             For i = 0 To 2
-                chaine = chaine & term2(i) & vbTab & termv(i) & participe.Text & vbNewLine
+                chaine = chaine & pronomCompose(i) & vbTab & termv(i) & participe.Text & vbNewLine
             Next
-            chaine = chaine & term2(3) & vbTab & termv(3) & participe.Text & "e" & vbNewLine
+            chaine = chaine & pronomCompose(3) & vbTab & termv(3) & participe.Text & "e" & vbNewLine
             For i = 4 To 6
-                chaine = chaine & term2(i) & vbTab & termv(i) & participe.Text & "s" & vbNewLine
+                chaine = chaine & pronomCompose(i) & vbTab & termv(i) & participe.Text & "s" & vbNewLine
             Next
-            chaine = chaine & term2(7) & vbTab & termv(7) & participe.Text & "es" & vbNewLine
+            chaine = chaine & pronomCompose(7) & vbTab & termv(7) & participe.Text & "es" & vbNewLine
         End If
         Me.Conjugaison.Text = chaine
     End Sub
 
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
         Dim termv() As String = New String() {"serai ", "seras ", "sera ", "sera ", "serons ", "serez ", "seront ", "seront "}
-        Dim term2() As String = New String() {"je 		", "tu 		", "il, on 	", "elle 		", "nous 	", "vous 	", "ils 		", "elles 	"}
+        Dim pronomCompose() As String = New String() {"je 		", "tu 		", "il, on 	", "elle 		", "nous 	", "vous 	", "ils 		", "elles 	"}
         Dim term() As String = New String() {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "}
         Dim pronomP() As String = New String() {"j' 		", "tu 		", "il, elle, on ", "nous 	", "vous 	", "ils, elles 	"}
         'conjuguaison du verbe au futur antérieur
@@ -243,13 +243,13 @@ Public Class PremierGroupeN
             Next
         Else
             For i = 0 To 2
-                chaine = chaine & term2(i) & vbTab & termv(i) & participe.Text & vbNewLine
+                chaine = chaine & pronomCompose(i) & vbTab & termv(i) & participe.Text & vbNewLine
             Next
-            chaine = chaine & term2(3) & vbTab & termv(3) & participe.Text & "e" & vbNewLine
+            chaine = chaine & pronomCompose(3) & vbTab & termv(3) & participe.Text & "e" & vbNewLine
             For i = 4 To 6
-                chaine = chaine & term2(i) & vbTab & termv(i) & participe.Text & "s" & vbNewLine
+                chaine = chaine & pronomCompose(i) & vbTab & termv(i) & participe.Text & "s" & vbNewLine
             Next
-            chaine = chaine & term2(7) & vbTab & termv(7) & participe.Text & "es" & vbNewLine
+            chaine = chaine & pronomCompose(7) & vbTab & termv(7) & participe.Text & "es" & vbNewLine
         End If
         Me.Conjugaison.Text = chaine
     End Sub

@@ -127,11 +127,11 @@ Public Class TroisiemeTraire
         Dim Aux() As String = {"ai ", "as ", "a ", "avons ", "avez ", "ont "} ' L'auxialire "avoir" conjugué au present
         ' The first pronoun is always "j' " because every form of "avoir" in these tenses starts
         ' with a vowel. The compound tenses are not coloured.
-        Dim parti() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} ' Les pronoms
+        Dim pronomCompose() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} ' Les pronoms
         Dim i As Integer
         Dim texte As String = ""
         For i = 0 To 5
-            texte = texte & parti(i) & Chr(9) & Aux(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & pronomCompose(i) & Chr(9) & Aux(i) & participe.Text & Chr(13) & Chr(10)
         Next
         Conjugaison.Text = texte ' On l'affiche dans le champs Conjugaison
     End Sub
@@ -139,11 +139,11 @@ Public Class TroisiemeTraire
     Private Sub PlusParfait_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlusParfait.Click
         ' Le plus que parfait                                    '
         Dim aux() As String = {"avais ", "avais ", "avait ", "avions ", "aviez ", "avaient "} ' L'auxialire "avoir" conjugué a l'imparfait
-        Dim parti() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} 'Les pronoms
+        Dim pronomCompose() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} 'Les pronoms
         Dim i As Integer
         Dim texte As String = ""
         For i = 0 To 5
-            texte = texte & parti(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & pronomCompose(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
         Next
         Conjugaison.Text = texte ' On l'affiche dans le champs Conjugaison 
     End Sub
@@ -151,11 +151,11 @@ Public Class TroisiemeTraire
     Private Sub PasseAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasseAnterieur.Click
         ' Le passé anterieur                                    '
         Dim aux() As String = {"eus ", "eus ", "eut ", "eûmes ", "eûtes ", "eurent "} ' L'auxialire "avoir" conjugué au passé simple
-        Dim parti() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} ' Les pronoms
+        Dim pronomCompose() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} ' Les pronoms
         Dim i As Integer
         Dim texte As String = ""
         For i = 0 To 5
-            texte = texte & parti(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & pronomCompose(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
         Next
         Conjugaison.Text = texte ' On l'affiche dans le champs Conjugaison 
     End Sub
@@ -163,11 +163,11 @@ Public Class TroisiemeTraire
     Private Sub FuturAnterieur_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FuturAnterieur.Click
         ' Le futur antérieur                                    '
         Dim aux() As String = {"aurai ", "auras ", "aura ", "aurons ", "aurez ", "auront "} ' L'auxialire "avoir" conjugué au futur
-        Dim parti() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} ' les pronoms
+        Dim pronomCompose() As String = {"j' " & Chr(9) & Chr(9), "tu " & Chr(9) & Chr(9), "il, elle, on ", "nous " & Chr(9), "vous " & Chr(9), "ils, elles " & Chr(9)} ' les pronoms
         Dim i As Integer
         Dim texte As String = ""
         For i = 0 To 5
-            texte = texte & parti(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
+            texte = texte & pronomCompose(i) & Chr(9) & aux(i) & participe.Text & Chr(13) & Chr(10)
         Next
         Conjugaison.Text = texte ' On l'affiche dans le champs Conjugaison
     End Sub
