@@ -23,6 +23,8 @@ Public Class TroisiemeDire
         ' Every ending is padded to 5 characters because the colouring loop below selects a fixed
         ' width before each line break.
         finverbe = {"is   ", "is   ", "it   ", "isons", "ites ", "isent"}
+        ' Only dire and redire say "vous dites"; the other verbs of the list say "vous interdisez".
+        If infinitif.Text <> "dire" And infinitif.Text <> "redire" Then finverbe(4) = "isez "
         conjugue = ""
         For i = 0 To 5
             ' Only the first person singular switches to pronom(6); the other persons always keep
@@ -103,6 +105,7 @@ Public Class TroisiemeDire
         Dim i, j As Integer
         Dim finverbe(2) As String
         finverbe = {"is   ", "isons", "ites "}
+        If infinitif.Text <> "dire" And infinitif.Text <> "redire" Then finverbe(2) = "isez "
         conjugue = ""
         For i = 0 To 2
             ' The imperative has no pronoun and only three persons, but the same 5-character

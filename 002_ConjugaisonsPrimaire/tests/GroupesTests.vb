@@ -56,6 +56,12 @@ Public Class GroupesTests
         Assert.Equal("je parcours", Lignes(fenetre.Conjugaison.Text)(0))
         Cliquer(fenetre, "PasseCompose")
         Assert.Equal("j'ai parcouru", Lignes(fenetre.Conjugaison.Text)(0))
+        Choisir(MyProject.Forms.TroisiemeGroupeP.ListeVerbesIJ, "interdire --> dire")
+        Dim dire = MyProject.Forms.TroisiemeDire
+        Assert.Equal("vous interdisez", Temps(dire, "present")(4))
+        Assert.Equal("interdisez", Temps(dire, "imperatif")(2))
+        Choisir(dire.Verbes, "dire")
+        Assert.Equal({"vous dites", "dites"}, {Temps(dire, "present")(4), Temps(dire, "imperatif")(2)})
     End Sub
 
     <Fact>
